@@ -1,0 +1,56 @@
+Partial Class frmConfigAlarmas
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnEstado As System.Windows.Forms.Button
+    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents btnCanales1 As System.Windows.Forms.Button
+    Friend WithEvents btnCanal2 As System.Windows.Forms.Button
+    Friend WithEvents gridAlarmItemsUnique As System.Windows.Forms.DataGridView
+    Friend WithEvents gridAlarmItems As System.Windows.Forms.DataGridView
+    Friend WithEvents chkAlarmCH_Interp As System.Windows.Forms.CheckBox
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnUnidad As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents zgcGraph As ZedGraph.ZedGraphControl
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnImportar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnExportar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents cboTipo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chkGraficar As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnColorAct As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnColorDes As System.Windows.Forms.ToolStripButton
+    Public WithEvents btnAnclar As System.Windows.Forms.ToolStripButton
+    Public WithEvents btnFavori As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbActualizar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnCerrar As System.Windows.Forms.Button
+    Public WithEvents lblId As System.Windows.Forms.Label
+    Public WithEvents btnAceptar As System.Windows.Forms.Button
+    Friend WithEvents colAlmUniqueActiv As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlmUniqueCmp As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlmUniqueValue As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlmUniqueTime As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlarmComp As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colValueCHRef As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlarmItemAct As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlarmItemComp As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colValueCHEnt As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlarmItemTime As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colAlmOrden As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents txtNomActivacion As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents gbxCanales As System.Windows.Forms.GroupBox
+    Friend WithEvents gbxActivacion As System.Windows.Forms.GroupBox
+    Friend WithEvents gbxDesactivacion As System.Windows.Forms.GroupBox
+    Friend WithEvents txtNomDesactivacion As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnVinDesact_clear As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmMDIGeneral
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripContainer1 As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnEntradasSalidas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnGps As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnCanBus As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnAlarma As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnCalendario As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnContadores As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEventosConf As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnScoring As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnDiagnostico As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblObtenido As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents menuLogin As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblUser As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuPropiedades As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuUnidades As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblNroSerie As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblmem As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents btnNuevo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnMonitor As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnAbrir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnGuardar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnObtener As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnEnviar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnDashboard As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuFuncionalidades As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnLogin As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents btndetalle As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnfirmware As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btneventos_avan As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btncontrol As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnarchivos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btncanales As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnusuarios As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnunidades As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuAyuda As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuOBD2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BtnOBD2 As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmMDIGeneral
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TimerAcceso As System.Windows.Forms.Timer
+    Friend WithEvents menuPaddleShif As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuGear As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuMonitorShift As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShiftUP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShiftDOWN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShiftNEUTRAL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShiftREVERSE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnMonitorShift As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPaddleShift As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShiftUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShiftDown As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShiftNeutral As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShiftReverse As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnGear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents menuGenSignal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnGenSignal As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuRecientes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuDashboardFunción As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnDashboardFuncion As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuPanelControl As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnPanelControl As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuTaldavoVALBEZA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuCalendario2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuContadores2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuScoring2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuShitVALBEZA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuPaddleShift2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuGear2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuUPShift2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuDownShift2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuNeutralShift2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuReverseShift2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnCalendario2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnContadores2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnScoring2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnPaddleShift2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnGear2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShiftUp2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShiftDown2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShiftNeutral2 As System.Windows.Forms.ToolStripButton
+End Class
