@@ -141,15 +141,15 @@ Module ConfigInternas
                 ' The flags are tested in this order and the first set bit wins, so NINGURA takes
                 ' precedence over BUZZER, LS1 and LS2. With no bit set the text stays "". The
                 ' other branches show "id - name" of the fixed channel S07, S08 or S09.
-                If alarm.type And Taldavo.valbezaBConfig.Alarm.NINGURA Then
+                If alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_NONE Then
                     nValor = "NINGURA"
-                ElseIf alarm.type And Taldavo.valbezaBConfig.Alarm.BUZZER Then
+                ElseIf alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_LEVE_MASK Then
                     taldavo.GetInfoCH("S07", auxInfo)
                     nValor = auxInfo.id & " - " & auxInfo.name
-                ElseIf alarm.type And Taldavo.valbezaBConfig.Alarm.LS1 Then
+                ElseIf alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_GRAVE_MASK Then
                     taldavo.GetInfoCH("S08", auxInfo)
                     nValor = auxInfo.id & " - " & auxInfo.name
-                ElseIf alarm.type And Taldavo.valbezaBConfig.Alarm.LS2 Then
+                ElseIf alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_MUY_GRAVE_MASK Then
                     taldavo.GetInfoCH("S09", auxInfo)
                     nValor = auxInfo.id & " - " & auxInfo.name
                 End If
@@ -163,9 +163,9 @@ Module ConfigInternas
                 taldavo.GetConfigCH(id, count)
                 ' PULSE_IN_TYPE and PULSE_IN_TYPE_STR are read as parallel arrays, so they must
                 ' keep the same length and order. An unknown type leaves "".
-                For i = 0 To Taldavo.valbezaBConfig.PULSE_IN_TYPE.Length - 1
-                    If Taldavo.valbezaBConfig.PULSE_IN_TYPE(i) = count.type Then
-                        nValor = Taldavo.valbezaBConfig.PULSE_IN_TYPE_STR(i)
+                For i = 0 To Global.Taldavo.valbezaBConfig.PULSE_IN_TYPE.Length - 1
+                    If Global.Taldavo.valbezaBConfig.PULSE_IN_TYPE(i) = count.type Then
+                        nValor = Global.Taldavo.valbezaBConfig.PULSE_IN_TYPE_STR(i)
                         Exit For
                     End If
                 Next
@@ -205,9 +205,9 @@ Module ConfigInternas
                     Exit Select
                 End If
 
-                For i = 0 To Taldavo.valbezaBConfig.MIXIN_TYPE.Length - 1
-                    If Taldavo.valbezaBConfig.MIXIN_TYPE(i) = mixin.mode Then
-                        nValor = Taldavo.valbezaBConfig.MIXIN_TYPE_STR(i)
+                For i = 0 To Global.Taldavo.valbezaBConfig.MIXIN_TYPE.Length - 1
+                    If Global.Taldavo.valbezaBConfig.MIXIN_TYPE(i) = mixin.mode Then
+                        nValor = Global.Taldavo.valbezaBConfig.MIXIN_TYPE_STR(i)
                         Exit For
                     End If
                 Next
@@ -251,15 +251,15 @@ Module ConfigInternas
                 taldavo.GetConfigCH(info.id, alarm)
                 Dim auxInfo As New Taldavo.valbezaBConfig.ChannelInfo
 
-                If alarm.type And Taldavo.valbezaBConfig.Alarm.NINGURA Then
+                If alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_NONE Then
                     nValor = "NINGURA"
-                ElseIf alarm.type And Taldavo.valbezaBConfig.Alarm.BUZZER Then
+                ElseIf alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_LEVE_MASK Then
                     taldavo.GetInfoCH("S07", auxInfo)
                     nValor = auxInfo.id & " - " & auxInfo.name
-                ElseIf alarm.type And Taldavo.valbezaBConfig.Alarm.LS1 Then
+                ElseIf alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_GRAVE_MASK Then
                     taldavo.GetInfoCH("S08", auxInfo)
                     nValor = auxInfo.id & " - " & auxInfo.name
-                ElseIf alarm.type And Taldavo.valbezaBConfig.Alarm.LS2 Then
+                ElseIf alarm.type And Global.Taldavo.valbezaBConfig.ALARM_TYPE_MUY_GRAVE_MASK Then
                     taldavo.GetInfoCH("S09", auxInfo)
                     nValor = auxInfo.id & " - " & auxInfo.name
                 End If
@@ -272,9 +272,9 @@ Module ConfigInternas
                 Dim count As New Taldavo.valbezaBConfig.CHPulseIN
                 taldavo.GetConfigCH(info.id, count)
                 nValor = ""
-                For i = 0 To Taldavo.valbezaBConfig.PULSE_IN_TYPE.Length - 1
-                    If Taldavo.valbezaBConfig.PULSE_IN_TYPE(i) = count.type Then
-                        nValor = Taldavo.valbezaBConfig.PULSE_IN_TYPE_STR(i)
+                For i = 0 To Global.Taldavo.valbezaBConfig.PULSE_IN_TYPE.Length - 1
+                    If Global.Taldavo.valbezaBConfig.PULSE_IN_TYPE(i) = count.type Then
+                        nValor = Global.Taldavo.valbezaBConfig.PULSE_IN_TYPE_STR(i)
                         Exit For
                     End If
                 Next
@@ -298,9 +298,9 @@ Module ConfigInternas
                 Dim mixin As New Taldavo.valbezaBConfig.CHMixerIN
                 taldavo.GetConfigCH(id, mixin)
 
-                For i = 0 To Taldavo.valbezaBConfig.MIXIN_TYPE.Length - 1
-                    If Taldavo.valbezaBConfig.MIXIN_TYPE(i) = mixin.mode Then
-                        nValor = Taldavo.valbezaBConfig.MIXIN_TYPE_STR(i)
+                For i = 0 To Global.Taldavo.valbezaBConfig.MIXIN_TYPE.Length - 1
+                    If Global.Taldavo.valbezaBConfig.MIXIN_TYPE(i) = mixin.mode Then
+                        nValor = Global.Taldavo.valbezaBConfig.MIXIN_TYPE_STR(i)
                         Exit For
                     End If
                 Next
@@ -873,7 +873,7 @@ Module ConfigInternas
     ''' lowercase name. The box appears only when mostrar is True and frms_resut is 1 or less.
     ''' Always returns Nothing.
     ''' </summary>
-    Public Function Msg(ByVal tipo As String, ByVal mostrar As Boolean, ByVal Text As String, Optional ByVal Cartel As MsgBoxStyle = MsgBoxStyle.OkOnly)
+    Public Function Msg(ByVal tipo As String, Optional ByVal mostrar As Boolean = True, Optional ByVal Text As String = "", Optional ByVal Cartel As MsgBoxStyle = MsgBoxStyle.OkOnly)
         'Esta lista de errores se usa solo para codigo que parten del codigo vb, los errores de la base se
         'toman directamente de la base a fin de mantener todos los mensajes en 1 solo lugar
         Dim nomArchivo As String = My.Computer.FileSystem.CurrentDirectory & "\errores.log"
@@ -977,7 +977,7 @@ Module ConfigInternas
     ''' button shows the new state. With cabiar False, estado is only displayed, and the button is
     ''' enabled only when estado is True. "&amp;" marks the access key.
     ''' </summary>
-    Public Function btnEstado(ByVal btn As Object, ByVal estado As Boolean, ByVal cabiar As Boolean) As Boolean
+    Public Function btnEstado(ByVal btn As Object, ByVal estado As Boolean, Optional ByVal cabiar As Boolean = False) As Boolean
         If cabiar = True Then
             If estado = False Then
                 btn.Image = My.Resources.Resources.botones_habilitado
@@ -2019,7 +2019,7 @@ Module ConfigInternas
     ''' count twice. The count is shown in frmMDIGeneral.TextBox1. Unlike frms_load, this needs
     ''' btnAceptar to exist.
     ''' </summary>
-    Public Function frms_btnGuardar(ByVal frm As Object, ByVal cambio As Boolean)
+    Public Function frms_btnGuardar(ByVal frm As Object, Optional ByVal cambio As Boolean = True)
         frm.frm_Cambio = cambio
         If cambio = True And frm.btnAceptar.Enabled = False Then
             frm.btnAceptar.Enabled = True

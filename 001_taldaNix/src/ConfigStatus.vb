@@ -333,12 +333,12 @@ Module ConfigStatus
                 Case File_Save_Nuevo    '4
                     ' Nuevo clears fileOpen only on valbezaOK, but the refresh below still runs
                     ' whatever the status is.
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                    If param.status = talraRia.ProcCodes.OK Then
                         .tsslgral.Text = texto(15, 42)
                         .fileOpen = ""
                     End If
                 Case File_Save_Como '5
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                    If param.status = talraRia.ProcCodes.OK Then
                         .tsslgral.Text = texto(15, 53)                  'ok
                         .Text = .Titulo & taldavo.name_config_full
                     Else
@@ -348,7 +348,7 @@ Module ConfigStatus
                     flag = False
 
                 Case File_Save_Enviar '6
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                    If param.status = talraRia.ProcCodes.OK Then
                         .tsslgral.Text = texto(15, 56)                  'ok
                     End If
                     flag = False
@@ -422,7 +422,7 @@ Module ConfigStatus
 
             If frmGenSegnal.Visible Then
                 ' The stored command is retried on every pass until REI_cmd becomes valbezaOK.
-                If frmGenSegnal.REI_cmd <> talraRia.ProcCodes.valbezaOK Then
+                If frmGenSegnal.REI_cmd <> talraRia.ProcCodes.OK Then
                     frmGenSegnal.cmd_reintentar(frmGenSegnal.REI_cmd)
                 End If
             End If
@@ -438,13 +438,13 @@ Module ConfigStatus
 
         With frmMDIGeneral           
             Select Case param.code
-                Case talraRia.CmdCodes.VALBEZA_USER_PASS '11
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.AUTHENTICATE '11
+                    If param.status = talraRia.ProcCodes.OK Then
                         .lblUser.Text = texto(15, 7) & taldavo.info.username & "  "
                         .lblUser.Image = My.Resources.users
                         .tsslgral.Text = ""
                         'SCORING
-                        If frmScoring.Visible AndAlso (taldavo.info.access And valbezaBInfo.infoAccess.scoring_asoc) = 0 Then
+                        If frmScoring.Visible AndAlso (taldavo.info.access And valbezaDef.AccessMask.SCORING) = 0 Then
                             frmScoring.Cancelar()
                         End If
                         frmLogin.Close()
@@ -456,8 +456,8 @@ Module ConfigStatus
                     ' preguntar is set whether or not the login succeeded.
                     .preguntar = True
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_UPGRADE_PROGRESS 'nuevo firmware 10
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.SEND_FIRMWARE 'nuevo firmware 10
+                    If param.status = talraRia.ProcCodes.OK Then
                         ' actualizar alternates on each valbezaOK. The first OK shows texto(15, 18)
                         ' and refreshes the configuration views, the next one shows texto(15, 19)
                         ' and clears the progress bar, and so on.
@@ -476,7 +476,7 @@ Module ConfigStatus
                         frmFirmware.lblEstado.ForeColor = Color.Green
                         frmFirmware.lblEstado.Visible = True
                         frmFirmware.barProgress.Value = 0
-                    ElseIf param.status = talraRia.ProcCodes.valbezaERR Then
+                    ElseIf param.status = talraRia.ProcCodes.ERR Then
                         .estado.Text = texto(15, 20)
                         .tsslgral.Text = texto(15, 20)
                         frmFirmware.lblEstado.Text = texto(15, 20)
@@ -493,8 +493,8 @@ Module ConfigStatus
                     End If
                     .tsslProgreso.Value = 0
 
-                Case talraRia.CmdCodes.VALBEZA_GET_CONFIG_LIST
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.GET_FILE
+                    If param.status = talraRia.ProcCodes.OK Then
                         'muestra grilla
                         frmAdquisicion.lblEstado.Text = texto(15, 21)          'ok
                         .tsslgral.Text = texto(15, 21)
@@ -526,8 +526,8 @@ Module ConfigStatus
                     frmAdquisicion.tsslBar.Value = 0
                     frmAdquisicion.ToolStrip1.Enabled = True
 
-                Case talraRia.CmdCodes.VALBEZA_GET_EVENTS_OPE
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.DEL_FILE
+                    If param.status = talraRia.ProcCodes.OK Then
                         frmAdquisicion.lblEstado.Text = texto(15, 23)
                         .tsslgral.Text = texto(15, 23)
                         If frmAdquisicion.ultimo Then
@@ -547,8 +547,8 @@ Module ConfigStatus
                     End If
                     .tsslProgreso.Value = 0
 
-                Case talraRia.CmdCodes.VALBEZA_USERS_UPDATE
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.GET_LIST_USERS
+                    If param.status = talraRia.ProcCodes.OK Then
                         .tsslgral.Text = texto(15, 25)
                         If (frmAdminUsers.Visible) Then
                             frmAdminUsers.Cargar()
@@ -559,8 +559,8 @@ Module ConfigStatus
                     End If
                     paramStatus(param)
 
-                Case talraRia.CmdCodes.VALBEZA_GET_EVENT_OPE
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.DEL_ALL_FILES
+                    If param.status = talraRia.ProcCodes.OK Then
                         frmAdquisicion.frmAdquisicion_Load_1(Nothing, Nothing)
                         frmAdquisicion.lblEstado.Text = texto(15, 23)
                         .tsslgral.Text = texto(15, 23)
@@ -572,15 +572,15 @@ Module ConfigStatus
                     paramStatus(param)
 
                 'CONFIG
-                Case talraRia.CmdCodes.VALBEZA_V2_CONFIG_ALL_RTC
+                Case talraRia.CmdRxCodes.SET_RTC
                     frmDetalle.frmDetalle_Load(Nothing, Nothing)
-                Case talraRia.CmdCodes.VALBEZA_CHANGE_MODE
+                Case talraRia.CmdRxCodes.SET_CH_VALUE
                     .reset_estado = param.status
 
-                Case talraRia.CmdCodes.VALBEZA_REPEAT
+                Case talraRia.CmdRxCodes.LOAD_FILE_GEN_SIGNAL
                     frmGenSegnal.Form1_Load(Nothing, Nothing)
-                Case talraRia.CmdCodes.VALBEZA_V2_RESTORE
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.LOAD_FILE_CONFIG
+                    If param.status = talraRia.ProcCodes.OK Then
                         .tsslgral.Text = texto(15, 36)
                         .Text = .Titulo & taldavo.name_config_full
                         faltaGuardar = False
@@ -589,19 +589,19 @@ Module ConfigStatus
                         frms_cant_open = 0
                     End If
              
-                Case talraRia.CmdCodes.VALBEZA_V2_TH_CONF_TRANS_CH, talraRia.CmdCodes.VALBEZA_V2_TH_ADD_ROUTE
-                    ' Of this pair of codes, only the one whose numeric value is 9 clears
+                Case talraRia.CmdRxCodes.SEND_GEN_SIGNAL, talraRia.CmdRxCodes.GET_GEN_SIGNAL
+                    ' Of this pair of codes, only GET_GEN_SIGNAL clears
                     ' no_accion and reloads frmGenSegnal. The other one only reaches paramStatus.
-                    If param.code = 9 Then
+                    If param.code = talraRia.CmdRxCodes.GET_GEN_SIGNAL Then
                         frmGenSegnal.no_accion = False
-                        If param.status = talraRia.ProcCodes.valbezaOK Then
+                        If param.status = talraRia.ProcCodes.OK Then
                             frmGenSegnal.Form1_Load(Nothing, Nothing)
                         End If
                     End If
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_NEW_CONFIG
+                Case talraRia.CmdRxCodes.NEW_CONFIG
                     Log("ConfigStatus", "NEW_CONFIG, status" & CInt(param.status))
-                    If param.status = ProcCodes.valbezaOK Then
+                    If param.status = ProcCodes.OK Then
                         .Text = texto(15, 75) & ConfigInternas.taldavo.name_config_full & ""
                         .actTodo()
                         .actConfig()
@@ -610,54 +610,54 @@ Module ConfigStatus
                         frms_cant_open = 0
                         .tsslgral.Text = ConfigInternas.texto(15, 43)
                     End If
-                Case talraRia.CmdCodes.VALBEZA_SETUP_SPECIAL_PROC
+                Case talraRia.CmdRxCodes.SET_DEV_DEFAULT_CONFIG
                     paramStatus(param)
 
-                Case talraRia.CmdCodes.VALBEZA_USERS_DELETE
+                Case talraRia.CmdRxCodes.SET_USER
                     ' Only valbezaOK closes the admin form and only valbezaERR shows the communication
                     ' message. Other statuses change nothing here.
-                    If param.status = ProcCodes.valbezaOK Then
+                    If param.status = ProcCodes.OK Then
                         frmAdminUsers.Close()
-                    ElseIf param.status = talraRia.ProcCodes.valbezaERR Then
+                    ElseIf param.status = talraRia.ProcCodes.ERR Then
                         ' Error comunicacion
                         ConfigInternas.Msg("", True, ConfigInternas.texto(1, 3), MsgBoxStyle.Critical)
                     End If
 
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_DELETE_ROUTE
-                    If param.status = ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.SEND_INFO_GRAL
+                    If param.status = ProcCodes.OK Then
                         frmDetalle.dedonde = False
                         frmDetalle.Close()
                     End If
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_OBTENER_VER_APLICACION
+                Case talraRia.CmdRxCodes.GET_CONFIG
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_SETUP_TABLE_ROUTES
+                Case talraRia.CmdRxCodes.SEND_CONFIG
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_V2_CONFIG_ALL_OSCILO
-                    If param.status = ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.GET_INFO_GRAL
+                    If param.status = ProcCodes.OK Then
                         'recibio los datos de oscilografia
                         frmDetalle.frmDetalle_Load(Nothing, Nothing)
                     End If
                     paramStatus(param)
 
-                Case talraRia.CmdCodes.VALBEZA_RESET_AUDITSHIFT
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.SET_CODE
+                    If param.status = talraRia.ProcCodes.OK Then
                         frmFuncionalidad.txtCodigo.Text = ""
                         frmMDIGeneral.barra(1)
                     End If
                     paramStatus(param)
 
-                Case talraRia.CmdCodes.VALBEZA_V2_RESTART_CALIBRATION
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.SET_CH_VALUE_LIST
+                    If param.status = talraRia.ProcCodes.OK Then
                         frmMDIGeneral.tsslgral.Text = "Se Resetearon todos los canales"
                     End If
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_REMOVE_ID
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.DELETE_MULTIPLE_FILES
+                    If param.status = talraRia.ProcCodes.OK Then
                         frmMDIGeneral.tsslgral.Text = "Eliminacion completa"
                     End If
-                    If param.status = talraRia.ProcCodes.valbezaERR Then
+                    If param.status = talraRia.ProcCodes.ERR Then
                         frmMDIGeneral.tsslgral.Text = ""
                     End If
                     ' lblEstado copies the status bar text. On valbezaERR both become empty, and on
@@ -669,11 +669,11 @@ Module ConfigStatus
                     frmAdquisicion.ToolStrip1.Enabled = True
                     frmAdquisicion.tsbActualizar_Click(Nothing, Nothing)
                     paramStatus(param)
-                Case talraRia.CmdCodes.VALBEZA_DOWNLOAD_ID
-                    If param.status = talraRia.ProcCodes.valbezaOK Then
+                Case talraRia.CmdRxCodes.GET_MULTIPLE_FILES
+                    If param.status = talraRia.ProcCodes.OK Then
                         frmMDIGeneral.tsslgral.Text = "Descarga completa"
                     End If
-                    If param.status = talraRia.ProcCodes.valbezaERR Then
+                    If param.status = talraRia.ProcCodes.ERR Then
                         frmMDIGeneral.tsslgral.Text = ""
                     End If
                     frmAdquisicion.lblEstado.Text = frmMDIGeneral.tsslgral.Text
@@ -686,7 +686,7 @@ Module ConfigStatus
             End Select
             ' This runs after every case, and also for codes that have no case, so any
             ' valbezaBUSY_DENY_ACCESS reply starts TimerAcceso.
-            If (param.status = ProcCodes.valbezaBUSY_DENY_ACCESS) Then
+            If (param.status = ProcCodes.DENY_ACCESS) Then
                 .TimerAcceso.Enabled = True
             End If
         End With
@@ -700,7 +700,7 @@ Module ConfigStatus
 
     Public Function VALBEZA_GET_CONFIG_DEV(ByVal param As talraRia.UiUpdate)
         ' The message and frmMonitor1.ingreso are set only on valbezaOK.
-        If param.status = talraRia.ProcCodes.valbezaOK Then
+        If param.status = talraRia.ProcCodes.OK Then
             frmMDIGeneral.tsslgral.Text = texto(15, 59)
             If frmMonitor1.Visible Then
                 frmMonitor1.ingreso = True
@@ -715,7 +715,7 @@ Module ConfigStatus
     'retorna nro de serie
     Private Function NroSerie() As String
         Dim Item As New valbezaBInfo.InfoItem()
-        taldavo.GetInfoParam(valbezaBInfo.infoParamType.nro_serie_mac, Item)
+        taldavo.GetInfoParam(valbezaBInfo.INFO_GRAL_ID_N_SERIE, Item)
         ' The " |" separator is appended here because lblNroSerie uses this value in the middle of
         ' its text.
         NroSerie = Item.value & " |"
@@ -746,7 +746,7 @@ Module ConfigStatus
     ''' The immediate return code of ProcessCmd goes to resultProcessCmd, which shows a message for
     ''' busy, denied and error results.
     ''' </summary>
-    Public Function lst_cmd_new(ByVal frm As Int32, ByVal cmd As talraRia.CmdCodes, ByVal obj As Object)
+    Public Function lst_cmd_new(ByVal frm As Int32, ByVal cmd As talraRia.CmdRxCodes, ByVal obj As Object)
         Log("lst_cmd_new", "CMD: " & cmd.ToString())
         Dim st As talraRia.ProcCodes
         st = taldavo.ProcessCmd(cmd, obj)
@@ -761,12 +761,12 @@ Module ConfigStatus
     Public Function paramStatus(ByVal param As Object)
         If EquipoConectado Then
             Select Case param.status
-                Case talraRia.ProcCodes.valbezaOK
-                Case talraRia.ProcCodes.valbezaBUSY
-                Case talraRia.ProcCodes.valbezaBUSY_DENY_ACCESS
-                Case talraRia.ProcCodes.valbezaERR
-                Case talraRia.ProcCodes.valbezaPROCESSING
-                Case talraRia.ProcCodes.valbezaWAIT
+                Case talraRia.ProcCodes.OK
+                Case talraRia.ProcCodes.BUSY
+                Case talraRia.ProcCodes.DENY_ACCESS
+                Case talraRia.ProcCodes.ERR
+                Case talraRia.ProcCodes.PROCESSING
+                Case talraRia.ProcCodes.WAIT
             End Select
         End If
 
@@ -849,10 +849,10 @@ Module ConfigStatus
         ' Without the inputs access bit, the login dialog is shown modally and the bit is checked
         ' again. If it is still missing, the function exits without asking for confirmation or
         ' sending anything.
-        If (taldavo.info.access And valbezaBInfo.infoAccess.inputs) = 0 Then
+        If (taldavo.info.access And valbezaDef.AccessMask.CONFIG) = 0 Then
             frmLogin.ShowDialog(frmMDIGeneral)
             Pausa(0)
-            If (taldavo.info.access And valbezaBInfo.infoAccess.inputs) = 0 Then
+            If (taldavo.info.access And valbezaDef.AccessMask.CONFIG) = 0 Then
                 Exit Function
             End If
         End If
@@ -863,22 +863,22 @@ Module ConfigStatus
 
 
         ' The reset type only picks the status text; the command sent below is always
-        ' VALBEZA_V2_RESTART_CALIBRATION. The four TH_ cases add no text, so the bar then shows just
+        ' SET_CH_VALUE_LIST. The four paddle-shift cases add no text, so the bar then shows just
         ' "Reseteando canales ".
         Select Case resetType
-            Case talraRia.CmdCodes.VALBEZA_V2_RESTART_MAX_SCORE
+            Case frm_ListaAlarmas
                 str = str & texto(15, 68)
-            Case talraRia.CmdCodes.VALBEZA_V2_RESTART_COUNTER
+            Case frm_ListaContadores
                 str = str & texto(15, 69)
-            Case talraRia.CmdCodes.VALBEZA_V2_RESET_MAX_HOLD
+            Case frm_ListaEventos
                 str = str & texto(15, 70)
-            Case talraRia.CmdCodes.VALBEZA_V2_RESET_MIN_HOLD
+            Case frm_ListaEventosAva
                 str = str & texto(15, 71)
 
-            Case talraRia.CmdCodes.VALBEZA_V2_TH_CONFIG_MASTER
-            Case talraRia.CmdCodes.VALBEZA_V2_TH_CONFIG_PASS
-            Case talraRia.CmdCodes.VALBEZA_V2_TH_CONFIG_VALVE
-            Case talraRia.CmdCodes.VALBEZA_V2_TH_EMPTY_PASS_MOTO
+            Case frm_CondigMaster
+            Case frm_ConfigShift
+            Case frm_ConfigValves
+            Case frm_ListaShiftPaddle
         End Select
 
 
@@ -908,7 +908,7 @@ Module ConfigStatus
         Next
         ' The checkboxes are cleared only when resultProcessCmd returns True, so after a busy,
         ' denied or error reply the user's selection stays for another try.
-        If resultProcessCmd(taldavo.ProcessCmd(talraRia.CmdCodes.VALBEZA_V2_RESTART_CALIBRATION, LstCh)) Then
+        If resultProcessCmd(taldavo.ProcessCmd(talraRia.CmdRxCodes.SET_CH_VALUE_LIST, LstCh)) Then
             For i As Int32 = 0 To grid.RowCount - 1
                 grid.Rows(i).Cells(grid.ColumnCount - 1).Value = False
             Next
@@ -922,11 +922,11 @@ Module ConfigStatus
     Public Function resultProcessCmd(ByVal Val As Int32) As Boolean
         Dim txt As String = ""
         Select Case Val
-            Case CInt(talraRia.ProcCodes.valbezaBUSY_DENY_ACCESS)
+            Case CInt(talraRia.ProcCodes.DENY_ACCESS)
                 txt = texto(0, 13)
-            Case CInt(talraRia.ProcCodes.valbezaBUSY)
+            Case CInt(talraRia.ProcCodes.BUSY)
                 txt = texto(0, 14)
-            Case CInt(talraRia.ProcCodes.valbezaERR)
+            Case CInt(talraRia.ProcCodes.ERR)
                 txt = texto(0, 15)
         End Select
         If txt <> "" Then

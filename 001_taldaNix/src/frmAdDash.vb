@@ -196,7 +196,7 @@ Public Class frmAdDash
         BArValue.data = txtSendData.Text
         BArValue.type = 0
         BArValue.mask = 0
-        lst_cmd_new(0, talraRia.CmdCodes.Config_BArray, BArValue)
+        lst_cmd_new(0, talraRia.CmdRxCodes.SEND_ADDASH, BArValue)
     End Sub
 
     Private Sub nupRPMLimit_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nupRPMLimit.ValueChanged
@@ -279,7 +279,7 @@ Public Class frmAdDash
         BArValue.data = System.Convert.ToBase64String(send)
         BArValue.type = 1
         BArValue.mask = &H3F
-        lst_cmd_new(0, talraRia.CmdCodes.Config_BArray, BArValue)
+        lst_cmd_new(0, talraRia.CmdRxCodes.SEND_ADDASH, BArValue)
     End Sub
 
     ''' <summary>

@@ -289,7 +289,7 @@ Public Class frmAdminUsers
             .info.password = txtPass.Text
             .info.access = permisos_
         End With
-        lst_cmd_new(1, talraRia.CmdCodes.SetUser, UserSet)
+        lst_cmd_new(1, talraRia.CmdRxCodes.SET_USER, UserSet)
     End Sub
 
     Private Sub btnDefault_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefault.Click
@@ -312,6 +312,6 @@ Public Class frmAdminUsers
             .info.password = ""
             .info.access = 0
         End With
-        lst_cmd_new(1, talraRia.CmdCodes.SetUser, UserSet)
+        lst_cmd_new(1, talraRia.CmdRxCodes.SET_USER, UserSet)
     End Sub
 End Class

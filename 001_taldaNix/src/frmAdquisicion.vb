@@ -560,7 +560,7 @@ Public Class frmAdquisicion
 
                 frmMDIGeneral.tsslgral.Text = "Descargando Archivos ..."
 
-                taldavo.ProcessCmd(CmdRxCodes.FILES_DOWNLOAD, archivos)
+                taldavo.ProcessCmd(CmdRxCodes.GET_MULTIPLE_FILES, archivos)
 
                 gb2.Visible = True
                 gb2.BringToFront()
@@ -601,7 +601,7 @@ Public Class frmAdquisicion
                 End If
             Next
 
-            taldavo.ProcessCmd(CmdRxCodes.FILES_DELETE, archivos)
+            taldavo.ProcessCmd(CmdRxCodes.DELETE_MULTIPLE_FILES, archivos)
 
             Me.lblEstado.Text = frmMDIGeneral.tsslgral.Text
 
@@ -626,7 +626,7 @@ Public Class frmAdquisicion
         Dim comando As CmdRxCodes
 		Dim data As fileDownload
 
-		If eliminar Then comando = CmdRxCodes.FILES_DELETE_CONT Else comando = CmdRxCodes.FILES_DOWNLOAD_CONT
+		If eliminar Then comando = CmdRxCodes.DEL_FILE Else comando = CmdRxCodes.GET_FILE
 		If seg = False Then
             eliminar = False
 
@@ -655,12 +655,12 @@ Public Class frmAdquisicion
 		seg = False
 		If gridListFile.SelectedRows(nro).Cells("colName").Visible Then
 			Select Case taldavo.ProcessCmd(comando, data)
-				Case ProcCodes.PROC_OK
-				Case ProcCodes.FAILED_BUSY
+				Case ProcCodes.WAIT
+				Case ProcCodes.BUSY
                     Arc_Cnt_1.arc_cnt_Ocupado += 1
-				Case ProcCodes.FAILED_ERROR
+				Case ProcCodes.ERR
                     Arc_Cnt_1.arc_cnt_Errores += 1
-				Case ProcCodes.FAILED_ERROR_REINT
+				Case ProcCodes.PROCESSING
                     Arc_Cnt_1.arc_cnt_Reinten += 1
 			End Select
 		End If
@@ -780,13 +780,13 @@ Public Class frmAdquisicion
 
 		' Queued through ConfigStatus.lst_cmd_new. Unlike the selected-file delete, it does not
 		' show the cancel panel or disable the toolbar.
-		ConfigStatus.lst_cmd_new(22, CmdCodes.FILES_DELETE_ALL, Nothing)
+		ConfigStatus.lst_cmd_new(22, CmdRxCodes.DEL_ALL_FILES, Nothing)
 	End Sub
 
     Private Sub btnCancelarD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelarD.Click
         ' Clearing seg makes further timer ticks do nothing while the stop command is queued.
         seg = False
-        ConfigStatus.lst_cmd_new(22, CmdCodes.FILES_DOWNLOAD_STOP, Nothing)
+        ConfigStatus.lst_cmd_new(22, CmdRxCodes.CANCEL_DOWNLOAD, Nothing)
         ToolStrip1.Enabled = True
         gb2.Visible = False
         tsbActualizar_Click(Nothing, Nothing)
@@ -821,11 +821,11 @@ Public Class frmAdquisicion
 
 	Private Sub btnDelAllEnc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelAllEnc.Click
 		' The filter accepts only the extension taldavo reports for command files. Cancelling sends
-		' nothing; otherwise the chosen file's path is queued with ENC_CMD_SEND.
+		' nothing; otherwise the chosen file's path is queued with DEL_ALL_FILES_ENCRYPTED.
 		ofdAbrir.Filter = "Comando Taldavo (*" & taldavo.GetEncCommandExtension & ")|*" & taldavo.GetEncCommandExtension
 		ofdAbrir.RestoreDirectory = True
 		If ofdAbrir.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-		ConfigStatus.lst_cmd_new(15, CmdCodes.ENC_CMD_SEND, ofdAbrir.FileName)
+		ConfigStatus.lst_cmd_new(15, CmdRxCodes.DEL_ALL_FILES_ENCRYPTED, ofdAbrir.FileName)
 	End Sub
 End Class

@@ -34,10 +34,10 @@ Public Class frmCanalesAdquisicion
         Dim n As Integer
         ' The rate column's items must be filled before any row is added, because a combo cell can
         ' only show values that are in its Items list.
-        For n = 0 To taldavo.valbezaBConfig.ADQ_SAMPLING.Length - 1
+        For n = 0 To Global.Taldavo.valbezaBConfig.ADQ_SAMPLING.Length - 1
 
-            Me.coladq.Items.Add(taldavo.valbezaBConfig.ADQ_SAMPLING(n).ToString)
-            Me.cboAdq.Items.Add(taldavo.valbezaBConfig.ADQ_SAMPLING(n).ToString)
+            Me.coladq.Items.Add(Global.Taldavo.valbezaBConfig.ADQ_SAMPLING(n).ToString)
+            Me.cboAdq.Items.Add(Global.Taldavo.valbezaBConfig.ADQ_SAMPLING(n).ToString)
 
         Next
         ' Needs at least one sampling rate in ADQ_SAMPLING; with none, setting index 0 throws.
@@ -46,8 +46,8 @@ Public Class frmCanalesAdquisicion
         cboTipo.Items.Clear()
         cboTipo.Items.Add("Todos")
         Dim i As Integer
-        For i = 0 To taldavo.valbezaBConfig.LIST_TYPE_CH.Length - 1
-            cboTipo.Items.Add(taldavo.valbezaBConfig.LIST_TYPE_CH(i))
+        For i = 0 To Global.Taldavo.valbezaBConfig.LIST_TYPE_CH.Length - 1
+            cboTipo.Items.Add(Global.Taldavo.valbezaBConfig.LIST_TYPE_CH(i))
         Next
 
         cboTipo.SelectedIndex = 0

@@ -1206,6 +1206,33 @@ Public Class frmConfigCAN
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Counterpart of btnExportar_Click: the chosen .ccc file becomes this channel's configuration
+    ''' and unit, and the form is loaded again from it.
+    ''' </summary>
+    Private Sub btnImportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim id As String = ""
+        Dim unidad As String = ""
+        Dim config As Object = New valbezaBConfig.CHCANBus
+
+        OpenFileDialog1.Filter = "files (*.ccc)|*.ccc"
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.RestoreDirectory = True
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            If Not taldavo.LoadConfigCHFile(OpenFileDialog1.FileName, id, unidad, config) Then
+                Msg("error", True, "Error al Importar configuración del canal CAN. ", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            GinfoCAN = config
+            GinfoCAN.ch_id = lblId.Text
+            taldavo.SetConfigCH(lblId.Text, GinfoCAN)
+            taldavo.SetUnityCH(lblId.Text, unidad)
+            taldavo.UpdateCANSubStatus()
+            faltaGuardar = True
+            frm_Load(Nothing, Nothing)
+        End If
+    End Sub
     Dim Cancelar_click As Boolean = False
     ''' <summary>
     ''' Column 1 is the offset, column 2 the sub-id and column 3 the hex mask, each written into the

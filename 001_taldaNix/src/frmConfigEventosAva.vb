@@ -78,9 +78,9 @@ Public Class frmConfigEventosAva
         ' type_m and builds an empty grid. The stored conditions are loaded afterwards by
         ' grillaCargar(logica), so that call must stay after this loop.
         type_m = False
-        For i As Integer = 0 To Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT.Length - 1
-            cboModo.Items.Add(New ConfigInternas.Cls_lista(Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT_STR(i), Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT(i)))
-            If Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT(i) = logica.result Then
+        For i As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT.Length - 1
+            cboModo.Items.Add(New ConfigInternas.Cls_lista(Global.Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT_STR(i), Global.Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT(i)))
+            If Global.Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT(i) = logica.result Then
                 cboModo.SelectedIndex = cboModo.Items.Count - 1
             End If
         Next
@@ -225,8 +225,8 @@ Public Class frmConfigEventosAva
                 If i Mod 2 <> 0 Then
 
                     Dim combC As New System.Windows.Forms.DataGridViewComboBoxColumn()
-                    For j As Integer = 0 To Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
-                        combC.Items.Add(Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(j))
+                    For j As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
+                        combC.Items.Add(Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(j))
                     Next
 
                     combC.Name = "name" + CStr(i)
@@ -279,9 +279,9 @@ Public Class frmConfigEventosAva
                             ' channel takes precedence over the constant, and the constant is
                             ' shown only when greater than zero.
                             If oper.oper(j)(inc).group_operh <> Nothing Then
-                                For k As Integer = 0 To Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP.Length - 1
-                                    If oper.oper(j)(inc).group_operh = Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP(k) Then
-                                        strop = Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP_STR(k) + " ("
+                                For k As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP.Length - 1
+                                    If oper.oper(j)(inc).group_operh = Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP(k) Then
+                                        strop = Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP_STR(k) + " ("
                                         Exit For
                                     End If
                                 Next
@@ -294,9 +294,9 @@ Public Class frmConfigEventosAva
                             End If
 
                             If oper.oper(j)(inc).type_comp <> Nothing Then
-                                For k As Integer = 0 To Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
-                                    If oper.oper(j)(inc).type_comp = Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(k) Then
-                                        strop += " " + Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(k)
+                                For k As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
+                                    If oper.oper(j)(inc).type_comp = Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(k) Then
+                                        strop += " " + Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(k)
                                         Exit For
                                     End If
                                 Next
@@ -318,9 +318,9 @@ Public Class frmConfigEventosAva
                             ' The operator after a math condition lives in the combo cell to its
                             ' right (i + 1), so condition 2 uses column 5.
                             If oper.oper(j)(inc).item_operl <> Nothing Then
-                                For k As Integer = 0 To Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
-                                    If oper.oper(j)(inc).item_operl = Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(k) Then
-                                        dgvEventos.Item(i + 1, j).Value = Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(k)
+                                For k As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
+                                    If oper.oper(j)(inc).item_operl = Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(k) Then
+                                        dgvEventos.Item(i + 1, j).Value = Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(k)
                                         Exit For
                                     End If
                                 Next
@@ -769,14 +769,14 @@ Public Class frmConfigEventosAva
 
             type_m = True
             cbogrupo.Items.Clear()
-            For i As Integer = 0 To Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP.Length - 1
-                cbogrupo.Items.Add(New ConfigInternas.Cls_lista(Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP_STR(i), Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP(i)))
+            For i As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP.Length - 1
+                cbogrupo.Items.Add(New ConfigInternas.Cls_lista(Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP_STR(i), Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_GROUP(i)))
 
             Next
             cbogrupo.SelectedIndex = 0
             cboRelacion.Items.Clear()
-            For i As Integer = 0 To Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
-                cboRelacion.Items.Add(New ConfigInternas.Cls_lista(Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(i), Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(i)))
+            For i As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
+                cboRelacion.Items.Add(New ConfigInternas.Cls_lista(Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(i), Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(i)))
             Next
             cboRelacion.SelectedIndex = 0
             lbloperh.Visible = True : cbogrupo.Visible = True
@@ -816,9 +816,9 @@ Public Class frmConfigEventosAva
 
                 If Not dgvEventos.Item(cell_ant1.cc, cell_ant1.rr).Value Is Nothing Then
 
-                    For j As Integer = 0 To Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
-                        If dgvEventos.Item(cell_ant1.cc, cell_ant1.rr).Value.ToString = Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(j) Then
-                            ope(cell_ant1.rr)((cell_ant1.cc - 1) / 2).item_operl = Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(j)
+                    For j As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM.Length - 1
+                        If dgvEventos.Item(cell_ant1.cc, cell_ant1.rr).Value.ToString = Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM_STR(j) Then
+                            ope(cell_ant1.rr)((cell_ant1.cc - 1) / 2).item_operl = Global.Taldavo.valbezaBConfig.EVENT_L_MATH_OP_ITEM(j)
                             Exit For
                         End If
                     Next

@@ -139,11 +139,11 @@ Public Class frmConfigMasterPadleShif
         ' Pestanio general
         cboCom.Items.Clear()
 
-        For indice = 0 To GRAL_CNF_CMP.Length - 1
-            cboCom.Items.Add("   " + GRAL_CNF_CMP(indice).ToString)
+        For indice = 0 To Global.Taldavo.valbezaBConfig.GRAL_CNF_CMP.Length - 1
+            cboCom.Items.Add("   " + Global.Taldavo.valbezaBConfig.GRAL_CNF_CMP(indice).ToString)
 
             ' Selecciono el elemento del combo si esta conciderado
-            If GRAL_CNF_CMP(indice).ToString = ch.cmp_fault Then
+            If Global.Taldavo.valbezaBConfig.GRAL_CNF_CMP(indice).ToString = ch.cmp_fault Then
 
                 cboCom.SelectedIndex = indice
             End If
@@ -157,9 +157,9 @@ Public Class frmConfigMasterPadleShif
 
 
         cbomodo.Items.Clear()
-        For indice = 0 To PSHF_MASTER_MODE.Length - 1
-            cbomodo.Items.Add(New Cls_lista(PSHF_MASTER_MODE_STR(indice), PSHF_MASTER_MODE(indice)))
-            If PSHF_MASTER_MODE(indice) = ch.modo Then
+        For indice = 0 To Global.Taldavo.valbezaBConfig.PSHF_MASTER_MODE.Length - 1
+            cbomodo.Items.Add(New Cls_lista(Global.Taldavo.valbezaBConfig.PSHF_MASTER_MODE_STR(indice), Global.Taldavo.valbezaBConfig.PSHF_MASTER_MODE(indice)))
+            If Global.Taldavo.valbezaBConfig.PSHF_MASTER_MODE(indice) = ch.modo Then
                 cbomodo.SelectedIndex = cbomodo.Items.Count - 1
             End If
 

@@ -25,9 +25,9 @@ Public Class frmConfigSalidas
         ' entries.
         cboPolaridad.Items.Clear()
         uniLst(Channel.unidad, btnUnidad)
-        For i As Integer = 0 To Taldavo.valbezaBConfig.GRAL_CNF_POLARIDAD.Length - 1
-            cboPolaridad.Items.Add(New Cls_lista(Taldavo.valbezaBConfig.GRAL_CNF_POLARIDAD_STR(i), Taldavo.valbezaBConfig.GRAL_CNF_POLARIDAD(i)))
-            If ConfigCanal.polarity = Taldavo.valbezaBConfig.MIXIN_RESISTOR(i) Then cboPolaridad.SelectedIndex = cboPolaridad.Items.Count - 1
+        For i As Integer = 0 To Global.Taldavo.valbezaBConfig.GRAL_CNF_POLARIDAD.Length - 1
+            cboPolaridad.Items.Add(New Cls_lista(Global.Taldavo.valbezaBConfig.GRAL_CNF_POLARIDAD_STR(i), Global.Taldavo.valbezaBConfig.GRAL_CNF_POLARIDAD(i)))
+            If ConfigCanal.polarity = Global.Taldavo.valbezaBConfig.MIXIN_RESISTOR(i) Then cboPolaridad.SelectedIndex = cboPolaridad.Items.Count - 1
         Next
 
 

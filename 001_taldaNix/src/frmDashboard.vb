@@ -446,7 +446,7 @@ Public Class frmDashboard
     ''' Builds a 13-point bold monospace label at (x, y) inside frame. The caller still has to add
     ''' it to the frame's label collection.
     ''' </summary>
-    Private Function Label(ByVal Data As String, ByVal x As Integer, ByVal y As Integer, ByVal color As Color, ByVal frame) As FrameLabel
+    Private Function Label(ByVal Data As String, ByVal x As Integer, ByVal y As Integer, ByVal color As Color, ByVal frame As Object) As FrameLabel
         Dim LEDNAMEA As New FrameLabel(New Point(x, y), frame)
 
         LEDNAMEA.LabelText = Data

@@ -223,7 +223,7 @@ Public Class frmDashboard_Funcion
         ' Any result other than Busy counts as sent. A Busy reply increments SET_reint and leaves
         ' SET_activ True. After the 10th Busy reply an error is shown, and SET_reint and SET_activ
         ' are reset.
-        Select Case taldavo.ProcessCmd(talraRia.CmdRxCodes.SetValueCH, chmv)
+        Select Case taldavo.ProcessCmd(talraRia.CmdRxCodes.SET_CH_VALUE, chmv)
 
             Case Is <> talraRia.ProcCodes.Busy
                 SET_reint = 0
@@ -446,13 +446,13 @@ Public Class frmDashboard_Funcion
 
     Private Sub btnModoNormal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModoNormal.Click
         If Not EquipoOn() Then
-            Call lst_cmd_new(101, talraRia.CmdCodes.DeviceMode, False) 'modo normal
+            Call lst_cmd_new(101, talraRia.CmdRxCodes.SET_MODE_TESTING, False) 'modo normal
         End If
     End Sub
 
     Private Sub btnModoPrueba_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModoPrueba.Click
         If Not EquipoOn() Then
-            Call lst_cmd_new(101, talraRia.CmdCodes.DeviceMode, True) 'modo test 
+            Call lst_cmd_new(101, talraRia.CmdRxCodes.SET_MODE_TESTING, True) 'modo test 
         End If
     End Sub
 

@@ -44,7 +44,7 @@ Public Class frmFirmware
     lblEstado.Visible = False
     If MsgBox(texto(12, 1, False), MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, texto(0, 4, False)) = MsgBoxResult.No Then Exit Sub
     btnActualizar.Enabled = False
-    lst_cmd_new(12, talraRia.CmdCodes.debug_new_firmware, f_name.FullName)
+    lst_cmd_new(12, talraRia.CmdRxCodes.SEND_FIRMWARE, f_name.FullName)
     stsEndProgress = 1
   End Sub
 

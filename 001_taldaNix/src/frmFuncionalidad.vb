@@ -74,7 +74,7 @@ Public Class frmFuncionalidad
             ' the error message.
             Dim value As UInt32 = Convert.ToUInt32(txtCodigo.Text, 16)
 
-            lst_cmd_new(12, Taldavo.talraRia.CmdCodes.AddFunction, value)
+            lst_cmd_new(12, Global.Taldavo.talraRia.CmdRxCodes.SET_CODE, value)
 
             ' Cleared only after queuing succeeds, so rejected input stays for correction.
             txtCodigo.Text = ""

@@ -881,7 +881,7 @@ Public Class frmGenSegnal
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            lst_cmd_new(102, talraRia.CmdCodes.DownloadDig, SaveFileDialog1.FileName)
+            lst_cmd_new(102, talraRia.CmdRxCodes.SAVE_FILE_GEN_SIGNAL, SaveFileDialog1.FileName)
         End If
         no_accion = False
     End Sub
@@ -892,7 +892,7 @@ Public Class frmGenSegnal
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            lst_cmd_new(102, talraRia.CmdCodes.UploadDig, OpenFileDialog1.FileName)
+            lst_cmd_new(102, talraRia.CmdRxCodes.LOAD_FILE_GEN_SIGNAL, OpenFileDialog1.FileName)
         End If
 
         no_accion = False
@@ -1217,13 +1217,13 @@ Public Class frmGenSegnal
         End If
         guardar_cambio = True
         guardar()
-        Select Case ConfigInternas.taldavo.ProcessCmd(talraRia.CmdRxCodes.SetSignalConfig, Nothing)
+        Select Case ConfigInternas.taldavo.ProcessCmd(talraRia.CmdRxCodes.SEND_GEN_SIGNAL, Nothing)
             Case talraRia.ProcCodes.Err
                 ConfigInternas.Msg("error", True, "Se produjo un error al enviar configuración." & vbCrLf & vbCrLf & _
                     "Intente nuevamente. Gracias.", MsgBoxStyle.Critical)
                 REI_cmd = 0
-            Case talraRia.ProcCodes.Ocup
-                REI_cmd = talraRia.CmdRxCodes.SetSignalConfig
+            Case talraRia.ProcCodes.BUSY
+                REI_cmd = talraRia.CmdRxCodes.SEND_GEN_SIGNAL
                 MsgBox("ocupado")
         End Select
         REI_reintentos = 0
@@ -1240,36 +1240,36 @@ Public Class frmGenSegnal
             Exit Sub
         End If
         guardar()
-        Select Case ConfigInternas.taldavo.ProcessCmd(talraRia.CmdRxCodes.GetSignalConfig, Nothing)
+        Select Case ConfigInternas.taldavo.ProcessCmd(talraRia.CmdRxCodes.GET_GEN_SIGNAL, Nothing)
             Case talraRia.ProcCodes.Err
                 ConfigInternas.Msg("error", True, "Se produjo un error al obtener la configuración." & vbCrLf & vbCrLf & _
                     "Intente nuevamente. Gracias.", MsgBoxStyle.Critical)
                 REI_cmd = 0
-            Case talraRia.ProcCodes.Ocup
-                REI_cmd = talraRia.CmdRxCodes.GetSignalConfig
+            Case talraRia.ProcCodes.BUSY
+                REI_cmd = talraRia.CmdRxCodes.GET_GEN_SIGNAL
         End Select
         REI_reintentos = 0
     End Sub
 
 
     ''' <summary>
-    ''' Retries the command left in REI_cmd. Error, busy, not found and Ok all clear REI_cmd, so
+    ''' Retries the command left in REI_cmd. Error, busy, queued and Ok all clear REI_cmd, so
     ''' there is at most one retry.
     ''' </summary>
     Public Function cmd_reintentar(ByVal cmd As talraRia.ProcCodes)
         Dim ret As talraRia.ProcCodes = ConfigInternas.taldavo.ProcessCmd(cmd, Nothing)
         Select Case ret
             Case talraRia.ProcCodes.Err
-                If cmd = talraRia.CmdRxCodes.SetSignalConfig Then
+                If cmd = talraRia.CmdRxCodes.SEND_GEN_SIGNAL Then
                     ConfigInternas.Msg("error", True, "Se produjo un error al enviar configuración." & vbCrLf & vbCrLf & _
                     "Intente nuevamente. Gracias.", MsgBoxStyle.Critical)
-                ElseIf cmd = talraRia.CmdRxCodes.GetSignalConfig Then
+                ElseIf cmd = talraRia.CmdRxCodes.GET_GEN_SIGNAL Then
                     ConfigInternas.Msg("error", True, "Se produjo un error al obtener la configuración." & vbCrLf & vbCrLf & _
                         "Intente nuevamente. Gracias.", MsgBoxStyle.Critical)
                 End If
                 REI_reintentos = 0
                 REI_cmd = 0
-            Case talraRia.ProcCodes.Ocup, talraRia.ProcCodes.NExi
+            Case talraRia.ProcCodes.BUSY, talraRia.ProcCodes.WAIT
                 REI_reintentos += 1
                 If REI_reintentos >= 1 Then
                     REI_reintentos = 0

@@ -646,6 +646,28 @@ Public Class frmGps
     End Sub
 
     ''' <summary>
+    ''' In point mode the cursor places the pick: before the origin click it moves the lap
+    ''' detection point, after it the radius point, and the ring is drawn to the cursor.
+    ''' </summary>
+    Private Sub zgcGraph_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If Not habili Then Exit Sub
+        If Not punto_zoom Then Exit Sub
+
+        Dim x, y As Double
+        myPane.ReverseTransform(e.Location, x, y)
+        If set_heading = SET_HEADING_NONE Then
+            point_origin.Clear()
+            point_origin.Add(x, y)
+            pointf_orig = New PointF(e.X, e.Y)
+            zgcGraph.Refresh()
+        ElseIf set_heading = SET_HEADING_ORIGIN Then
+            point_radio.Clear()
+            point_radio.Add(x, y)
+            SetRadiusGraph(pointf_orig, New PointF(e.X, e.Y))
+        End If
+    End Sub
+
+    ''' <summary>
     ''' The circle symbol size is the diameter, twice the distance in the same units as the points.
     ''' For porig (0,0) and prad (3,4): sqrt(9 + 16) = 5, so the size is 10.
     ''' </summary>

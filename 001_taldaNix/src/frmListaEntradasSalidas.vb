@@ -283,6 +283,6 @@ Public Class frmListaEntradasSalidas
     ''' </summary>
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCalib.Click
         Dim dt1 As Byte = 0
-        lst_cmd_new(0, Global.Taldavo.talraRia.CmdCodes.CALIB_DIST, dt1)
+        lst_cmd_new(0, Global.Taldavo.talraRia.CmdRxCodes.SET_CALIB, dt1)
     End Sub
 End Class

@@ -72,9 +72,9 @@ Public Class frmListaEventos
         evento = cfg.str
         Dim i As Integer
         ' The two result tables are parallel by index; an unknown result shows as an empty mode.
-        For i = 0 To Taldavo.valbezaBConfig.EVENT_LOGIC_RESULT.Length - 1
-            If (Taldavo.valbezaBConfig.EVENT_LOGIC_RESULT(i) = evento.result) Then
-                Return Taldavo.valbezaBConfig.EVENT_LOGIC_RESULT_STR(i)
+        For i = 0 To Global.Taldavo.valbezaBConfig.EVENT_LOGIC_RESULT.Length - 1
+            If (Global.Taldavo.valbezaBConfig.EVENT_LOGIC_RESULT(i) = evento.result) Then
+                Return Global.Taldavo.valbezaBConfig.EVENT_LOGIC_RESULT_STR(i)
             End If
         Next
         Return ""
@@ -145,7 +145,7 @@ Public Class frmListaEventos
 
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         change_grid_column()
-        resetMultipCH(dgvEventos, Taldavo.valbezaBConfig.CH_TYPE.CH_EVENT)
+        resetMultipCH(dgvEventos, frm_ListaEventos)
     End Sub
 
     Private Sub btnHabilitar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHabilitar.Click

@@ -96,11 +96,11 @@ Public Class frmListaEventosAva
         cheventlogic = CType(cheventdigi.str, Taldavo.valbezaBConfig.CHEventLogic)
 
         'Etiquetas del evento (solo 2 estados)
-        For i As Integer = 0 To Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT.Length - 1
+        For i As Integer = 0 To Global.Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT.Length - 1
             ' EVENT_LOGIC_ADV_RESULT and EVENT_LOGIC_ADV_RESULT_STR are read as parallel arrays
             ' sharing index i.
-            If Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT(i) = cheventlogic.result Then
-                Return Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT_STR(i)
+            If Global.Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT(i) = cheventlogic.result Then
+                Return Global.Taldavo.valbezaBConfig.EVENT_LOGIC_ADV_RESULT_STR(i)
             End If
         Next
 
@@ -171,7 +171,7 @@ Public Class frmListaEventosAva
 
     Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         change_grid_column()
-        ConfigStatus.resetMultipCH(dgvEventosAva, Taldavo.valbezaBConfig.CHType.B_EVENT_AVANZADO)
+        ConfigStatus.resetMultipCH(dgvEventosAva, frm_ListaEventosAva)
     End Sub
 
     Private Sub btnHabilitar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHabilitar.Click

@@ -10,7 +10,7 @@ Public Class frmLogin
             txtPass.Text = ""
 
             ' Only requests the user list here; the name list is filled by Login_Cargar.
-            lst_cmd_new(Taldavo.talraRia.InstTypes.SEND_CONNECTION_STATUS, Taldavo.talraRia.CmdCodes.GET_USERS, Nothing)
+            lst_cmd_new(frm_Login, Global.Taldavo.talraRia.CmdRxCodes.GET_LIST_USERS, Nothing)
             cboNombre.Focus()
 
         End If
@@ -38,6 +38,6 @@ Public Class frmLogin
         login.password = txtPass.Text
         ' Uses the combo text, so a name typed by hand is sent too.
         login.username = cboNombre.Text.ToString
-        lst_cmd_new(Taldavo.talraRia.InstTypes.SEND_CONNECTION_STATUS, Taldavo.talraRia.CmdCodes.SET_PW, login)
+        lst_cmd_new(frm_Login, Global.Taldavo.talraRia.CmdRxCodes.AUTHENTICATE, login)
     End Sub
 End Class

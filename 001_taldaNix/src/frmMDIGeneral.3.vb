@@ -51,10 +51,63 @@ Partial Public Class frmMDIGeneral
         frmFuncionalidad.ShowDialog(Me)
     End Sub
 
+    ''' <summary>
+    ''' 1 starts the activity bar (Timer1), 2 stops it and empties the bar.
+    ''' </summary>
     Public Function barra(ByVal ac As Integer)
-
-
+        Select Case ac
+            Case 1
+                tsslProgreso.Value = 0
+                Timer1.Enabled = True
+            Case 2
+                Timer1.Enabled = False
+                tsslProgreso.Value = 0
+        End Select
     End Function
+
+    ''' <summary>
+    ''' Reloads the visible lists after the configuration changed.
+    ''' </summary>
+    Public Sub actTodo()
+        If frmListaEntradasSalidas.Visible Then frmListaEntradasSalidas.tsbActualizar_Click(Nothing, Nothing)
+        If frmListaAlarmas.Visible Then frmListaAlarmas.tsbActualizar_Click(Nothing, Nothing)
+        If frmListaCAN.Visible Then frmListaCAN.tsbActualizar_Click(Nothing, Nothing)
+        If frmListaContadores.Visible Then frmListaContadores.tsbActualizar_Click(Nothing, Nothing)
+        If frmListaEventos.Visible Then frmListaEventos.tsbActualizar_Click(Nothing, Nothing)
+        If frmListaEventosAva.Visible Then frmListaEventosAva.tsbActualizar_Click(Nothing, Nothing)
+        If frmListaDiagnostico.Visible Then frmListaDiagnostico.tsbActualizar_Click(Nothing, Nothing)
+        If frmListaOBD2.Visible Then frmListaOBD2.tsbActualizar_Click(Nothing, Nothing)
+        If frmCanalesAdquisicion.Visible Then frmCanalesAdquisicion.tsbActualizar_Click(Nothing, Nothing)
+        If frmCalendario.Visible Then frmCalendario.tsbActualizar_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Reloads the visible channel editors from the new configuration.
+    ''' </summary>
+    Public Sub actConfig()
+        If frmConfigEntradas.Visible Then frmConfigEntradas.frm_Load(Nothing, Nothing)
+        If frmConfigEntradasPulso.Visible Then frmConfigEntradasPulso.frm_Load(Nothing, Nothing)
+        If frmConfigSalidas.Visible Then frmConfigSalidas.frm_Load(Nothing, Nothing)
+        If frmConfigSalidasPWM.Visible Then frmConfigSalidasPWM.frm_Load(Nothing, Nothing)
+        If frmConfigAlarmas.Visible Then frmConfigAlarmas.frm_Load(Nothing, Nothing)
+        If frmConfigCAN.Visible Then frmConfigCAN.frm_Load(Nothing, Nothing)
+        If frmConfigContadores.Visible Then frmConfigContadores.frm_Load(Nothing, Nothing)
+        If frmConfigEventos.Visible Then frmConfigEventos.frm_Load(Nothing, Nothing)
+        If frmConfigEventosAva.Visible Then frmConfigEventosAva.frm_Load(Nothing, Nothing)
+        If frmConfigDiagnostico.Visible Then frmConfigDiagnostico.frm_Load(Nothing, Nothing)
+        If frmConfigOBD2.Visible Then frmConfigOBD2.frm_Load(Nothing, Nothing)
+        If frmConfigValves.Visible Then frmConfigValves.frm_Load(Nothing, Nothing)
+        If frmConfigShifts.Visible Then frmConfigShifts.frm_Load(Nothing, Nothing)
+        If frmConfigChInternoControl.Visible Then frmConfigChInternoControl.frm_Load(Nothing, Nothing)
+        If frmControl.Visible Then frmControl.frm_Load(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The unit's general information has been read: a visible detail window shows it again.
+    ''' </summary>
+    Public Sub ActDetalle()
+        If frmDetalle.Visible Then frmDetalle.frmDetalle_Load(Nothing, Nothing)
+    End Sub
 
     ''' <summary>
     ''' Funcion temporal que simula actividades
@@ -257,9 +310,9 @@ Partial Public Class frmMDIGeneral
             tmp_k.id = reset_canal(reset_i)
             tmp_k.value = 0
 
-            ' A return of 2 counts as sent. Only then do the index and the progress bar move on.
-            ' Any other result retries the same channel on the next tick.
-            If (taldavo.ProcessCmd(MONITOR_SET, tmp_k) = 2) Then
+            ' A return of WAIT (queued) counts as sent. Only then do the index and the progress bar
+            ' move on. Any other result retries the same channel on the next tick.
+            If (taldavo.ProcessCmd(MONITOR_SET, tmp_k) = ProcCodes.WAIT) Then
                 reset_i += 1
                 tsslProgreso.Value = reset_i
 

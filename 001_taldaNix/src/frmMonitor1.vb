@@ -999,7 +999,7 @@ Public Class frmMonitor1
         cm.id = canal
         ' Sends the value act_monitor prepared for canal, either 5 or 0.
         cm.value = btnExtra.Tag
-        lst_cmd_new(23, talraRia.CmdCodes.MOND_ESTADO, cm)
+        lst_cmd_new(23, talraRia.CmdRxCodes.SET_CH_VALUE, cm)
     End Sub
 
 End Class

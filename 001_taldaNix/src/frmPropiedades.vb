@@ -72,11 +72,11 @@ Public Class frmPropiedades
     End Sub
 
     Private Sub btnguardar0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnguardar0.Click
-        lst_cmd_new(25, Taldavo.talraRia.CmdCodes.setSerie, txtSerie.Text)
+        lst_cmd_new(25, Global.Taldavo.talraRia.CmdRxCodes.SET_SERIAL, txtSerie.Text)
     End Sub
 
     Private Sub btnguardar1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnguardar1.Click
-        lst_cmd_new(25, Taldavo.talraRia.CmdCodes.setPlaca, txtPlaca.Text)
+        lst_cmd_new(25, Global.Taldavo.talraRia.CmdRxCodes.SET_NPLACA, txtPlaca.Text)
     End Sub
 
     Private Sub txtSerie_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSerie.TextChanged
@@ -154,7 +154,7 @@ Public Class frmPropiedades
             ' depends on the machine's decimal separator. Any parse failure puts 12 back in the
             ' field and sends nothing.
             Vin = Convert.ToSingle(txtVinCalib.Text)
-            lst_cmd_new(25, Taldavo.talraRia.CmdCodes.PcalViN, Vin)
+            lst_cmd_new(25, Global.Taldavo.talraRia.CmdRxCodes.VIN_CALIB, Vin)
         Catch ex As Exception
             txtVinCalib.Text = 12
         End Try

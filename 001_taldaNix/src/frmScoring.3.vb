@@ -32,7 +32,7 @@ Partial Public Class frmScoring
                     canal(canal.Count - 1).value = 0 'valor seteado
                 End If
             Next
-            If resultProcessCmd(taldavo.ProcessCmd(Taldavo.talraRia.CmdRxCodes.cmdcodeClearCHValue, canal)) Then
+            If resultProcessCmd(taldavo.ProcessCmd(Global.Taldavo.talraRia.CmdRxCodes.SET_CH_VALUE_LIST, canal)) Then
                 Dim texto1 As String = "Reseteando canales "
                 Log("resetMultipCH", texto1)
                 frmMDIGeneral.tsslgral.Text = texto1 & texto(15, 72, False)

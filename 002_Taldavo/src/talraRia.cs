@@ -624,12 +624,12 @@ namespace Taldavo
         }
         /// <summary>
         /// Bootloader progress turned into a percentage. TIMEOUT_AUTO_READ_INIT (100) is used here
-        /// as the 100 % scale. Example: 4 arrays of 256 rows, array 1 row 128: (128 + 256) * 100 /
+        /// as the 100 % scale. Example: 4 arrays of 256 rows, array 1 row 128 done: (129 + 256) * 100 /
         /// 1024 = 37. Results above 100 are capped.
         /// </summary>
         private void usbUpdateStatus(byte arrayID, UInt16 rowNum)
         {
-            UInt32 val = rowNum + ((UInt32)arrayID * (UInt32)devValbeza.flash_tam_block);
+            UInt32 val = rowNum + 1u + ((UInt32)arrayID * (UInt32)devValbeza.flash_tam_block);
             val *= TIMEOUT_AUTO_READ_INIT;
             val /= ((UInt32)devValbeza.flash_n_array * (UInt32)devValbeza.flash_tam_block);
             if (val > TIMEOUT_AUTO_READ_INIT)
@@ -737,7 +737,7 @@ namespace Taldavo
                                     string path = Convert.ToString(receivUi.data);
                                     if (CheckFirmwareExtension(path))
                                     {
-                                        if (devValbeza.Update(path) == ptrUtils.CyBtldr_CommunicationsData.ReturnCode.CYRET_SUCCESS)
+                                        if (devValbeza.Update(path) == ptrUtils.ReturnCodes.CYRET_SUCCESS)
                                         {
                                             status = ProcCodes.OK;
                                         }
@@ -929,7 +929,7 @@ namespace Taldavo
                                 {
                                     res = GetCmdConfigMultiGen();
                                 }
-                                if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+                                if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
                                 {
                                     GetCmdCalib(0);
                                 }
@@ -1113,7 +1113,7 @@ namespace Taldavo
                                                 string path_fw = Convert.ToString(receivUi.data);
                                                 res = ReturnCodes.ERR_INVALID_FILE;
                                                 // The file extension must match the model (and, for
-                                                // TALDAVO_LUZ, the hardware version) before the unit
+                                                // TALDAVO_NG, the hardware version) before the unit
                                                 // is asked to enter UPGRADE mode. A wrong file never
                                                 // changes the unit's mode.
                                                 if (CheckFirmwareExtension(path_fw))
@@ -1267,7 +1267,7 @@ namespace Taldavo
                                             break;
                                         case CmdRxCodes.SET_CALIB:
                                             status = ProcCodes.ERR;
-                                            if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+                                            if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
                                             {
                                                 byte calib = (byte)receivUi.data;
                                                 res = SetCmdCalib(calib);
@@ -1287,7 +1287,7 @@ namespace Taldavo
                                             break;
                                         case CmdRxCodes.GET_CALIB:
                                             status = ProcCodes.ERR;
-                                            if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+                                            if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
                                             {
                                                 byte calib = (byte)receivUi.data;
                                                 res = GetCmdCalib(calib);
@@ -1672,12 +1672,12 @@ namespace Taldavo
                                             {
                                                 valbezaBConfig.ChBArrayValue data = (valbezaBConfig.ChBArrayValue)receivUi.data;
                                                 byte[] bdata = Convert.FromBase64String(data.data);
-                                                // ICONS data must be exactly 32 bytes. It is split
+                                                // CODE (icon) data must be exactly 32 bytes. It is split
                                                 // into 6 blocks of 8 bytes: 0xFE, the block index
                                                 // 0..5, then 6 data bytes (the last block carries
                                                 // only the remaining 2, since 5 * 6 + 2 = 32). The
                                                 // unused bytes stay 0.
-                                                if (data.type == valbezaBConfig.BArray_Type.ICONS)
+                                                if (data.type == valbezaBConfig.BArray_Type.CODE)
                                                 {
                                                     if (bdata.Length != 32)
                                                         break;
@@ -5394,7 +5394,7 @@ namespace Taldavo
         }
         public string GetConfigExtension()
         {
-            if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+            if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
             {
                 return ".c5n";
             }
@@ -5418,7 +5418,7 @@ namespace Taldavo
         }
         public string GetEncConfigExtension()
         {
-            if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+            if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
             {
                 return ".x5n";
             }
@@ -5426,19 +5426,19 @@ namespace Taldavo
         }
         public string GetEncCommandExtension()
         {
-            if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+            if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
             {
                 return ".o5n";
             }
             return "";
         }
         /// <summary>
-        /// The expected firmware extension depends on the model and, for TALDAVO_LUZ, on the
+        /// The expected firmware extension depends on the model and, for TALDAVO_NG, on the
         /// hardware version. It must stay in step with CheckFirmwareExtension.
         /// </summary>
         public string GetFirmwareExtension()
         {
-            if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+            if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
             {
                 if (iValbeza.ident.version == 0x1001)
                 {
@@ -5491,7 +5491,7 @@ namespace Taldavo
                 return false;
             }
             string ext = nfile.Substring(nfile.Length - 4);
-            if (_model == valbezaDevice.DevCodes.TALDAVO_LUZ)
+            if (_model == valbezaDevice.DevCodes.TALDAVO_NG)
             {
                 if (iValbeza.ident.version == 0x1001)
                 {

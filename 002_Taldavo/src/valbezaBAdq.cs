@@ -1345,7 +1345,7 @@ namespace Taldavo
                             break;
                         case ADQ_ID_CMP_FH:
                             DateTime t_dt = acq_date;
-                            if (init_dt != "")
+                            if (!String.IsNullOrEmpty(init_dt))
                             {
                                 // A non-empty init_dt replaces the recorded start date, parsed
                                 // with the current culture.

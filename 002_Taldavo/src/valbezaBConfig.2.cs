@@ -51,7 +51,7 @@ namespace Taldavo
         {
             // Out-of-range model codes fall back to TALDAVO_NG, so every later table lookup
             // indexed by _n_model stays within the per-model arrays.
-            if(n_model >= valbezaDevice.DevCodes.N_MODELS) n_model = valbezaDevice.DevCodes.TALDAVO_NG;
+            if(n_model >= valbezaDevice.DevCodes.CANT) n_model = valbezaDevice.DevCodes.TALDAVO_NG;
             if (n_model < valbezaDevice.DevCodes.TALDAVO_NG) n_model = valbezaDevice.DevCodes.TALDAVO_NG;
 
             // Starts from an empty state: no stored error and no channels counted yet; _n_ch grows
@@ -267,10 +267,10 @@ namespace Taldavo
                                 CHSpecial CHSDATA = new CHSpecial();
                                 CHcurrent.tam = InitSpecial(CHcurrent.id, ref CHSDATA, ref CHcurrent.sts_cfg);
                                 CHcurrent.ch_cfg = CHSDATA;
-                                // For the DIAGNOSTICO_AMF model, only S12, S13 and S14 among the
-                                // special channels use monitor mode 1. For NG, only the init-oper
-                                // channel does.
-                                if (_n_model == (int)valbezaDevice.DevCodes.DIAGNOSTICO_AMF)
+                                // The DIAGNOSTICO_AMF model, where S12, S13 and S14 used monitor
+                                // mode 1, is not among the DevCodes models (UNK, never matched).
+                                // For NG, only the init-oper channel does.
+                                if (_n_model == (int)valbezaDevice.DevCodes.UNK)
                                 {
                                     if (CHcurrent.id == "S14") //Frecuencia de Impulso Salida
                                     {
@@ -282,7 +282,7 @@ namespace Taldavo
                                     {
                                         CHMcurrent.mode = 1;
                                     } 
-                                } else if( _n_model == (int)valbezaDevice.DevCodes.NG &&  CHcurrent.id == ID_CH_INIT_OPER)
+                                } else if( _n_model == (int)valbezaDevice.DevCodes.TALDAVO_NG &&  CHcurrent.id == ID_CH_INIT_OPER)
                                 {
                                     CHMcurrent.mode = 1;
                                 }
@@ -417,7 +417,7 @@ namespace Taldavo
             if (id == null) return false;
             if (id.Length != 3) return false;
 
-            if (model >= (int)valbezaDevice.DevCodes.N_MODELS) return false;
+            if (model >= (int)valbezaDevice.DevCodes.CANT) return false;
             if (model < (int)valbezaDevice.DevCodes.TALDAVO_NG) return false;
 
             // ofch is reset only after the argument checks pass, so on an early false it keeps its
@@ -919,7 +919,7 @@ namespace Taldavo
             cnf.type = 0;  // 0 = PWM, 1 or 2 = DRV
 
             // The PWM config takes one byte more on the NG model: 23 bytes instead of 22.
-            if (_n_model == (int)valbezaDevice.DevCodes.NG) return 23;
+            if (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_NG) return 23;
             return 22;
         }
 

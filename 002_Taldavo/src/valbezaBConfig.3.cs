@@ -26,10 +26,10 @@ namespace Taldavo
             int n_cmp = Convert.ToInt32(id.Substring(1, 2));
             if (n_cmp == 0)
             {
-                cnf.type = (byte)valbezaIDs.OFF_CONF_PSHIFT.PSHIFT_MASTER;
+                cnf.type = (byte)PSHF_TYPE_MASTER;
                 CHPShift_Master master;
                 master = new CHPShift_Master();
-                master.modo = (byte)valbezaIDs.MODE_PSHIFT_MASTER.PSHIFT_MASTER_MONO;
+                master.modo = (byte)PSHF_MASTER_MODE_NONE;
                 master.delay_afault = 800;
                 master.delay_inh = MDRV_LIMIT_PWM_HIGH;
                 master.ch_fault = null;
@@ -38,12 +38,12 @@ namespace Taldavo
                 // Master size is 1 + 2 + 2 + 4 + 1 + 4 = 14 bytes. It must stay in step with the
                 // field layout SaveDataPShift writes, or the block sizes will not match the
                 // buffer.
-                cnf.tam_cnf = (ushort)(1 + 2 + 2 + 4 + 1 + 4);
+                cnf.tam_cnf = (byte)(1 + 2 + 2 + 4 + 1 + 4);
                 cnf.config = master;
             }
             else if (n_cmp < 5)
             {
-                cnf.type = (byte)valbezaIDs.OFF_CONF_PSHIFT.PSHIFT_SHIFTS;
+                cnf.type = (byte)PSHF_TYPE_SHIFTS;
                 CHPShift_Shifts shifts;
                 shifts = new CHPShift_Shifts();
                 shifts.ch_in = null;
@@ -77,15 +77,15 @@ namespace Taldavo
             }
             else
             {
-                cnf.type = (byte)valbezaIDs.OFF_CONF_PSHIFT.PSHIFT_VALVES;
+                cnf.type = (byte)PSHF_TYPE_VALVES;
                 CHPShift_Valves valve;
                 valve = new CHPShift_Valves();
                 // The up valve and the spark valve both default to the UP function; every other
                 // valve defaults to DOWN.
                 if ((id == ID_CH_PSHF_VALVE_UP) || (id == ID_CH_PSHF_VALVE_SPARK))
-                    valve.function = (byte)valbezaIDs.COMP_PSHIFT_VALVE_FUNCTION.VALVE_FUNCTION_UP;
+                    valve.function = (byte)PSHF_VALVES_FUNC_UP;
                 else
-                    valve.function = (byte)valbezaIDs.COMP_PSHIFT_VALVE_FUNCTION.VALVE_FUNCTION_DOWN;
+                    valve.function = (byte)PSHF_VALVES_FUNC_DOWN;
                 // One entry per gear, ten in all. The size below is worked out from this count.
                 valve.gears = new CHPShift_ValvesItem[10];
                 for (int i = 0; i < 10; ++i)
@@ -97,12 +97,12 @@ namespace Taldavo
                     valve.gears[i].value = 0;
                     // The default mode NEVER keeps a new valve from firing on any gear until it is
                     // set up.
-                    valve.gears[i].mode = (byte) valbezaIDs.COMP_PSHIFT_VALVE_MODE.VALVE_MODE_NEVER;
+                    valve.gears[i].mode = (byte) PSHF_VALVE_MODE_NONE;
                 }
 
                 // 1 function byte plus 10 gears of 14 bytes (2 + 2 + 4 + 1 + 4 + 1) comes to 141
                 // bytes.
-                cnf.tam_cnf = (ushort)(1 + 10 * (2 + 2 + 4 + 1 + 4 + 1));
+                cnf.tam_cnf = (byte)(1 + 10 * (2 + 2 + 4 + 1 + 4 + 1));
                 cnf.config = valve;
                 sts_cnf = true;
 
@@ -112,16 +112,16 @@ namespace Taldavo
         }
         /// <summary>
         /// Builds the default motor-driver config. The component number is checked against the
-        /// CH_MDRV_SUBG bounds in order (control, diodes, generator, manual, simulation), and
-        /// anything from CH_MDRV_SRC up becomes a source. sts_cnf is true on every branch.
+        /// CONFIG_OFF_MDRV_* bounds in order (control, diodes, generator, manual, simulation), and
+        /// anything from CONFIG_OFF_MDRV_SOURCE up becomes a source. sts_cnf is true on every branch.
         /// </summary>
         private ushort InitMDriver(string id, ref valbezaBConfig.CHMotoDriver cnf, ref bool sts_cnf)
         {
             cnf.ch_id = id;
             sts_cnf = false;
             int n_cmp = Convert.ToInt32(id.Substring(1, 2));
-            if (n_cmp >= 0 && n_cmp < (int) CH_MDRV_SUBG.CH_MDRV_DIODE_CONF){
-                cnf.type = (byte)valbezaIDs.OFF_CONF_MOTO_DRIVER.MDRV_CTRL;
+            if (n_cmp >= 0 && n_cmp < (int) CONFIG_OFF_MDRV_STATE){
+                cnf.type = (byte)MDRV_TYPE_CTRL;
                 CHMotoDriver_Ctrl ctrl;
                 ctrl = new CHMotoDriver_Ctrl();
                 ctrl.start.ch = "";
@@ -137,46 +137,46 @@ namespace Taldavo
                 ctrl.emergency.value = 0;
                 ctrl.emergency.type_cmp = (char)'=';
                 // Four triggers (start, pause, stop, emergency) of 9 bytes each, 36 in all.
-                cnf.tam_cnf = (ushort)(9 + 9 + 9 + 9);
+                cnf.tam_cnf = (byte)(9 + 9 + 9 + 9);
                 cnf.config = ctrl;
                 sts_cnf = true;
             }
-            else if (n_cmp >= (int)CH_MDRV_SUBG.CH_MDRV_DIODE_CONF && n_cmp < (int)CH_MDRV_SUBG.CH_MDRV_GEN_CONF){
-                cnf.type = (byte)valbezaIDs.OFF_CONF_MOTO_DRIVER.MDRV_DIODES;
+            else if (n_cmp >= (int)CONFIG_OFF_MDRV_STATE && n_cmp < (int)CONFIG_OFF_MDRV_GEN){
+                cnf.type = (byte)MDRV_TYPE_STATE;
                 // Diode and manual entries carry no payload: size 0 and a null config. Serialising
                 // code must allow a null config here.
                 cnf.tam_cnf = 0;
                 cnf.config = null;
                 sts_cnf = true;
             }
-            else if (n_cmp >= (int)CH_MDRV_SUBG.CH_MDRV_GEN_CONF && n_cmp < (int)CH_MDRV_SUBG.CH_MDRV_MAN_CONF){
-                cnf.type = (byte)valbezaIDs.OFF_CONF_MOTO_DRIVER.MDRV_GEN;
+            else if (n_cmp >= (int)CONFIG_OFF_MDRV_GEN && n_cmp < (int)CONFIG_OFF_MDRV_MAN){
+                cnf.type = (byte)MDRV_TYPE_GEN;
                 CHMotoDriver_Gen gen;
                 gen = new CHMotoDriver_Gen();
-                gen.type = (byte) valbezaIDs.MODE_MDRV_GEN.MDRV_HIGH;
+                gen.type = (byte) MDRV_GEN_TYPE_DIGITAL;
                 gen.min = 0;
                 gen.max = 1;
                 cnf.tam_cnf = 9;
                 cnf.config = gen;
                 sts_cnf = true;
             }
-            else if (n_cmp >= (int)CH_MDRV_SUBG.CH_MDRV_MAN_CONF && n_cmp < (int)CH_MDRV_SUBG.CH_MDRV_SIM_CONF)
+            else if (n_cmp >= (int)CONFIG_OFF_MDRV_MAN && n_cmp < (int)CONFIG_OFF_MDRV_SIM)
             {
-                cnf.type = (byte)valbezaIDs.OFF_CONF_MOTO_DRIVER.MDRV_MAN;
+                cnf.type = (byte)MDRV_TYPE_MAN;
                 cnf.tam_cnf = 0;
                 cnf.config = null;
                 sts_cnf = true;
             }
-            else if (n_cmp >= (int)CH_MDRV_SUBG.CH_MDRV_SIM_CONF && n_cmp < (int)CH_MDRV_SUBG.CH_MDRV_SRC)
+            else if (n_cmp >= (int)CONFIG_OFF_MDRV_SIM && n_cmp < (int)CONFIG_OFF_MDRV_SOURCE)
             {
-                cnf.type = (byte)valbezaIDs.OFF_CONF_MOTO_DRIVER.MDRV_SIM;
+                cnf.type = (byte)MDRV_TYPE_SIM;
                 CHMotoDriver_Sim sim;
                 sim = new CHMotoDriver_Sim();
                 sim.type = 3;
                 // Points the simulation at the source channel with the same index inside its
                 // subgroup. It keeps the letter of id and swaps the number range from SIM_CONF to
                 // SRC.
-                int n_aux = n_cmp - (int)CH_MDRV_SUBG.CH_MDRV_SIM_CONF + (int)CH_MDRV_SUBG.CH_MDRV_SRC;
+                int n_aux = n_cmp - (int)CONFIG_OFF_MDRV_SIM + (int)CONFIG_OFF_MDRV_SOURCE;
                 // ToString("00") pads to two digits to keep the three-character id form. A sum of
                 // 100 or more would give a longer id.
                 sim.ch_source = id.Substring(0, 1) + n_aux.ToString("00");
@@ -189,18 +189,18 @@ namespace Taldavo
                 sts_cnf = true;
             }
             else{
-                cnf.type = (byte)valbezaIDs.OFF_CONF_MOTO_DRIVER.MDRV_SOURCE;
+                cnf.type = (byte)MDRV_TYPE_SOURCE;
                 CHMotoDriver_Source source;
                 source = new CHMotoDriver_Source();
                 source.ch_ref = "";
                 // A source links to the generator and manual channels with the same relative
                 // index, worked out the same way as the simulation link above.
-                int n_aux = n_cmp - (int) CH_MDRV_SUBG.CH_MDRV_SRC + (int)CH_MDRV_SUBG.CH_MDRV_GEN_CONF;
+                int n_aux = n_cmp - (int) CONFIG_OFF_MDRV_SOURCE + (int)CONFIG_OFF_MDRV_GEN;
                 source.ch_gen = id.Substring(0, 1) + n_aux.ToString("00");
-                n_aux = n_cmp - (int)CH_MDRV_SUBG.CH_MDRV_SRC + (int)CH_MDRV_SUBG.CH_MDRV_MAN_CONF;
+                n_aux = n_cmp - (int)CONFIG_OFF_MDRV_SOURCE + (int)CONFIG_OFF_MDRV_MAN;
                 source.ch_man = id.Substring(0, 1) + n_aux.ToString("00");
                 // Three channel references of 4 bytes each, 12 in all.
-                cnf.tam_cnf = (ushort)(4 + 4 + 4);
+                cnf.tam_cnf = (byte)(4 + 4 + 4);
                 cnf.config = source;
                 sts_cnf = true;
             }
@@ -234,22 +234,22 @@ namespace Taldavo
                 cnf.type = 'C';
                 CHCANBus_SubCH subch;
                 subch = new CHCANBus_SubCH();
-                subch.type_dir = (byte) valbezaIDs.MODE_CAN_CHA.CHA_CAN_TX;
-                subch.modo = (byte)valbezaIDs.MODE_CAN_ID.ID_CAN_FREE;
+                subch.type_dir = (byte) CAN_DIR_ENTRADA;
+                subch.modo = (byte)CAN_MODE_STANDARD;
                 subch.device = 0;
                 // All mask bits are set, so a free-mode channel starts by matching its full id.
                 subch.mask = 0xFFFFFFFF;
-                subch.type = (byte)valbezaIDs.MODE_CAN_FREE.CAN_F_OFF;
-                subch.align = (byte)valbezaIDs.MODE_CAN_ALIGN.ALIGN_MOTOROLA;
+                subch.type = (byte)CAN_TDATA_SIMPLE;
+                subch.align = (byte)CAN_ALIGN_MOTOROLA;
                 subch.timeout = 2200; // ms
-                subch.tx_rate = (byte)valbezaIDs.MODE_CAN_TX_RATE.TX_RATE_0;
+                subch.tx_rate = (byte)CAN_TX_HZ[0];
                 subch.cant_list = 0;
                 // A new sub-channel has no listed channels, and cant_list = 0 matches the null
                 // list.
                 subch.ch_list = null;
-                // On the CYMEREN_MODEL version the sub-channel takes one extra byte (17 against
+                // On the MotoDriver model the sub-channel takes one extra byte (17 against
                 // 16). This must match what is written and read for that model.
-                if (_n_model == (int)valbezaDef.MODEL_VERSIONS.CYMEREN_MODEL)
+                if (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_MOTO_DRIVER)
                     cnf.tam_cnf = (ushort)(16 + 1);
                 else
                     cnf.tam_cnf = (ushort)(16);
@@ -341,9 +341,9 @@ namespace Taldavo
             switch (id)
             {
                 case ID_CH_RUN_LAP_TIME:
-                    // The default GPS links are made only when the model is not CLASSIC; on
-                    // CLASSIC these channels stay unset.
-                    if (_n_model != (int) valbezaDef.TALDAVO_MODELS.CLASSIC){
+                    // The default GPS links are made only when the model is not MotoDriver; on
+                    // MotoDriver these channels stay unset.
+                    if (_n_model != (int) valbezaDevice.DevCodes.TALDAVO_MOTO_DRIVER){
                         cnf.ch_ref1 = ID_CH_GPS_LATITUDE;
                         cnf.ch_ref2 = ID_CH_GPS_LONGITUDE;
                         sts_cnf = true;
@@ -351,7 +351,7 @@ namespace Taldavo
                 break;
 
                 case ID_CH_BEACON:
-                    if (_n_model != (int) valbezaDef.TALDAVO_MODELS.CLASSIC){
+                    if (_n_model != (int) valbezaDevice.DevCodes.TALDAVO_MOTO_DRIVER){
                         cnf.ch_ref1 = ID_CH_GPS_SPEED;
                         // The beacon default fires when GPS speed is above 5 and the lap time has
                         // run past 3 seconds.
@@ -381,12 +381,12 @@ namespace Taldavo
                     sts_cnf = true;
                 break;
 
-                // Enabled only on CYMEREN and EVOTRON; other models leave these channels off.
+                // Enabled only on BT and NG; other models leave these channels off.
                 case "S13":
                 case "S14":
-                    if (_n_model == (int)valbezaDef.TALDAVO_MODELS.CYMEREN)
+                    if (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_BT)
                         sts_cnf = true;
-                    if (_n_model == (int)valbezaDef.TALDAVO_MODELS.EVOTRON)
+                    if (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_NG)
                         sts_cnf = true;
                 break;
 
@@ -428,9 +428,9 @@ namespace Taldavo
             cnf.limit = 0;
             cnf.low_value = 0;
             cnf.high_value = 0;
-            // On CYMEREN the two BT error channels take S12 as input and are configured, with
+            // On BT the two BT error channels take S12 as input and are configured, with
             // limits 2 and 1.
-            if (_n_model == (int)valbezaDef.TALDAVO_MODELS.CYMEREN)
+            if (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_BT)
             {
                 if (id == ID_CH_BT_CYCLES)
                 {
@@ -454,16 +454,16 @@ namespace Taldavo
         /// </summary>
         public string GetDiagnosticCH(string id)
         {
-            int j = valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_ERRORS;
-            GetOffConfigRev(valbezaIDs.GROUP_FUNCTION, ref j);
+            int j = CONFIG_PROPIOS_ERR;
+            GetOffConfigRev(CONFIG_PROPIOS, ref j);
 
-            int nerrores = CONFIG_NCH_SUBG[_n_model][valbezaIDs.GROUP_FUNCTION][j];
+            int nerrores = CONFIG_NCH_SUBG[_n_model][CONFIG_PROPIOS][j];
             valbezaBConfig.CHErrores cfg = new valbezaBConfig.CHErrores();
             for (byte n = 0; n < nerrores; ++n)
             {
                 // The cast assumes every channel in the errors subgroup holds a CHErrores; any
                 // other config type throws InvalidCastException.
-                cfg = (valbezaBConfig.CHErrores)block.value_cmp[valbezaIDs.GROUP_FUNCTION].str[j].lst_chn[n].ch_cfg;
+                cfg = (valbezaBConfig.CHErrores)block.value_cmp[CONFIG_PROPIOS].str[j].lst_chn[n].ch_cfg;
                 if (cfg.ch_input == id)
                     return cfg.ch_id;
             }
@@ -475,9 +475,9 @@ namespace Taldavo
             cnf.ch_id = id;
             sts_cnf = false;
             int n_ev = Convert.ToInt32(id.Substring(1, 2));
-            // Event 0 is an evaluation event only on EVOTRON, CYMEREN and NEW. On other models it
+            // Event 0 is an evaluation event only on NG, BT and Shift VALBEZA. On other models it
             // falls into the Boolean branch below.
-            if (n_ev == 0 && (_n_model == (int)valbezaDef.TALDAVO_MODELS.EVOTRON || _n_model == (int)valbezaDef.TALDAVO_MODELS.CYMEREN || _n_model == (int)valbezaDef.TALDAVO_MODELS.NEW))
+            if (n_ev == 0 && (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_NG || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_BT || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_SHIFT_VALBEZA))
             {
                 cnf.condicion = 'E';
                 CHEventEval cond_eval;
@@ -489,11 +489,11 @@ namespace Taldavo
                 cond_eval.value_in = 0;
                 cond_eval.type_cmp = (char)'=';
                 cond_eval.bandas = new valbezaBConfig.CHEventEvalBand[cond_eval.n_band];
-                int j = valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_EVENT;
-                GetOffConfigRev(valbezaIDs.GROUP_FUNCTION, ref j);
+                int j = CONFIG_PROPIOS_EVT;
+                GetOffConfigRev(CONFIG_PROPIOS, ref j);
                 for (byte n = 1; n < 1 + cond_eval.n_band; ++n)
                 {
-                    cond_eval.bandas[n - 1].ch_out = CONFIG_IDCH_SUBG[_n_model][valbezaIDs.GROUP_FUNCTION][j] + n.ToString("00");
+                    cond_eval.bandas[n - 1].ch_out = CONFIG_IDCH_SUBG[_n_model][CONFIG_PROPIOS][j] + n.ToString("00");
                     cond_eval.bandas[n - 1].limite = 0;
                     cond_eval.bandas[n - 1].peso = 0;
 
@@ -538,7 +538,7 @@ namespace Taldavo
                         cond_log.oper[0][n].time = 0;
                         if (n == 0)
                         {
-                            if (_n_model == (int)valbezaDef.TALDAVO_MODELS.EVOTRON || _n_model == (int)valbezaDef.TALDAVO_MODELS.CYMEREN || _n_model == (int)valbezaDef.TALDAVO_MODELS.NEW || _n_model == (int)valbezaDef.TALDAVO_MODELS.CLASSIC)
+                            if (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_NG || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_BT || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_SHIFT_VALBEZA || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_MOTO_DRIVER)
                             {
                                 cond_log.oper[0][n].ch_oper_1 = ID_CH_DATE;
                                 // The first operand compares the date channel against the event
@@ -547,7 +547,7 @@ namespace Taldavo
                             }
                         }
                     }
-                    if (_n_model == (int)valbezaDef.TALDAVO_MODELS.EVOTRON || _n_model == (int)valbezaDef.TALDAVO_MODELS.CYMEREN || _n_model == (int)valbezaDef.TALDAVO_MODELS.NEW || _n_model == (int)valbezaDef.TALDAVO_MODELS.CLASSIC)
+                    if (_n_model == (int)valbezaDevice.DevCodes.TALDAVO_NG || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_BT || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_SHIFT_VALBEZA || _n_model == (int)valbezaDevice.DevCodes.TALDAVO_MOTO_DRIVER)
                         sts_cnf = true;
                 }
                 else
@@ -585,7 +585,7 @@ namespace Taldavo
                     // Model 0 with firmware below 7 counts only the first two comm subgroups, so
                     // the extra subgroups are left out of the size for those devices.
                     if(info.n_model == 0 && info.n_firm < 7)
-                        if(n_cfg == valbezaIDs.GROUP_COMM)
+                        if(n_cfg == CONFIG_COMUNICACION)
                             n_subgrs = 2;  
                     for (int n_subg = 0; n_subg < n_subgrs; ++n_subg)
                     {
@@ -644,73 +644,73 @@ namespace Taldavo
             GetOffConfig(idx[0], ref off_conf);
             switch (idx[0])
             {
-                case valbezaIDs.GROUP_INPUT:
+                case CONFIG_ENTRADAS:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_INPUT.INPUT_MIXIN:
+                        case CONFIG_ENTRADAS_MIX_IN:
                             res = SaveDataMixIn((CHMixerIN)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_INPUT.INPUT_PULSE:
+                        case CONFIG_ENTRADAS_PULSE:
                             res = SaveDataPulseIn((CHPulseIN)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
                     }
                     break;
-                case valbezaIDs.GROUP_OUTPUT:
+                case CONFIG_SALIDAS:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_OUTPUT.OUTPUT_LOGIC:
+                        case CONFIG_SALIDAS_LOG:
                             res = SaveDataLogOut((CHOutLog)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_OUTPUT.OUTPUT_PWM:
+                        case CONFIG_SALIDAS_PWM:
                             res = SaveDataPWMOut((CHOutPWM)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
                     }
                     break;
-                case valbezaIDs.GROUP_COMM:
+                case CONFIG_COMUNICACION:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_COMM.COMM_CAN:
+                        case CONFIG_COMUNICACION_CAN:
                             res = SaveDataCAN((CHCANBus)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_COMM.COMM_RS232:
+                        case CONFIG_COMUNICACION_RS232:
                             res = SaveDataRS232((CHRS232)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_COMM.COMM_OBD2:
+                        case CONFIG_COMUNICACION_OBD2:
                             res = SaveDataOBD2((CHOBD2)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
                     }
                     break;
-                case valbezaIDs.GROUP_FUNCTION:
+                case CONFIG_PROPIOS:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_ALARM:
+                        case CONFIG_PROPIOS_ALARM:
                             res = SaveDataAlarm((CHAlarm)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_CALENDAR:
+                        case CONFIG_PROPIOS_DATE:
                             res = SaveDataCalendar((CHCalendar)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_ERRORS:
+                        case CONFIG_PROPIOS_ERR:
                             res = SaveDataErrors((CHErrores)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_EVENT:
+                        case CONFIG_PROPIOS_EVT:
                             res = SaveDataEvents((CHEvent)cnf_str, ref cnf_buf, ref cnf_tam, align, info);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_NONE:
+                        case CONFIG_PROPIOS_MON:
                             res = SaveDataEmpty((CHEmpty)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_PERIPHERAL:
+                        case CONFIG_PROPIOS_PER:
                             res = SaveDataPeripheral((CHPeripherical)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_SPECIAL:
+                        case CONFIG_PROPIOS_SPE:
                             res = SaveDataSpecial((CHSpecial)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_SYSTEM:
+                        case CONFIG_PROPIOS_SYS:
                             res = SaveDataSystem((CHSystem)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_PSHIFT:
+                        case CONFIG_PROPIOS_PSHIFT:
                             res = SaveDataPShift((CHPShift)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_MDRIVER:
+                        case CONFIG_PROPIOS_MDRIVER:
                             res = SaveDataMDriver((CHMotoDriver)cnf_str, ref cnf_buf, ref cnf_tam, align);
                             break;
                     }
@@ -754,17 +754,17 @@ namespace Taldavo
             GetOffConfig(idx[0], ref off_conf);
             switch (idx[0])
             {
-                case valbezaIDs.GROUP_INPUT:
+                case CONFIG_ENTRADAS:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_INPUT.INPUT_MIXIN:
+                        case CONFIG_ENTRADAS_MIX_IN:
                             CHMixerIN cfg_in = new CHMixerIN();
                             cfg_in.ch_id = id;
                             res = LoadDataMixIn(cnf_buf, cnf_tam, ref cfg_in, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = cfg_in;
                             break;
-                        case valbezaIDs.SUBGROUP_INPUT.INPUT_PULSE:
+                        case CONFIG_ENTRADAS_PULSE:
                             CHPulseIN pulse = new CHPulseIN();
                             pulse.ch_id = id;
                             res = LoadDataPulseIn(cnf_buf, cnf_tam, ref pulse, align);
@@ -773,17 +773,17 @@ namespace Taldavo
                             break;
                     }
                     break;
-                case valbezaIDs.GROUP_OUTPUT:
+                case CONFIG_SALIDAS:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_OUTPUT.OUTPUT_LOGIC:
+                        case CONFIG_SALIDAS_LOG:
                             CHOutLog out_log = new CHOutLog();
                             out_log.ch_id = id;
                             res = LoadDataLogOut(cnf_buf, cnf_tam, ref out_log, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = out_log;
                             break;
-                        case valbezaIDs.SUBGROUP_OUTPUT.OUTPUT_PWM:
+                        case CONFIG_SALIDAS_PWM:
                             CHOutPWM out_pwm = new CHOutPWM();
                             out_pwm.ch_id = id;
                             res = LoadDataPWMOut(cnf_buf, cnf_tam, ref out_pwm, align);
@@ -792,24 +792,24 @@ namespace Taldavo
                             break;
                     }
                     break;
-                case valbezaIDs.GROUP_COMM:
+                case CONFIG_COMUNICACION:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_COMM.COMM_CAN:
+                        case CONFIG_COMUNICACION_CAN:
                             CHCANBus bus = new CHCANBus();
                             bus.ch_id = id;
                             res = LoadDataCAN(cnf_buf, cnf_tam, ref bus, align,nmodel);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = bus;
                             break;
-                        case valbezaIDs.SUBGROUP_COMM.COMM_RS232:
+                        case CONFIG_COMUNICACION_RS232:
                             CHRS232 rs232 = new CHRS232();
                             rs232.ch_id = id;
                             res = LoadDataRS232(cnf_buf, cnf_tam, ref rs232, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = rs232;
                             break;
-                        case valbezaIDs.SUBGROUP_COMM.COMM_OBD2:
+                        case CONFIG_COMUNICACION_OBD2:
                             CHOBD2 obd2 = new CHOBD2();
                             obd2.ch_id = id;
                             res = LoadDataOBD2(cnf_buf, cnf_tam, ref obd2, align);
@@ -818,38 +818,38 @@ namespace Taldavo
                             break;
                     }
                     break;
-                case valbezaIDs.GROUP_FUNCTION:
+                case CONFIG_PROPIOS:
                     switch (off_conf)
                     {
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_ALARM:
+                        case CONFIG_PROPIOS_ALARM:
                             CHAlarm alarm = new CHAlarm();
                             alarm.ch_id = id;
                             res = LoadDataAlarm(cnf_buf, cnf_tam, ref alarm, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = alarm;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_CALENDAR:
+                        case CONFIG_PROPIOS_DATE:
                             CHCalendar date = new CHCalendar();
                             date.ch_id = id;
                             res = LoadDataCalendar(cnf_buf, cnf_tam, ref date, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = date;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_ERRORS:
+                        case CONFIG_PROPIOS_ERR:
                             CHErrores error = new CHErrores();
                             error.ch_id = id;
                             res = LoadDataErrors(cnf_buf, cnf_tam, ref error, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = error;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_EVENT:
+                        case CONFIG_PROPIOS_EVT:
                             CHEvent ev = new CHEvent();
                             ev.ch_id = id;
                             res = LoadDataEvents(cnf_buf, cnf_tam, ref ev, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = ev;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_NONE:
+                        case CONFIG_PROPIOS_MON:
                             CHEmpty empty = new CHEmpty();
                             // For this case only, the reader works on cnf_str itself, so ch_id is
                             // set after the read, on the struct it returns.
@@ -862,35 +862,35 @@ namespace Taldavo
                                 cnf_str = empty;
                             }
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_PERIPHERAL:
+                        case CONFIG_PROPIOS_PER:
                             CHPeripherical per = new CHPeripherical();
                             per.ch_id = id;
                             res = LoadDataPeripheral(cnf_buf, cnf_tam, ref per, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = per;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_SPECIAL:
+                        case CONFIG_PROPIOS_SPE:
                             CHSpecial spe = new CHSpecial();
                             spe.ch_id = id;
                             res = LoadDataSpecial(cnf_buf, cnf_tam, ref spe, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = spe;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_SYSTEM:
+                        case CONFIG_PROPIOS_SYS:
                             CHSystem sys = new CHSystem();
                             sys.ch_id = id;
                             res = LoadDataSystem(cnf_buf, cnf_tam, ref sys, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = sys;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_PSHIFT:
+                        case CONFIG_PROPIOS_PSHIFT:
                             CHPShift shift = new CHPShift();
                             shift.ch_id = id;
                             res = LoadDataPShift(cnf_buf, cnf_tam, ref shift, align);
                             if (res != ConfigCodes.Invalid)
                                 cnf_str = shift;
                             break;
-                        case valbezaIDs.SUBGROUP_FUNCTION.FUNCTION_MDRIVER:
+                        case CONFIG_PROPIOS_MDRIVER:
                             CHMotoDriver mdrv = new CHMotoDriver();
                             mdrv.ch_id = id;
                             res = LoadDataMDriver(cnf_buf, cnf_tam, ref mdrv, align);

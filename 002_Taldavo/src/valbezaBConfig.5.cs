@@ -150,7 +150,7 @@ namespace Taldavo
             {
                 // Control is bound to one fixed channel id rather than a number range. Its body is
                 // four blocks of channel (4) + comparison (1) + value (4) = 36 bytes.
-                case (byte)MDriver.Control:
+                case MDRV_TYPE_CTRL:
                     if (cnf_str.ch_id != ID_CH_MDRV_CTRL)
                         return ConfigCodes.Invalid;
                     if ((int)cnf_str.tam_cnf != 36)
@@ -186,7 +186,7 @@ namespace Taldavo
                 // Each type owns a half-open channel range: Manual 1–2, GenSignal 3–7, Sensor
                 // 8–12, Sim 13–17 and Source 18–22. Manual and Sensor carry no body and leave
                 // config null.
-                case (byte)MDriver.Manual:
+                case MDRV_TYPE_STATE:
                     /////////////////// Posicionamiento Manual //////////////
                     if (num_ch < 1 || num_ch >= 3)
                         return ConfigCodes.Invalid;
@@ -194,7 +194,7 @@ namespace Taldavo
                         return ConfigCodes.Invalid;
                     cnf_str.config = null;
                     break;
-                case (byte)MDriver.GenSignal:
+                case MDRV_TYPE_GEN:
                     /////////////////// Generador de Señal //////////////
                     if (num_ch < 3 || num_ch >= 8)
                         return ConfigCodes.Invalid;
@@ -211,14 +211,14 @@ namespace Taldavo
                     cnf_str.config = gen;
                     /////////////////// fin de caso generador de señal //////////////
                     break;
-                case (byte)MDriver.Sensor:
+                case MDRV_TYPE_MAN:
                     if (num_ch < 8 || num_ch >= 13)
                         return ConfigCodes.Invalid;
                     if ((int)cnf_str.tam_cnf != 0)
                         return ConfigCodes.Invalid;
                     cnf_str.config = null;
                     break;
-                case (byte)MDriver.Sim:
+                case MDRV_TYPE_SIM:
                     /////////////////// Leer desde Canal //////////////
                     if (num_ch < 13 || num_ch >= 18)
                         return ConfigCodes.Invalid;
@@ -243,7 +243,7 @@ namespace Taldavo
                     pos += 4;
                     cnf_str.config = sim;
                     break;
-                case (byte)MDriver.Source:
+                case MDRV_TYPE_SOURCE:
                     /////////////////// Fuente de Moto //////////////
                     if (num_ch < 18 || num_ch >= 23)
                         return ConfigCodes.Invalid;
@@ -296,7 +296,7 @@ namespace Taldavo
             // casts throw if config does not hold the class that matches type.
             switch (cnf_str.type)
             {
-                case (byte)MDriver.Control:
+                case MDRV_TYPE_CTRL:
                     CHMotoDriver_Ctrl control = new CHMotoDriver_Ctrl();
                     control = (CHMotoDriver_Ctrl)cnf_str.config;
 
@@ -327,7 +327,7 @@ namespace Taldavo
 
                     cnf_str.config = control;
                     break;	// fin de caso configura de Control de Moto
-                case (byte)MDriver.GenSignal:
+                case MDRV_TYPE_GEN:
                     CHMotoDriver_Gen gen = new CHMotoDriver_Gen();
                     gen = (CHMotoDriver_Gen)cnf_str.config;
 
@@ -339,7 +339,7 @@ namespace Taldavo
 
                     cnf_str.config = gen;
                     break;
-                case (byte)MDriver.Sim:
+                case MDRV_TYPE_SIM:
                     CHMotoDriver_Sim sim = new CHMotoDriver_Sim();
                     sim = (CHMotoDriver_Sim)cnf_str.config;
 
@@ -357,7 +357,7 @@ namespace Taldavo
                     cnf_tam += 4;
                     cnf_str.config = sim;
                     break;
-                case (byte)MDriver.Source:
+                case MDRV_TYPE_SOURCE:
                     /////////////////// Fuente de Moto //////////////
                     CHMotoDriver_Source source = new CHMotoDriver_Source();
                     source = (CHMotoDriver_Source)cnf_str.config;
@@ -399,7 +399,7 @@ namespace Taldavo
 
             switch (cnf_str.type)
             {
-                case (char)CANBusMode.Master:
+                case CAN_TYPE_MASTER:
                     Convertion.UInt16_to_Byte(((CHCANBus_Master)(cnf_str.config)).velocidad, ref cnf_buf, cnf_tam, align);
                     cnf_tam += 2;
 
@@ -408,7 +408,7 @@ namespace Taldavo
                 // bytes per list plus 14 per channel. For example, on a model other than 4, one
                 // list with 2 channels gives 14 + 1 + 1 + 7 + 2×14 = 51. tam_cnf must then be 51,
                 // and the buffer is 54 bytes.
-                case (char)CANBusMode.Comm:
+                case CAN_TYPE_SUBID:
                     CHCANBus_SubCH temp = new CHCANBus_SubCH();
                     temp = (CHCANBus_SubCH)cnf_str.config;
 

@@ -1,6 +1,4 @@
-using Gavaghan.Geodesy;
 using System;
-using CyUSB;
 using System.Windows.Forms;
 
 namespace Taldavo

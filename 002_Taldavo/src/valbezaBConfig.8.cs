@@ -504,7 +504,7 @@ public partial class valbezaBConfig : System.ICloneable
 		}
 		else {
 			block.value_cmp[_charcfg_ids[0]].str[_charcfg_ids[1]].lst_chn[_charcfg_ids[2]].sts_cfg = false;
-			UpdateStatusCh(_charcfg_ids, (byte)OldStatus.Stopped);
+			UpdateStatusCh(_charcfg_ids, 0);
 		}
 
 		block.value_cmp[_charcfg_ids[0]].str[_charcfg_ids[1]].lst_chn[_charcfg_ids[2]].ch_cfg = cnf;

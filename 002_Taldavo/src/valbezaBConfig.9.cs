@@ -260,7 +260,7 @@ namespace Taldavo
                 nfirw = Convertion.Byte_to_String(sbuf, off, 59);
                 off += 60;
                 UInt16 crc1 = 0;
-                Convertion.Byte_to_UInt16(sbuf, off, out crc1, 1);
+                Convertion.Byte_to_UInt16(sbuf, off, ref crc1, 1);
 
                 //Si el modelo es diferente
                 if (this._header.model != nmodel)
@@ -280,7 +280,7 @@ namespace Taldavo
                 //Obtener los datos de la cabecera
                 int hoff = buf_cfg.Length - 62;
                 valbezaDef.HeaderFiles hd = new valbezaDef.HeaderFiles();
-                Convertion.Byte_to_UInt16_NO_Swap(buf_cfg, hoff, out hd.crc, align);
+                Convertion.Byte_to_UInt16_NO_Swap(buf_cfg, hoff, ref hd.crc, align);
                 hd.name = Convertion.Byte_to_String(buf_cfg, hoff + 2, 60);
 
                 if (hd.name.Length > 5)
@@ -344,7 +344,7 @@ namespace Taldavo
                 off += 60;
 
                 UInt16 crc1 = 0;
-                Convertion.Byte_to_UInt16(nbuf, off, out crc1, 1);
+                Convertion.Byte_to_UInt16(nbuf, off, ref crc1, 1);
 
                 //Si el modelo es diferente
                 if (this._header.model != nmodel)
@@ -362,7 +362,7 @@ namespace Taldavo
                 //Obtener los datos de la cabecera
                 int hoff = buf_cfg.Length - 62;
                 valbezaDef.HeaderFiles hd = new valbezaDef.HeaderFiles();
-                Convertion.Byte_to_UInt16_NO_Swap(buf_cfg, hoff, out hd.crc, align);
+                Convertion.Byte_to_UInt16_NO_Swap(buf_cfg, hoff, ref hd.crc, align);
                 hd.name = Convertion.Byte_to_String(buf_cfg, hoff + 2, 60);
 
                 if (hd.name.Length > 5)
@@ -519,7 +519,7 @@ namespace Taldavo
                     //Datos dependientes del canal
                     byte[] buf1 = null;
                     UInt16 tbuf1 = 0;
-                    if (SaveConfigCh(chlist[i].id, chlist[i].ch_cfg, out buf1, out tbuf1, 1, n_info) == ConfigCodes.Invalid)
+                    if (SaveConfigCh(chlist[i].id, chlist[i].ch_cfg, ref buf1, ref tbuf1, 1, n_info) == ConfigCodes.Invalid)
                         return false;
 
                     //Tamaño
@@ -600,7 +600,7 @@ namespace Taldavo
                 off += 60;
 
                 UInt16 crc1 = 0;
-                Convertion.Byte_to_UInt16(sbuf, off, out crc1, 1);
+                Convertion.Byte_to_UInt16(sbuf, off, ref crc1, 1);
 
 
                 //Verificar CRC
@@ -633,13 +633,13 @@ namespace Taldavo
 
 
                     UInt16 tbuf = 0;
-                    Convertion.Byte_to_UInt16(sbuf, xpos, out tbuf, 1);
+                    Convertion.Byte_to_UInt16(sbuf, xpos, ref tbuf, 1);
                     xpos += 2;
  
                     byte[] nbuf = new byte[tbuf];
                     Array.Copy(sbuf, xpos, nbuf, 0, tbuf);
 
-                    if (!LoadConfigCh(chlist[m].id, nbuf, tbuf, out chlist[m].ch_cfg, 1, -1))
+                    if (!LoadConfigCh(chlist[m].id, nbuf, tbuf, ref chlist[m].ch_cfg, 1, -1))
                     {
                         return false;
                     }
@@ -678,7 +678,7 @@ namespace Taldavo
                 if (!ConvertConfigIdent(str_info, out n_info))
                     return false;
 
-                if (SaveConfigCh(id, cnf, out buf1, out tbuf1, 1, n_info) == ConfigCodes.Invalid)
+                if (SaveConfigCh(id, cnf, ref buf1, ref tbuf1, 1, n_info) == ConfigCodes.Invalid)
                     return false;
 
                 UInt16 tbuf2 = SaveConfigExtra(id, cnf, out buf_extra, extra);
@@ -782,7 +782,7 @@ namespace Taldavo
                 off += 60;
 
                 UInt16 crc1 = 0;
-                Convertion.Byte_to_UInt16(sbuf, off, out crc1, 1);
+                Convertion.Byte_to_UInt16(sbuf, off, ref crc1, 1);
 
 
                 //Verificar CRC
@@ -802,7 +802,7 @@ namespace Taldavo
                 off += 7;
 
                 UInt16 tbuf1 = 0;
-                Convertion.Byte_to_UInt16(sbuf, off, out tbuf1, 1);
+                Convertion.Byte_to_UInt16(sbuf, off, ref tbuf1, 1);
                 off += 2;
 
                 if (tbuf1 + 122 + 13 > fsize)
@@ -812,7 +812,7 @@ namespace Taldavo
                 Array.Copy(sbuf, off, buf1, 0, tbuf1);
 
                 int idx_model = GetIdxModel(nmodel);
-                if (!LoadConfigCh(id, buf1, tbuf1, out cnf, 1, idx_model))
+                if (!LoadConfigCh(id, buf1, tbuf1, ref cnf, 1, idx_model))
                     return false;
 
                 off += tbuf1;
@@ -821,7 +821,7 @@ namespace Taldavo
                 if ((off + 122) < fsize)
                 {
                     UInt16 tbuf2 = 0;
-                    Convertion.Byte_to_UInt16(sbuf, off, out tbuf2, 1);
+                    Convertion.Byte_to_UInt16(sbuf, off, ref tbuf2, 1);
                     off += 2;
 
                     if (off + tbuf2 + 122 != fsize)
@@ -851,7 +851,7 @@ namespace Taldavo
         {
             int[] n_ch_sub = null;
             bdata = null;
-            if (!GetCH_Ids(id, out n_ch_sub))
+            if (!GetCH_Ids(id, ref n_ch_sub))
                 return 0;
 
             try
@@ -876,7 +876,7 @@ namespace Taldavo
                                 Array.Resize<byte>(ref bdata, data_len + (15 + 7 + 1));
 
                                 ChannelInfo info = new ChannelInfo();
-                                if (!GetInfoCH(ccfg.ch_list[i].lst_ch[k].ch_in, out info))
+                                if (!GetInfoCH(ccfg.ch_list[i].lst_ch[k].ch_in, ref info))
                                     return 0;
 
                                 Convertion.String_to_Byte(info.name, ref bdata, data_len, 15);
@@ -913,7 +913,7 @@ namespace Taldavo
             if (bdata.Length == 0)
                 return false;
 
-            if (!GetCH_Ids(id, out n_ch_sub))
+            if (!GetCH_Ids(id, ref n_ch_sub))
                 return false;
 
             try
@@ -997,7 +997,7 @@ namespace Taldavo
 
             for (int i = 0; i < n_channel; i++)
             {
-                GetInfoCH(i, out info);
+                GetInfoCH(i, ref info);
                 if (info.status > 0 && info.sts_cfg)
                 {
                     tmp_list[m_n_ch].id = info.id;
@@ -1085,7 +1085,7 @@ namespace Taldavo
                     string id_src = "T" + n_inc.ToString("00");
 
                     object obj = new object();
-                    if (!GetConfig(id_src, out obj))
+                    if (!GetConfig(id_src, ref obj))
                         return rs;
 
                     CHMotoDriver_Source ccfg = (CHMotoDriver_Source)(((CHMotoDriver)obj).config);

@@ -1,0 +1,66 @@
+using System;
+using System.IO;
+using Taldavo;
+using Xunit;
+
+namespace Taldavo.Tests
+{
+    // Configuration files as the program writes and reads them (talraRia NEW_CONFIG, SAVE_FILE_CONFIG, LOAD_FILE_CONFIG).
+    public class ConfigFileTests : IDisposable
+    {
+        readonly string dir = Path.Combine(Path.GetTempPath(), "cfgtest_" + Guid.NewGuid().ToString("N"));
+
+        public ConfigFileTests() { Directory.CreateDirectory(dir); }
+        public void Dispose() { Directory.Delete(dir, true); }
+
+        string SavedDefault(valbezaDevice.DevCodes model)
+        {
+            string path = Path.Combine(dir, "prueba.cfg");
+            Assert.True(new valbezaBConfig(model).SaveFile(path, 0));
+            return path;
+        }
+
+        [Theory]
+        [InlineData(valbezaDevice.DevCodes.TALDAVO_NG)]
+        [InlineData(valbezaDevice.DevCodes.TALDAVO_SHIFT)]
+        [InlineData(valbezaDevice.DevCodes.TALDAVO_BT)]
+        [InlineData(valbezaDevice.DevCodes.TALDAVO_SHIFT_VALBEZA)]
+        [InlineData(valbezaDevice.DevCodes.TALDAVO_MOTO_DRIVER)]
+        public void DefaultConfigSavedAndLoadedKeepsItsChannels(valbezaDevice.DevCodes model)
+        {
+            valbezaBConfig saved = new valbezaBConfig(model);
+            Assert.True(saved.ChangeName("A00", "Presion"));
+            string path = Path.Combine(dir, "prueba.cfg");
+            Assert.True(saved.SaveFile(path, 0));
+
+            valbezaBConfig loaded = new valbezaBConfig(model);
+            Assert.True(loaded.LoadFile(path, 0));
+            valbezaBConfig.ChannelInfo a = new valbezaBConfig.ChannelInfo(), b = new valbezaBConfig.ChannelInfo();
+            int n = 0;
+            for (; saved.GetInfoCH(n, ref a); n++)
+            {
+                Assert.True(loaded.GetInfoCH(n, ref b));
+                Assert.Equal(a.id + a.name + "|" + a.unidad + "|" + a.f_muestreo, b.id + b.name + "|" + b.unidad + "|" + b.f_muestreo);
+            }
+            Assert.False(loaded.GetInfoCH(n, ref b));
+            Assert.True(n > 100);
+        }
+
+        [Fact]
+        public void FileOfAnotherModelIsRefused()
+        {
+            string path = SavedDefault(valbezaDevice.DevCodes.TALDAVO_NG);
+            Assert.False(new valbezaBConfig(valbezaDevice.DevCodes.TALDAVO_BT).LoadFile(path, 0));
+        }
+
+        [Fact]
+        public void FileWithBrokenCrcIsRefused()
+        {
+            string path = SavedDefault(valbezaDevice.DevCodes.TALDAVO_NG);
+            byte[] data = File.ReadAllBytes(path);
+            data[data.Length / 2] ^= 0x01;
+            File.WriteAllBytes(path, data);
+            Assert.False(new valbezaBConfig(valbezaDevice.DevCodes.TALDAVO_NG).LoadFile(path, 0));
+        }
+    }
+}
