@@ -1344,7 +1344,7 @@ Module ConfigInternas
                         Return "Acceso denegado."
                     Case 14
                         Return "Dispositivo ocupado."
-                    Case 25
+                    Case 15
                         Return "Dispositivo Error."
                     Case Else
 

@@ -930,7 +930,7 @@ Module ConfigStatus
                 txt = texto(0, 15)
         End Select
         If txt <> "" Then
-            MsgBox(txt, MsgBoxStyle.Information, txt = texto(0, 7))
+            MsgBox(txt, MsgBoxStyle.Information, texto(0, 7))
             Log("resultProcessCmd", txt)
             Return (False)
         End If

@@ -40,7 +40,9 @@ namespace Taldavo.Tests
             for (; saved.GetInfoCH(n, ref a); n++)
             {
                 Assert.True(loaded.GetInfoCH(n, ref b));
-                Assert.Equal(a.id + a.name + "|" + a.unidad + "|" + a.f_muestreo, b.id + b.name + "|" + b.unidad + "|" + b.f_muestreo);
+                // The file holds 14 characters of a name (ChangeName's limit); some predefined names are longer.
+                string name = a.name.Length > 14 ? a.name.Substring(0, 14) : a.name;
+                Assert.Equal(a.id + name + "|" + a.unidad + "|" + a.f_muestreo, b.id + b.name + "|" + b.unidad + "|" + b.f_muestreo);
             }
             Assert.False(loaded.GetInfoCH(n, ref b));
             Assert.True(n > 100);
