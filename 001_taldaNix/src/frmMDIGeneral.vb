@@ -72,10 +72,6 @@ Partial Public Class frmMDIGeneral
         If config_selec = 4 Then modelo = valbezaDevice.DevCodes.TALDAVO_SHIFT_VALBEZA
         taldavo = New Global.Taldavo.talraRia(modelo, Me, AddressOf taldavo_UpdateUI)
 
-        UniCargar("", frmUnidad.cboTypo, frmUnidad.lstunidad)
-        file_error_del()
-        Reciente_menu_carga()
-
         If config_selec = 4 Then
             Titulo = texto(15, 86) & " "
         Else
@@ -94,8 +90,13 @@ Partial Public Class frmMDIGeneral
         Next
         ssGeneral.Visible = True
 
+        ' Estado sin equipo hasta que talraRia informe otro.
         VALBEZA_REMOVE()
         taldavo.Start()
+
+        UniCargar("", frmUnidad.cboTypo, frmUnidad.lstunidad)
+        file_error_del()
+        Reciente_menu_carga()
     End Sub
 
     ''' <summary>
