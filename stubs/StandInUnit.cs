@@ -436,7 +436,7 @@ namespace Taldavo
             return b;
         }
 
-        // the enabled channels of its stored configuration
+        // the enabled channels of its stored configuration, and those it was given a value for
         List<string> Channels()
         {
             if (cfg == null)
@@ -457,6 +457,11 @@ namespace Taldavo
             {
                 if (cfg.GetInfoCH(i, ref info) && info.status != 0)
                     ids.Add(info.id);
+            }
+            foreach (string id in values.Keys)
+            {
+                if (!ids.Contains(id))
+                    ids.Add(id);
             }
             return ids;
         }

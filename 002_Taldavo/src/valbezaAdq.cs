@@ -79,11 +79,8 @@ namespace Taldavo
                 string firmware = "";
                 for (int i = 0; i < adq.files.Length; i++)
                 {
-                    // copia: los lectores dan vuelta los bytes en el buffer y la parte puede guardarse luego como *.otc
-                    byte[] buf = new byte[adq.files[i].tam];
-                    Array.Copy(adq.files[i].data, buf, buf.Length);
                     fileADQ fp = new fileADQ();
-                    ReturnCodes res = LoadPart(buf, info, align, ref fp, ref model, ref firmware);
+                    ReturnCodes res = LoadPart(adq.files[i].data, info, align, ref fp, ref model, ref firmware);
                     if (res != ReturnCodes.OK)
                         return res;
                     if (i == 0)
@@ -180,7 +177,7 @@ namespace Taldavo
                     string id = Convertion.Byte_to_String(buf, off, valbezaDef.FADQ_TAM_ID_BLOCK - 1);
                     UInt32 tam_block = 0;
                     Convertion.Byte_to_UInt32_NO_Swap(buf, off + valbezaDef.FADQ_TAM_ID_BLOCK, ref tam_block, align);
-                    if (tam_block > hoff - off)
+                    if ((long)tam_block + 10 + 4 > hoff - off)
                         return ReturnCodes.ERR_FORMAT;
                     int tam = (int)tam_block + 10 + 4;
                     int n_block;
@@ -188,7 +185,7 @@ namespace Taldavo
                     {
                         case valbezaDef.FADQ_BLOCK_INFO_GRAL_NAME:
                             n_block = valbezaDef.FADQ_BLOCK_INFO_GRAL;
-                            if (fadq.b_info.cnf.LoadInfo(buf, off, tam, align) != valbezaBInfo.ReturnCodes.OK)
+                            if (fadq.b_info.cnf.LoadInfo(GetBlock(buf, off, tam), 0, tam, align) != valbezaBInfo.ReturnCodes.OK)
                                 return ReturnCodes.ERR_FORMAT;
                             fadq.b_info.off = off;
                             fadq.b_info.tam = tam;
@@ -197,7 +194,7 @@ namespace Taldavo
                             n_block = valbezaDef.FADQ_BLOCK_CONFIG;
                             if (off + tam + TAM_CONFIG_TAIL > hoff)
                                 return ReturnCodes.ERR_FORMAT;
-                            if (!fadq.b_config.cnf.LoadConfigFull(buf, off, tam, align, GetHeaderConfig(buf, off + tam, align, model, firmware)))
+                            if (!fadq.b_config.cnf.LoadConfigFull(GetBlock(buf, off, tam), 0, tam, align, GetHeaderConfig(buf, off + tam, align, model, firmware)))
                                 return ReturnCodes.ERR_FORMAT;
                             fadq.b_config.off = off;
                             fadq.b_config.tam = tam;
@@ -205,7 +202,7 @@ namespace Taldavo
                             break;
                         case valbezaDef.FADQ_BLOCK_ADQ_NAME:
                             n_block = valbezaDef.FADQ_BLOCK_ADQ;
-                            if (fadq.b_adq.cnf.LoadAcquisitionPlot(buf, off, tam, align) != valbezaBAdq.ReturnCodes.OK)
+                            if (fadq.b_adq.cnf.LoadAcquisitionPlot(GetBlock(buf, off, tam), 0, tam, align) != valbezaBAdq.ReturnCodes.OK)
                                 return ReturnCodes.ERR_FORMAT;
                             fadq.b_adq.off = off;
                             fadq.b_adq.tam = tam;
@@ -244,12 +241,14 @@ namespace Taldavo
                 ReturnCodes res = LoadFileAdqPlot(fullname, ref fadq, align);
                 if (res != ReturnCodes.OK)
                     return res;
-                // se vuelve a leer: la carga anterior da vuelta los bytes del buffer que lee
                 byte[] buf = null;
                 if (!ReadFile(fullname, ref buf))
                     return ReturnCodes.ERR_FILE;
-                if (fadq.b_adq.cnf.FilterAcquisitionPlot(buf, fadq.b_adq.off, fadq.b_adq.tam, align, cfilters) != valbezaBAdq.ReturnCodes.OK)
+                // el bloque se filtra aparte y se vuelve a copiar en su lugar
+                byte[] badq = GetBlock(buf, fadq.b_adq.off, fadq.b_adq.tam);
+                if (fadq.b_adq.cnf.FilterAcquisitionPlot(badq, 0, badq.Length, align, cfilters) != valbezaBAdq.ReturnCodes.OK)
                     return ReturnCodes.ERR;
+                Array.Copy(badq, 0, buf, fadq.b_adq.off, badq.Length);
                 UInt16 crc = 0xFFFF;
                 valbezaDef.CalculeCRC(buf, 0, buf.Length - 2, ref crc);
                 Convertion.UInt16_to_Byte(crc, ref buf, buf.Length - 2, 1);
@@ -275,7 +274,7 @@ namespace Taldavo
             if (tam < 0)
                 return ReturnCodes.ERR_FORMAT;
             fp.b_info.cnf = new valbezaBInfo();
-            if (fp.b_info.cnf.LoadInfo(buf, off, tam, align, info) != valbezaBInfo.ReturnCodes.OK)
+            if (fp.b_info.cnf.LoadInfo(GetBlock(buf, off, tam), 0, tam, align, info) != valbezaBInfo.ReturnCodes.OK)
                 return ReturnCodes.ERR_FORMAT;
             valbezaBInfo.InfoItem item = new valbezaBInfo.InfoItem();
             fp.b_info.cnf.GetItem(valbezaBInfo.INFO_GRAL_ID_MODEL, ref item);
@@ -292,7 +291,7 @@ namespace Taldavo
             if (tam < 0 || off + tam + TAM_CONFIG_TAIL > buf.Length)
                 return ReturnCodes.ERR_FORMAT;
             fp.b_config.cnf = new valbezaBConfig((valbezaDevice.DevCodes)n_model);
-            if (!fp.b_config.cnf.LoadConfigFull(buf, off, tam, align, GetHeaderConfig(buf, off + tam, align, model, firmware)))
+            if (!fp.b_config.cnf.LoadConfigFull(GetBlock(buf, off, tam), 0, tam, align, GetHeaderConfig(buf, off + tam, align, model, firmware)))
                 return ReturnCodes.ERR_FORMAT;
             off += tam + TAM_CONFIG_TAIL;
 
@@ -301,7 +300,7 @@ namespace Taldavo
                 return ReturnCodes.ERR_FORMAT;
             fp.b_adq.cnf = new valbezaBAdq((valbezaDevice.DevCodes)n_model, firm);
             SetIdsAdq(fp.b_adq.cnf);
-            if (fp.b_adq.cnf.LoadAcquisition(buf, off, tam, align) != valbezaBAdq.ReturnCodes.OK)
+            if (fp.b_adq.cnf.LoadAcquisition(GetBlock(buf, off, tam), 0, tam, align) != valbezaBAdq.ReturnCodes.OK)
                 return ReturnCodes.ERR_FORMAT;
             return ReturnCodes.OK;
         }
@@ -317,9 +316,20 @@ namespace Taldavo
                 return -1;
             UInt32 tam_block = 0;
             Convertion.Byte_to_UInt32_NO_Swap(buf, off + valbezaDef.FADQ_TAM_ID_BLOCK, ref tam_block, align);
-            if (tam_block > buf.Length - off)
+            if ((long)tam_block + 10 + 4 > buf.Length - off)
                 return -1;
             return (int)tam_block + 10 + 4;
+        }
+
+        /// <summary>
+        /// Copia de un bloque: los lectores de bloques esperan el bloque al comienzo del buffer y dan
+        /// vuelta bytes en el buffer que leen.
+        /// </summary>
+        private static byte[] GetBlock(byte[] buf, int off, int tam)
+        {
+            byte[] block = new byte[tam];
+            Array.Copy(buf, off, block, 0, tam);
+            return block;
         }
 
         /// <summary>
