@@ -73,10 +73,10 @@ Partial Class frmDetalle
         '
         'colValor
         '
+        Me.colValor.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.colValor.HeaderText = "Valor"
         Me.colValor.Name = "colValor"
         Me.colValor.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.colValor.Width = 255
         '
         'gbReloj
         '

@@ -483,7 +483,7 @@ Partial Public Class frmMDIGeneral
     End Sub
 
 
-    Private Sub menuShiftREVERSE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuShiftREVERSE.Click, btnShiftReverse.Click, menuReverseShift2.Click
+    Private Sub menuShiftREVERSE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuShiftREVERSE.Click, btnShiftReverse.Click, menuReverseShift2.Click, btnShiftReverse2.Click
         tipo_shift("F04", 81)
     End Sub
 
@@ -618,7 +618,7 @@ Partial Public Class frmMDIGeneral
     Private Sub AdDashToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub EnviarArchivoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EnviarArchivoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuEnviarArchivo.Click, btnEnviarFile.Click
         ' Only files with the device's encrypted config extension are offered.
         ofdAbrir.Filter = "Config Taldavo (*" + taldavo.GetEncConfigExtension + ")|*" + taldavo.GetEncConfigExtension
 

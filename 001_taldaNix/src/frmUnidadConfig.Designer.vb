@@ -124,9 +124,9 @@ Partial Class frmUnidadConfig
         '
         'colDescripcion
         '
+        Me.colDescripcion.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.colDescripcion.HeaderText = "Descripción"
         Me.colDescripcion.Name = "colDescripcion"
-        Me.colDescripcion.Width = 180
         '
         'OpenFileDialog1
         '
