@@ -375,6 +375,14 @@ Public Class frmConfigChInternoControl
 
     End Function
 
+    ''' <summary>
+    ''' Saves both channels as Aceptar does; frm_cerrar calls it when the form closes with changes.
+    ''' </summary>
+    Public Function Guardar(ByVal click_ As Boolean) As Boolean
+        btnAceptar_Click(Nothing, Nothing)
+        Return True
+    End Function
+
     Private Sub btnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
 
         ' Guardar must run first, because it copies the screen values into cnf and cnf_con before

@@ -31,7 +31,7 @@ Public Class frmConfigContadores
         CambiarXML("", Me.Name.ToString, VectorXML(Me, Anclar, Favori))
     End Sub
 
-    Public Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Public Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, tsbActualizar.Click
 
 
         Dim paramCh As New ChannelInfo

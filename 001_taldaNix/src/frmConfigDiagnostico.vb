@@ -12,6 +12,10 @@ Public Class frmConfigDiagnostico
         Anclar = ConfigInternas.CIAnclar(sender, Anclar)
     End Sub
 
+    Private Sub btnFavori_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = ConfigInternas.CIFavorito(sender, Favori)
+    End Sub
+
     Private Sub btnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
         Call Guardar(False)
     End Sub
@@ -287,7 +291,7 @@ Public Class frmConfigDiagnostico
     ''' The controls are reset before the stored configuration is applied, so Cancel, which calls
     ''' this method, discards any edits.
     ''' </summary>
-    Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, tsbActualizar.Click
         Dim chInfo As New Taldavo.valbezaBConfig.ChannelInfo()
         Dim chErrores As New Taldavo.valbezaBConfig.CHErrores
         ConfigInternas.frms_load(Me)

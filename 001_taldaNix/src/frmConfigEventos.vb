@@ -31,7 +31,7 @@ Public Class frmConfigEventos
     End Sub
 
 
-    Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, tsbActualizar.Click
         Dim info As New Taldavo.valbezaBConfig.ChannelInfo
         Dim cmd As New Taldavo.valbezaBConfig.CHEvent
         Dim cmdLogica As Taldavo.valbezaBConfig.CHEventLogic
@@ -863,6 +863,10 @@ Public Class frmConfigEventos
 
     Private Sub btnAnclar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = CIAnclar(sender, Anclar)
+    End Sub
+
+    Private Sub btnFavori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = CIFavorito(sender, Favori)
     End Sub
 
     Private Sub frmConfigEventos_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -60,7 +60,7 @@ Public Class frmConfigEventosAva
     ''' Also called by Cancel to reload everything from the device configuration, discarding unsaved
     ''' edits.
     ''' </summary>
-    Public Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Public Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load, tsbActualizar.Click
         Dim Dato As New Taldavo.valbezaBConfig.ChannelInfo
         Dim info As New Taldavo.valbezaBConfig.CHEvent
         Dim logica As Taldavo.valbezaBConfig.CHEventLogic
@@ -841,6 +841,10 @@ Public Class frmConfigEventosAva
 
     Private Sub btnAnclar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = ConfigInternas.CIAnclar(sender, Anclar)
+    End Sub
+
+    Private Sub btnFavori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = ConfigInternas.CIFavorito(sender, Favori)
     End Sub
 
     Private Sub frmConfigEventosAva_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -189,6 +189,11 @@ Public Class frmConfigMasterOBD2
     End Sub
 
 
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        EstadoAct = False
+        Me.Close()
+    End Sub
+
     Private Sub txtNombre_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNombre.KeyPress
         e.KeyChar = soloLetrasNum(CShort(Asc(e.KeyChar)))
     End Sub

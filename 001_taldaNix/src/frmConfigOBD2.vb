@@ -57,7 +57,7 @@ Public Class frmConfigOBD2
     ''' <summary>
     ''' GetInfoCH must run first because GetConfigCH needs info.id.
     ''' </summary>
-    Public Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, tsbActualizar.Click
         Dim info As New valbezaBConfig.ChannelInfo
         Dim conf As New valbezaBConfig.CHOBD2
         txtNombre.MaxLength = 14

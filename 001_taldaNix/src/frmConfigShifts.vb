@@ -25,7 +25,7 @@ Public Class frmConfigShifts
     ''' <summary>
     ''' Loads the shift channel named in lblId (F01 to F04), which the caller sets before the load.
     ''' </summary>
-    Public Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, tsbActualizar.Click
         Dim info As New ChannelInfo
         Dim cnf As New CHPShift
         Dim shf As CHPShift_Shifts
@@ -242,6 +242,10 @@ Public Class frmConfigShifts
 
     Private Sub btnAnclar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = CIAnclar(sender, Anclar)
+    End Sub
+
+    Private Sub btnFavori_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = CIFavorito(sender, Favori)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

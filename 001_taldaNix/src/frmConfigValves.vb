@@ -31,7 +31,7 @@ Public Class frmConfigValves
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Public Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, tsbActualizar.Click
         Dim info As New Taldavo.valbezaBConfig.ChannelInfo
         Dim cnf As New CHPShift
         frms_load(Me)
@@ -194,6 +194,10 @@ Public Class frmConfigValves
     End Function
     Private Sub btnAnclar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = CIAnclar(sender, Anclar)
+    End Sub
+
+    Private Sub btnFavori_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = CIFavorito(sender, Favori)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

@@ -14,7 +14,7 @@ Public Class frmVisorEventos
         frms_load(Me)
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLimpiar.Click
         frmMDIGeneral.ant = 0
         lst1.Items.Clear()
     End Sub
