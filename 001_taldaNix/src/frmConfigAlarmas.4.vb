@@ -154,7 +154,7 @@ Partial Public Class frmConfigAlarmas
         Return False
     End Function
 
-    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click, tsbActualizar.Click
         ' Save is disabled before frm_Load runs.
         ConfigInternas.frms_btnGuardar(Me, False)
         frm_Load(Nothing, Nothing)

@@ -101,6 +101,9 @@ Public Class frmConfigCAN
     Private Sub btnAnclar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = CIAnclar(sender, Anclar)
     End Sub
+    Private Sub btnFavori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = CIFavorito(sender, Favori)
+    End Sub
 
     Private Sub btnEstado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEstado0.Click
         estado(0) = btnEstado(btnEstado0, estado(0), True)
@@ -1278,7 +1281,7 @@ Public Class frmConfigCAN
     ''' status, then the main channel's name, unit and status, and finally a full reload through
     ''' frm_Load.
     ''' </summary>
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click, tsbActualizar.Click
         Cancelar_click = True
 
         GcnfCAN.align = CHCANBus_SubCH_CC.align

@@ -20,6 +20,9 @@ Public Class frmConfigEntradasPulso
     Private Sub btnAnclar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = ConfigInternas.CIAnclar(sender, Anclar)
     End Sub
+    Private Sub btnFavori_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = ConfigInternas.CIFavorito(sender, Favori)
+    End Sub
     Private Sub frmConfigEntradasPulso_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing is cancelled whenever frm_cerrar returns False.
         e.Cancel = Not (ConfigInternas.frm_cerrar(frm_Cambio, Me))
@@ -133,7 +136,7 @@ Public Class frmConfigEntradasPulso
             Habilitar()
         End If
     End Sub
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click, tsbActualizar.Click
         ConfigInternas.frms_btnGuardar(Me, False)
         ' Cancel re-reads the channel from the device and discards any edits.
         frm_Load(Nothing, Nothing)

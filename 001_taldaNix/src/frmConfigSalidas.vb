@@ -9,6 +9,9 @@ Public Class frmConfigSalidas
     Private Sub btnAnclar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = CIAnclar(sender, Anclar)
     End Sub
+    Private Sub btnFavori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = CIFavorito(sender, Favori)
+    End Sub
     Private Sub frmConfigSalidas_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         CambiarXML("", Me.Name.ToString, VectorXML(Me, Anclar, Favori))
     End Sub
@@ -113,7 +116,7 @@ Public Class frmConfigSalidas
             Return True
         End If
     End Function
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click, tsbActualizar.Click
         frms_btnGuardar(Me, False)
         ' Discards the edits by reading the channel from the device again.
         frm_Load(Nothing, Nothing)

@@ -19,6 +19,9 @@ Public Class frmConfigSalidasPWM
     Private Sub btnAnclar_Click(sender As System.Object, e As System.EventArgs) Handles btnAnclar.Click
         Anclar = CIAnclar(sender, Anclar)
     End Sub
+    Private Sub btnFavori_Click(sender As System.Object, e As System.EventArgs) Handles btnFavori.Click
+        Favori = CIFavorito(sender, Favori)
+    End Sub
     Private Sub btnEstado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEstado.Click
         estado = ConfigInternas.btnEstado(btnEstado, estado, True)
         autoHab = estado
@@ -264,7 +267,7 @@ Public Class frmConfigSalidasPWM
         If CInt(txtMul.Text) > 32767 Then txtMul.Text = 32767 : Exit Sub
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click, tsbActualizar.Click
         frms_btnGuardar(Me, False)
         ' Cancel discards edits by reloading the stored configuration.
         frm_Load(Nothing, Nothing)

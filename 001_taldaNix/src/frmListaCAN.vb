@@ -32,7 +32,8 @@ Public Class frmListaCAN
     ''' after the form gains focus is swallowed by the foco flag set in the Enter handler.
     ''' </summary>
     Private Sub dgvCan_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCan.CellEnter, dgvCan.CellClick
-        If e.RowIndex = -1 Then Exit Sub
+        ' Mono raises CellEnter while Rows.Add is still filling the row, before its id is set.
+        If e.RowIndex = -1 OrElse dgvCan.Rows(e.RowIndex).Cells(0).Value Is Nothing Then Exit Sub
         ' foco is cleared here, so only the first event after entering the form is skipped.
         If foco Then foco = False : Exit Sub
         Me.cargaGrilla2(dgvCan.Rows(e.RowIndex).Cells(0).Value.ToString)

@@ -135,6 +135,12 @@ Partial Public Class frmMDIGeneral
                 If frmAdquisicion.Visible Then frmAdquisicion.tsslBar.Value = param.code
             Case CmdCodes.VALBEZA_ERROR
                 Msg("error", False, param.msg)
+            Case CmdCodes.VALBEZA_REQUEST_DATA
+                ' Recorrido de "Importar Circuito" leído de un .pla.
+                If param.code = CmdRxCodes.GET_ACQFILE_GPS_DATA Then
+                    frmGps.Mapa = param.d_object
+                    frmGps.LoadGraphic()
+                End If
         End Select
     End Sub
 
