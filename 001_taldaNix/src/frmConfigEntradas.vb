@@ -19,6 +19,9 @@ Public Class frmConfigEntradas
     Private Sub btnAnclar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
         Anclar = ConfigInternas.CIAnclar(sender, Anclar)
     End Sub
+    Private Sub btnFavori_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFavori.Click
+        Favori = ConfigInternas.CIFavorito(sender, Favori)
+    End Sub
     Private Sub frmConfigEntradas_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         e.Cancel = Not (ConfigInternas.frm_cerrar(frm_Cambio, Me))
     End Sub
@@ -124,7 +127,7 @@ Public Class frmConfigEntradas
             Habilitar()
         End If
     End Sub
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click, tsbActualizar.Click
         ConfigInternas.frms_btnGuardar(Me, False)
         frm_Load(Nothing, Nothing)
     End Sub
