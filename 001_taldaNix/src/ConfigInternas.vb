@@ -506,9 +506,7 @@ Module ConfigInternas
             AgregarXML("form", formu.Name, True)
             ' On first use, the True call creates an empty Form element and this call fills in its
             ' ten children, so the order of the two calls must stay. The form is not shown on this
-            ' call. Both calls load from PersonalFolder but save to "form.xml" relative to the
-            ' working directory. The second call finds the new element only when the two paths
-            ' name the same file.
+            ' call.
             AgregarXML("form", formu.Name, False)
 
         End If
@@ -650,7 +648,7 @@ Module ConfigInternas
                 End If
             Next
         End If
-        objectoXml.Save(arc & ".xml")
+        objectoXml.Save(PersonalFolder & arc & ".xml")
     End Sub
 
     ''' <summary>
@@ -1133,8 +1131,7 @@ Module ConfigInternas
     ''' <summary>
     ''' Adds a child named subnodo holding valor under /Ini/nodo, placed after its first child. With
     ''' subnodo empty, it adds an empty element named nodo there instead. /Ini/nodo must already
-    ''' exist. The result is saved to valores1.xml in the working directory, not under
-    ''' PersonalFolder.
+    ''' exist. The result is saved to valores1.xml under PersonalFolder.
     ''' </summary>
     Public Function XMLvarAgregar(ByVal nodo As String, ByVal subnodo As String, ByVal valor As String)
         Dim objectoXml As New Xml.XmlDocument
@@ -1156,7 +1153,7 @@ Module ConfigInternas
         End If
 
         nodito.InsertAfter(elemento, nodito.FirstChild)
-        objectoXml.Save("valores1.xml")
+        objectoXml.Save(PersonalFolder & "valores1.xml")
     End Function
 
     ''' <summary>
@@ -1174,7 +1171,7 @@ Module ConfigInternas
 
         elemento = objectoXml.CreateElement(nodo)
         nodito.InsertAfter(elemento, nodito.FirstChild)
-        objectoXml.Save("valores1.xml")
+        objectoXml.Save(PersonalFolder & "valores1.xml")
 
     End Function
 

@@ -555,6 +555,8 @@ Partial Public Class frmMDIGeneral
             End Select
 
 
+        Else
+            TAR_File_Save = File_Save_Abrir_42
         End If
 
         'Pregutnar si guarda o no los cambios cargar archivo

@@ -82,7 +82,7 @@ Module mdlMain
     End Sub
 
     Private Function frm_con_cambio(ByVal f As Form) As Boolean
-        Dim campo As System.Reflection.FieldInfo = f.GetType().GetField("frm_Cambio")
+        Dim campo As System.Reflection.FieldInfo = f.GetType().GetField("frm_Cambio", System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.IgnoreCase)
         Return campo IsNot Nothing AndAlso CBool(campo.GetValue(f))
     End Function
 #End Region

@@ -1,0 +1,203 @@
+Imports taldaNix
+Imports Taldavo
+Imports Taldavo.valbezaBConfig
+
+''' <summary>
+''' Configuration screens worked offline from the Taldavo main window: inputs and outputs, GPS,
+''' CAN bus, alarms and calendar.
+''' </summary>
+Public Class ConfigScreensATests
+    Inherits ConPrincipal
+
+    ''' <summary>The default form instances belong to the thread that asks, so this is read on the UI thread.</summary>
+    Private Shared ReadOnly Property F As taldaNix.My.MyProject.MyForms
+        Get
+            Return taldaNix.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>A click on a list's Config image (column 2): both the cell and its content are clicked.</summary>
+    Private Shared Sub Clic(ByVal g As DataGridView, ByVal r As Integer)
+        g.CurrentCell = g(2, r)
+        For Each evento As String In {"OnCellClick", "OnCellContentClick"}
+            GetType(DataGridView).GetMethod(evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(2, r)})
+        Next
+    End Sub
+
+    Private Shared Function Nombre(ByVal id As String) As String
+        Dim ci As New ChannelInfo
+        ConfigInternas.taldavo.GetInfoCH(id, ci)
+        Return ci.name
+    End Function
+
+    ''' <summary>In the channel picker, chooses its first channel as a user does.</summary>
+    Private Shared Sub PrimerCanal(ByVal d As Form)
+        If d Is F.frmCanales Then
+            F.frmCanales.lstCanal.SelectedIndex = 0
+            F.frmCanales.btnAceptar.PerformClick()
+        End If
+    End Sub
+
+    Private Shared Function Temporal(ByVal ext As String) As String
+        Return Path.Combine(Ui.Carpeta, Guid.NewGuid().ToString("N") & ext)
+    End Function
+
+    <Fact>
+    Public Sub Entradas_SalidaPwmCambiadaSeGuardaAlPasarAOtraFila()
+        Ui.Run(Sub()
+                   m.menuEntradas.PerformClick()
+                   Dim g = F.frmListaEntradasSalidas.dgvSalidasPWM
+                   F.frmListaEntradasSalidas.tsbSalidasPWM.PerformClick()
+                   Clic(g, 1)
+                   F.frmConfigSalidasPWM.txtNombre.Text = "Ventilador"
+                   Ui.Respuesta = DialogResult.Yes
+                   Clic(g, 0)
+                   Assert.Contains(Ui.Vistos, Function(v) v.Contains(ConfigInternas.frms_name("frmConfigSalidasPWM")))
+                   Assert.Equal("Ventilador", g(3, 1).Value)
+                   Assert.Equal(g(0, 0).Value, F.frmConfigSalidasPWM.lblId.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Entradas_NombreRepetidoSeRechaza()
+        Ui.Run(Sub()
+                   m.menuEntradas.PerformClick()
+                   Dim g = F.frmListaEntradasSalidas.dgvSalidas
+                   F.frmListaEntradasSalidas.tsbSalidas.PerformClick()
+                   Clic(g, 1)
+                   F.frmConfigSalidas.txtNombre.Text = CStr(g(3, 0).Value)
+                   F.frmConfigSalidas.btnAceptar.PerformClick()
+                   Assert.Contains(Ui.Vistos, Function(v) v.Contains("El nombre del canal ya existe."))
+                   Assert.Equal("", Nombre(CStr(g(0, 1).Value)))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Entradas_FavoritoDelEditorQuedaEnFormXml()
+        Ui.Run(Sub()
+                   m.menuEntradas.PerformClick()
+                   F.frmListaEntradasSalidas.tsbEntradasPulso.PerformClick()
+                   Clic(F.frmListaEntradasSalidas.dgvEntradasPulso, 0)
+                   F.frmConfigEntradasPulso.btnFavori.PerformClick()
+                   F.frmConfigEntradasPulso.Close()
+                   Dim x As New Xml.XmlDocument
+                   x.Load(Path.Combine(Ui.Carpeta, "taldaNix", "form.xml"))
+                   Assert.Equal("Si", x.SelectSingleNode("/Inicio/Form[@id='frmConfigEntradasPulso']/Favorito").InnerText)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Gps_LineaDeLlegadaGuardada()
+        Ui.Run(Sub()
+                   m.MenuGPS.PerformClick()
+                   Dim g = F.frmGps
+                   g.btnHabilitar.PerformClick()
+                   Ui.AntesDeCerrar = AddressOf PrimerCanal
+                   g.btnCanalRef1.PerformClick()
+                   g.txtNombre0.Text = "Receptor"
+                   g.txtCom2.Text = "12"
+                   g.txtOrient.Text = "90"
+                   g.btnAceptar.PerformClick()
+                   Dim sp As New CHSpecial
+                   ConfigInternas.taldavo.GetConfigCH("S01", sp)
+                   Assert.Equal(12090.0F, sp.value_ref3)
+                   Assert.Equal("L00", sp.ch_ref1)
+                   Assert.Equal("Receptor", Nombre("R00"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Can_ListaExportadaVuelveAlImportar()
+        Ui.Run(Sub()
+                   m.menuCANBus.PerformClick()
+                   Dim l = F.frmListaCAN
+                   Clic(l.dgvCan, 0)
+                   F.frmConfigCAN.txtNombre0.Text = "Motor"
+                   F.frmConfigCAN.txtDevice.Text = "291"
+                   F.frmConfigCAN.btnAceptar.PerformClick()
+                   Assert.Equal("Motor", l.dgvCan(3, 0).Value)
+                   Ui.Archivo = Temporal(".ctl")
+                   l.btnExportar.PerformClick()
+                   Ui.Respuesta = DialogResult.Yes
+                   l.btnEliminar.PerformClick()
+                   Assert.Equal("", Nombre("C01"))
+                   l.btnImportar.PerformClick()
+                   Assert.Equal("Motor", l.dgvCan(3, 0).Value)
+                   Dim c As New CHCANBus
+                   ConfigInternas.taldavo.GetConfigCH("C01", c)
+                   Assert.Equal(291UI, c.config.device)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Can_CanalExportadoSeImportaEnOtro()
+        Ui.Run(Sub()
+                   m.menuCANBus.PerformClick()
+                   Dim l = F.frmListaCAN
+                   Dim e = F.frmConfigCAN
+                   Clic(l.dgvCan, 0)
+                   e.txtDevice.Text = "512"
+                   Ui.Archivo = Temporal(".ccc")
+                   e.btnExportar.PerformClick()
+                   e.btnCancel.PerformClick()
+                   Clic(l.dgvCan, 1)
+                   e.btnImportar.PerformClick()
+                   Assert.Equal("512", e.txtDevice.Text)
+                   Dim c As New CHCANBus
+                   ConfigInternas.taldavo.GetConfigCH(CStr(l.dgvCan(0, 1).Value), c)
+                   Assert.Equal(512UI, c.config.device)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Alarmas_GuardadaSeVeEnListaYVuelveDelCca()
+        Ui.Run(Sub()
+                   m.menuAlarmas.PerformClick()
+                   Dim l = F.frmListaAlarmas
+                   Dim c = F.frmConfigAlarmas
+                   Clic(l.dgvAlarmas, 0)
+                   Ui.AntesDeCerrar = AddressOf PrimerCanal
+                   c.btnCanales1.PerformClick()
+                   c.txtNombre.Text = "Sobretemp"
+                   c.gridAlarmItemsUnique(2, 0).Value = "90"
+                   c.btnAceptar.PerformClick()
+                   Assert.Equal("Sobretemp", l.dgvAlarmas(3, 0).Value)
+                   Ui.Archivo = Temporal(".cca")
+                   c.btnExportar.PerformClick()
+                   Clic(l.dgvAlarmas, 1)
+                   c.btnImportar.PerformClick()
+                   c.txtNombre.Text = "Copia"
+                   c.btnAceptar.PerformClick()
+                   Dim a As New CHAlarm
+                   ConfigInternas.taldavo.GetConfigCH(CStr(l.dgvAlarmas(0, 1).Value), a)
+                   Assert.Equal("L00", a.ch_input)
+                   Assert.Equal(90.0F, a.items(0).vcomp_act)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Calendario_FechaGuardada()
+        Ui.Run(Sub()
+                   m.manuCalendario.PerformClick()
+                   Dim c = F.frmCalendario
+                   c.btnHabilitar.PerformClick()
+                   c.txtNombre.Text = "Feriados"
+                   c.btnNueva.PerformClick()
+                   Ui.AntesDeCerrar = Sub(d As Form)
+                                          If d Is F.frmCalendarioChSalida Then
+                                              F.frmCalendarioChSalida.txtNombre1.Text = "Luces"
+                                              F.frmCalendarioChSalida.btnSelec1.PerformClick()
+                                          End If
+                                      End Sub
+                   c.btnSelec.PerformClick()
+                   c.btnAgregar.PerformClick()
+                   c.btnAceptar.PerformClick()
+                   Dim cal As New CHCalendar
+                   ConfigInternas.taldavo.GetConfigCH(c.lblId.Text, cal)
+                   Assert.Equal("Feriados", Nombre(c.lblId.Text))
+                   Assert.Equal(1, cal.n_date)
+                   Assert.Equal(c.mCalendarDate.SelectionStart.Date, cal.dias(0).fecha.Date)
+               End Sub)
+    End Sub
+
+End Class

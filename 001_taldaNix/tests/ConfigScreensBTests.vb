@@ -1,0 +1,269 @@
+Imports System.Reflection
+Imports taldaNix
+Imports Taldavo
+Imports Taldavo.valbezaBConfig
+
+''' <summary>
+''' Configuration screens worked offline from the Taldavo Shift main window: counters, events,
+''' diagnostics, paddle shift, gear, shifts, panel control, control, scoring, acquisition channels,
+''' units and the event viewer.
+''' </summary>
+Public Class ConfigScreensBTests
+    Implements IDisposable
+    Private m As frmMDIGeneral = Ui.Run(Function() Ui.Principal(True))
+    Private F As taldaNix.My.MyProject.MyForms = Ui.Run(Function() taldaNix.My.MyProject.Forms)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.AntesDeCerrar = Nothing
+        Ui.Run(Sub() Ui.Cerrar(m))
+    End Sub
+
+    ''' <summary>Clicks a cell as the user does (the lists open a channel's editor from column 2).</summary>
+    Friend Shared Sub Clic(ByVal g As DataGridView, ByVal c As Integer, ByVal r As Integer)
+        g.CurrentCell = g(c, r)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(c, r)})
+    End Sub
+
+    Friend Shared Function Canal(ByVal id As String) As ChannelInfo
+        Dim ci As New ChannelInfo
+        ConfigInternas.taldavo.GetInfoCH(id, ci)
+        Return ci
+    End Function
+
+    ''' <summary>Opens row 0's editor from a list, renames the channel and saves with Aceptar.</summary>
+    Private Sub Renombrar(ByVal menu As ToolStripItem, ByVal g As DataGridView, ByVal editor As Form, ByVal txt As Object, ByVal aceptar As Object, ByVal nombre As String)
+        menu.PerformClick()
+        Clic(g, 2, 0)
+        Assert.True(editor.Visible)
+        txt.Text = nombre
+        aceptar.PerformClick()
+        Assert.Equal(nombre, g(3, 0).Value)
+        Assert.Equal(nombre, Canal(g(0, 0).Value).name)
+    End Sub
+
+    <Fact>
+    Public Sub Contadores_NombreGuardadoSeVeEnLista()
+        Ui.Run(Sub() Renombrar(m.manuContadores, F.frmListaContadores.dgvContadores, F.frmConfigContadores, F.frmConfigContadores.txtNombre, F.frmConfigContadores.btnAceptar, "Cuenta1"))
+    End Sub
+
+    <Fact>
+    Public Sub Contadores_CondicionSinCanalSeRechaza()
+        Ui.Run(Sub()
+                   m.manuContadores.PerformClick()
+                   Clic(F.frmListaContadores.dgvContadores, 2, 0)
+                   F.frmConfigContadores.btnAgregar.PerformClick()
+                   Assert.Contains(Ui.Vistos, Function(v) v.EndsWith(ConfigInternas.texto(6, 3, False)))
+                   Assert.Equal("", F.frmConfigContadores.dgvContadores(0, 0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Eventos_CerrarPreguntaYGuarda()
+        Ui.Run(Sub()
+                   m.menuEventos.PerformClick()
+                   Dim g = F.frmListaEventos.dgvEventos
+                   Clic(g, 2, 0)
+                   F.frmConfigEventos.txtNombre.Text = "Evento1"
+                   Ui.Respuesta = DialogResult.Yes
+                   F.frmConfigEventos.btnCerrar.PerformClick()
+                   Assert.Contains(Ui.Vistos, Function(v) v.Contains(ConfigInternas.frms_name("frmConfigEventos")))
+                   Assert.False(F.frmConfigEventos.Visible)
+                   Assert.Equal("Evento1", g(3, 0).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EventosAvanzados_NombreGuardadoSeVeEnLista()
+        Ui.Run(Sub() Renombrar(m.manuEventos, F.frmListaEventosAva.dgvEventosAva, F.frmConfigEventosAva, F.frmConfigEventosAva.txtNombre, F.frmConfigEventosAva.btnAceptar, "Avanzado1"))
+    End Sub
+
+    <Fact>
+    Public Sub Diagnostico_NombreGuardadoSeVeEnLista()
+        Ui.Run(Sub() Renombrar(m.menuDiagnóstico, F.frmListaDiagnostico.dgvDiagnostico, F.frmConfigDiagnostico, F.frmConfigDiagnostico.txtNombre, F.frmConfigDiagnostico.btnAceptar, "Diag1"))
+    End Sub
+
+    <Fact>
+    Public Sub ShiftDown_AbreF02YGuardaEnLaLista()
+        Ui.Run(Sub()
+                   m.menuPaddleShif.PerformClick()
+                   m.menuShiftDOWN.PerformClick()
+                   Assert.Equal("F02", F.frmConfigShifts.lblId.Text)
+                   F.frmConfigShifts.txtNombre.Text = "Baja"
+                   F.frmConfigShifts.btnAceptar.PerformClick()
+                   Assert.Equal("Baja", F.frmListaShiftsPaddle.grilla(3, 1).Value)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Valvulas_FuncionGuardada()
+        Ui.Run(Sub()
+                   m.menuPaddleShif.PerformClick()
+                   F.frmListaShiftsPaddle.btnValves.PerformClick()
+                   Dim g = F.frmListaShiftsPaddle.grilla
+                   Clic(g, 2, 0)
+                   Dim v = F.frmConfigValves
+                   v.cboFun.SelectedIndex = 1 - v.cboFun.SelectedIndex
+                   v.btnAceptar.PerformClick()
+                   Dim cnf As New CHPShift
+                   ConfigInternas.taldavo.GetConfigCH(g(0, 0).Value, cnf)
+                   Assert.Equal(PSHF_VALVES_FUNC(v.cboFun.SelectedIndex), CType(cnf.config, CHPShift_Valves).function)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MaestroPaddleShift_NombreGuardado()
+        Ui.AntesDeCerrar = Sub(dlg)
+                               If TypeOf dlg Is frmConfigMasterPadleShif Then
+                                   F.frmConfigMasterPadleShif.txtNombre.Text = "Maestro"
+                                   F.frmConfigMasterPadleShif.btnAceptar.PerformClick()
+                               End If
+                           End Sub
+        Ui.Run(Sub()
+                   m.menuPaddleShif.PerformClick()
+                   F.frmListaShiftsPaddle.btnConfigOtro.PerformClick()
+                   Assert.Equal("Maestro", Canal("F00").name)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Gear_CantidadDeMarchasGuardada()
+        Ui.AntesDeCerrar = Sub(dlg)
+                               If TypeOf dlg Is frmConfigGear Then
+                                   F.frmConfigGear.cboMarchas.SelectedIndex = 2
+                                   F.frmConfigGear.btnAceptar.PerformClick()
+                               End If
+                           End Sub
+        Ui.Run(Sub()
+                   m.menuGear.PerformClick()
+                   Dim cnf As New CHSystem
+                   ConfigInternas.taldavo.GetConfigCH("Y00", cnf)
+                   Assert.Equal(8, CInt(CType(cnf.config, CHSystem_Gear).cant_gear))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PanelControl_CerrarPreguntaYGuarda()
+        Ui.Run(Sub()
+                   m.menuPanelControl.PerformClick()
+                   Dim p = F.frmConfigChInternoControl
+                   p.btnHabilitar.PerformClick()
+                   p.txtNombre1.Text = "Ctrl"
+                   Ui.Respuesta = DialogResult.Yes
+                   p.Close()
+                   Assert.False(p.Visible)
+                   Assert.Equal("Ctrl", Canal("S12").name)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Control_EditarYGuardar()
+        Ui.Run(Sub()
+                   m.manuControl.PerformClick()
+                   F.frmControl.btnHabilitar.PerformClick()
+                   F.frmControl.txtNombre1.Text = "Adq"
+                   F.frmControl.btnAceptar.PerformClick()
+                   Assert.Equal("Adq", Canal("S02").name)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Scoring_EditarSinEquipoSeNiega()
+        Ui.Run(Sub()
+                   m.manuScoring.PerformClick()
+                   F.frmScoring.btnHabilitar.PerformClick()
+                   Assert.False(F.frmScoring.gb1.Enabled)
+                   Assert.Equal("&Editar", F.frmScoring.btnHabilitar.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CanalesAdquisicion_CambiarFrecuencia()
+        Ui.Run(Sub()
+                   m.menuCanales.PerformClick()
+                   Dim c = F.frmCanalesAdquisicion
+                   c.dgv.ClearSelection()
+                   c.dgv.Rows(0).Selected = True
+                   c.cboAdq.SelectedIndex = 3
+                   c.btnCambiar.PerformClick()
+                   Assert.Equal(ADQ_SAMPLING(3), ConfigInternas.taldavo.list_ch_adq(0).f_muestreo)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Unidades_GuardaYRechazaUnidadVacia()
+        Ui.Run(Sub()
+                   m.menuUnidades.PerformClick()
+                   Dim u = F.frmUnidadConfig
+                   Dim editar = Sub(c As Integer, r As Integer, t As String)
+                                    u.grilla.CurrentCell = u.grilla(c, r)
+                                    u.grilla.BeginEdit(True)
+                                    u.grilla.EditingControl.Text = t
+                                    u.grilla.EndEdit()
+                                End Sub
+                   Dim archivo = ConfigInternas.PersonalFolder & "unidades.xml"
+                   editar(2, 0, "Cambiada")
+                   u.btnAceptar.PerformClick()
+                   Assert.Contains("<Descripcion>Cambiada</Descripcion>", File.ReadAllText(archivo))
+                   editar(1, 0, "")
+                   u.btnAceptar.PerformClick()
+                   Assert.Contains(Ui.Vistos, Function(v) v.Contains("Cada unidad debe tener Tipo y Unidad"))
+                   Assert.Contains("<Descripcion>Cambiada</Descripcion>", File.ReadAllText(archivo))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VisorEventos_LimpiarVaciaLaLista()
+        Ui.Run(Sub()
+                   ConfigInternas.ReadXML("", F.frmVisorEventos, True)
+                   F.frmVisorEventos.lst1.Items.Add("evento")
+                   F.frmVisorEventos.btnLimpiar.PerformClick()
+                   Assert.Equal(0, F.frmVisorEventos.lst1.Items.Count)
+               End Sub)
+    End Sub
+End Class
+
+''' <summary>OBD2 screens, which the Taldavo (NG) configuration holds.</summary>
+Public Class ConfigScreensBTaldavoTests
+    Inherits ConPrincipal
+    Private F As taldaNix.My.MyProject.MyForms = Ui.Run(Function() taldaNix.My.MyProject.Forms)
+
+    <Fact>
+    Public Sub OBD2_PidFueraDeRangoSeRechazaYValidoSeGuarda()
+        Ui.Run(Sub()
+                   m.menuOBD2.PerformClick()
+                   Dim g = F.frmListaOBD2.dgvOBD2
+                   ConfigScreensBTests.Clic(g, 2, 0)
+                   Dim o = F.frmConfigOBD2
+                   o.txtPid.Text = "70000"
+                   Assert.False(o.Guardar(False))
+                   Assert.Contains(Ui.Vistos, Function(v) v.EndsWith(ConfigInternas.texto(16, 1, False)))
+                   o.txtNombre.Text = "Rpm"
+                   o.txtPid.Text = "12"
+                   o.btnAceptar.PerformClick()
+                   Dim cnf As New CHOBD2
+                   ConfigInternas.taldavo.GetConfigCH(g(0, 0).Value, cnf)
+                   Assert.Equal(12, CInt(CType(cnf.config, CHOBD2_SubCH).pid))
+                   Assert.Equal("Rpm", g(3, 0).Value)
+                   F.frmListaOBD2.btnHabilitar.PerformClick()
+                   Assert.Equal(1, CInt(ConfigScreensBTests.Canal(g(0, 0).Value).status))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MaestroOBD2_GruposGuardados()
+        Ui.AntesDeCerrar = Sub(dlg)
+                               If TypeOf dlg Is frmConfigMasterOBD2 Then
+                                   F.frmConfigMasterOBD2.dgvOBD2(1, 0).Value = True
+                                   F.frmConfigMasterOBD2.btnAceptar.PerformClick()
+                               End If
+                           End Sub
+        Ui.Run(Sub()
+                   m.menuOBD2.PerformClick()
+                   F.frmListaOBD2.btnConfigOtro.PerformClick()
+                   Dim cnf As New CHOBD2
+                   ConfigInternas.taldavo.GetConfigCH("B00", cnf)
+                   Assert.Equal(1, CInt(CType(CType(cnf.config, CHOBD2_Master).config, CHOBD2_KW1281).bloques(0)))
+               End Sub)
+        Ui.AntesDeCerrar = Nothing
+    End Sub
+End Class
