@@ -744,13 +744,13 @@ Module ConfigStatus
 
     ''' <summary>
     ''' The immediate return code of ProcessCmd goes to resultProcessCmd, which shows a message for
-    ''' busy, denied and error results.
+    ''' busy, denied and error results; its answer is returned.
     ''' </summary>
     Public Function lst_cmd_new(ByVal frm As Int32, ByVal cmd As talraRia.CmdRxCodes, ByVal obj As Object)
         Log("lst_cmd_new", "CMD: " & cmd.ToString())
         Dim st As talraRia.ProcCodes
         st = taldavo.ProcessCmd(cmd, obj)
-        resultProcessCmd(st)
+        Return resultProcessCmd(st)
 
     End Function
 #End Region

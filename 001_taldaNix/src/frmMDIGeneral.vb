@@ -154,7 +154,7 @@ Partial Public Class frmMDIGeneral
                         frms_resut = 2
                         frms_guardar_todo()
                     End If
-                    If faltaGuardar Then guardar_config()
+                    If faltaGuardar AndAlso Not guardar_config() Then e.Cancel = True
             End Select
         ElseIf MessageBox.Show(texto(15, 33), texto(0, 7), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             e.Cancel = True
@@ -298,7 +298,7 @@ Partial Public Class frmMDIGeneral
         Else
             TAR_File_Save = File_Save
         End If
-        lst_cmd_new(15, CmdRxCodes.SAVE_FILE_CONFIG, fileOpen)
+        If Not lst_cmd_new(15, CmdRxCodes.SAVE_FILE_CONFIG, fileOpen) Then Return False
         Reciente_agregar(fileOpen)
         Return True
     End Function
@@ -316,7 +316,7 @@ Partial Public Class frmMDIGeneral
         If ofdAbrir.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         If Not guardar_pendientes(texto(15, 40, False)) Then Exit Sub
         TAR_File_Save = File_Save_Abrir_42
-        lst_cmd_new(15, CmdRxCodes.LOAD_FILE_CONFIG, ofdAbrir.FileName)
+        If Not lst_cmd_new(15, CmdRxCodes.LOAD_FILE_CONFIG, ofdAbrir.FileName) Then Exit Sub
         fileOpen = ofdAbrir.FileName
         Reciente_agregar(fileOpen)
     End Sub

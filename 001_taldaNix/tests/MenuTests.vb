@@ -24,7 +24,8 @@ Public Class MenuTests
                    Dim info As New valbezaBConfig.ChannelInfo
                    ConfigInternas.taldavo.GetInfoCH(0, info)
                    ConfigInternas.taldavo.SetNameCH(info.id, "PRUEBA1")
-                   Dim guardados = Nombres()
+                   ' The file keeps 14 characters of a name; some default names are longer.
+                   Dim guardados = Nombres().ConvertAll(Function(n) Left(n, 14))
                    Ui.Archivo = arc
                    m.menuGuardar.PerformClick()
                    Assert.True(File.Exists(arc))

@@ -4693,7 +4693,7 @@ namespace Taldavo
                         paramUi.cmd = CmdCodes.VALBEZA_CHANGE_CONFIG;
                         paramUi.data = null;
                         paramUi.msg = "";
-                        paramUi.status = ProcCodes.OK;
+                        paramUi.status = ret;
                         UiInvoke();
                     }
                     catch (Exception ex)
@@ -4725,7 +4725,7 @@ namespace Taldavo
                         paramUi.cmd = CmdCodes.VALBEZA_CHANGE_CONFIG;
                         paramUi.data = null;
                         paramUi.msg = "";
-                        paramUi.status = ProcCodes.OK;
+                        paramUi.status = ret;
                         UiInvoke();
                     }
                     catch (Exception ex)
