@@ -25,6 +25,7 @@ namespace Taldavo
         static readonly string[] PROTOCOL = { "3.00", "3.01", "4.00", "3.02", "5.00" };
         static readonly string[] FIRMWARE = { "7.02", "3.00", "3.00", "3.10", "1.00" };
         const string SERIAL = "00001234";
+        const int USER_SLOTS = 8;
 
         static StandInUnit unit;
 
@@ -52,7 +53,8 @@ namespace Taldavo
         bool plugged;
 
         /// <summary>
-        /// Called when the USB library starts: plugs in the unit the environment names, if any.
+        /// Called when the USB library starts: plugs in the unit the environment names, if any, and
+        /// pulls out one it no longer names; plugged in again, the same unit keeps what it holds.
         /// </summary>
         internal static void Attach()
         {
@@ -60,15 +62,17 @@ namespace Taldavo
             string name = Environment.GetEnvironmentVariable("TALDAVO_STANDIN");
             if (String.IsNullOrEmpty(name) || !Enum.TryParse("TALDAVO_" + name.ToUpperInvariant(), out mdl)
                 || mdl < valbezaDevice.DevCodes.TALDAVO_NG || mdl >= valbezaDevice.DevCodes.CANT)
-                return;
+                mdl = valbezaDevice.DevCodes.CANT;
             lock (typeof(StandInUnit))
             {
-                if (unit != null && unit.model == mdl)
+                if (unit != null && unit.model != mdl && unit.plugged)
+                    unit.Unplug(true);
+                if (mdl == valbezaDevice.DevCodes.CANT)
                     return;
-                if (unit != null)
-                    unit.Unplug(false);
-                unit = new StandInUnit(mdl);
-                unit.Plug(false);
+                if (unit == null || unit.model != mdl)
+                    unit = new StandInUnit(mdl);
+                if (!unit.plugged)
+                    unit.Plug(true);
             }
         }
 
@@ -79,6 +83,9 @@ namespace Taldavo
             port = new USBDeviceInfo(VID, PID[m], BCD[m], Write, Read);
             users.Add(new string[] { Environment.GetEnvironmentVariable("TALDAVO_STANDIN_USER") ?? "admin",
                 Environment.GetEnvironmentVariable("TALDAVO_STANDIN_PASS") ?? "admin", ((uint)valbezaDef.AccessMask.ADMIN_MASK).ToString() });
+            // the other user slots hold plain users with no rights: a user is added by writing one
+            while (users.Count < USER_SLOTS)
+                users.Add(new string[] { "usuario" + users.Count, "", "0" });
             mem["C1"] = DefaultConfig();
             byte[] b = null;
             new valbezaBInfo().GenInfo(ref b, 0);
@@ -123,6 +130,9 @@ namespace Taldavo
         void Unplug(bool notify)
         {
             plugged = false;
+            // the next connection starts with nobody logged in
+            user = "";
+            access = 0;
             lock (USBDevice.plugged)
                 USBDevice.plugged.Remove(port);
             if (notify)

@@ -154,7 +154,7 @@ Public Class frmAdquisicion
                 ' eliminamos el nodo con el marcador
                 e.Node.FirstNode.Remove()
                 ' Creamos una instancia con la ruta contenida en el nodo pulsado
-                Dim Dir As New DirectoryInfo(e.Node.FullPath)
+                Dim Dir As New DirectoryInfo(e.Node.FullPath & "\")
                 ' Mandamos llamar a la funcion que rellena el preview
                 Fill(Dir, e.Node)
             End If
@@ -174,12 +174,14 @@ Public Class frmAdquisicion
             ' Only ready fixed drives are listed. Removable and network drives never appear.
             If unidades(i).IsReady AndAlso unidades(i).DriveType = DriveType.Fixed Then
                 ' Drive names look like "C:\", so the root text becomes "C:". Child FullPath
-                ' values then come out as "C:\Datos", the same form as path_save.
+                ' values then come out as "C:\Datos", the same form as path_save. A root "/"
+                ' gives an empty root text, so its children read "\Datos"; a folder is read
+                ' from its path with "\" added, which also names the root itself.
                 Dim FullPath As String = unidades(i).Name
                 Dim Dir As New DirectoryInfo(FullPath)
                 If Dir.Exists Then
                     ' Rescatamos el nombre de la ruta usando el metodo split
-                    Dim SplitDir() As String = FullPath.Split("\")
+                    Dim SplitDir() As String = FullPath.Split("\"c, "/"c)
                     ' Creamos una instancia del TreeNode con el nombre de la ruta en el primer indice de la matriz
                     Dim RootNode As New TreeNode(SplitDir(0))
                     ' Agregamos el nodo al treeview
@@ -751,7 +753,7 @@ Public Class frmAdquisicion
     Private Sub RecNodoSelect()
         ' Children are rebuilt from disk so the new folder appears.
         treeSaveFile.SelectedNode.Nodes.Clear()
-        Dim Dir As New DirectoryInfo(treeSaveFile.SelectedNode.FullPath)
+        Dim Dir As New DirectoryInfo(treeSaveFile.SelectedNode.FullPath & "\")
         Fill(Dir, treeSaveFile.SelectedNode)
     End Sub
 

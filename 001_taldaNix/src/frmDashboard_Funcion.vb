@@ -319,7 +319,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnInicio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInicio.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             ' SET_reint is cleared before each new command so that retries count from zero for
             ' this command only.
             SET_ide = 2
@@ -330,7 +330,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnPausa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPausa.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             SET_ide = 2
             SET_reint = 0
             SET_valor = 2
@@ -339,7 +339,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnParada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnParada.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             SET_ide = 2
             SET_reint = 0
             SET_valor = 0
@@ -366,7 +366,7 @@ Public Class frmDashboard_Funcion
     End Function
 
     Private Sub btnNinguno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNinguno.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             SET_ide = 1
             SET_reint = 0
             SET_valor = 0
@@ -375,7 +375,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnPotenVirtual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPotenVirtual.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             SET_ide = 1
             SET_reint = 0
             SET_valor = 5
@@ -384,7 +384,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnCanalInterno1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCanalInterno1.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             SET_ide = 1
             SET_reint = 0
             SET_valor = 1
@@ -393,7 +393,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnCanalInterno2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCanalInterno2.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             SET_ide = 1
             SET_reint = 0
             SET_valor = 2
@@ -402,7 +402,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnCanalInterno3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCanalInterno3.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             SET_ide = 1
             SET_reint = 0
             SET_valor = 3
@@ -445,13 +445,13 @@ Public Class frmDashboard_Funcion
     End Sub
 
     Private Sub btnModoNormal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModoNormal.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             Call lst_cmd_new(101, talraRia.CmdRxCodes.SET_MODE_TESTING, False) 'modo normal
         End If
     End Sub
 
     Private Sub btnModoPrueba_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModoPrueba.Click
-        If Not EquipoOn() Then
+        If EquipoOn() Then
             Call lst_cmd_new(101, talraRia.CmdRxCodes.SET_MODE_TESTING, True) 'modo test 
         End If
     End Sub
