@@ -892,7 +892,8 @@ Public Class frmGenSegnal
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            lst_cmd_new(102, talraRia.CmdRxCodes.LOAD_FILE_GEN_SIGNAL, OpenFileDialog1.FileName)
+            ' The library loads the file at once and reports nothing, so the screen is reloaded here.
+            If lst_cmd_new(102, talraRia.CmdRxCodes.LOAD_FILE_GEN_SIGNAL, OpenFileDialog1.FileName) Then Form1_Load(Nothing, Nothing)
         End If
 
         no_accion = False

@@ -1,0 +1,176 @@
+Imports System.Threading
+Imports taldaNix
+Imports Taldavo
+
+''' <summary>
+''' Issue 7: the rest of the unit's jobs from the Taldavo Shift main window (stand-in Shift VALBEZA)
+''' and the calibration of the NG unit, as the user "super", the stand-in's first user here.
+''' </summary>
+Public Class UnitJobsCTests
+    Implements IDisposable
+
+    Private m As frmMDIGeneral
+
+    ''' <summary>Plugs in a new stand-in of the model, opens its main window and logs in as "super".</summary>
+    Private Sub Conectar(ByVal modelo As String)
+        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_USER", "super")
+        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_PASS", "super")
+        Unidad("BT")
+        Unidad(modelo)
+        m = Ui.Run(Function() Ui.Principal(modelo <> "NG"))
+        Assert.True(Esperar(Function() m.menuUsuarios.Enabled))
+        Ui.AntesDeCerrar = Sub(f)
+                               If TypeOf f Is frmLogin Then
+                                   Dim l = DirectCast(f, frmLogin)
+                                   l.cboNombre.Text = "super"
+                                   l.txtPass.Text = "super"
+                                   l.btnAceptar.PerformClick()
+                               End If
+                           End Sub
+        Ui.Run(Sub() m.btnLogin.PerformClick())
+        Assert.True(Esperar(Function() ConfigInternas.taldavo.info.username = "super"))
+        Ui.AntesDeCerrar = Nothing
+    End Sub
+
+    ''' <summary>Closes the window; the next unit plugged in starts anew with its usual user.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If m IsNot Nothing Then Ui.Run(Sub() Ui.Cerrar(m))
+        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_USER", Nothing)
+        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_PASS", Nothing)
+        Unidad("BT")
+        Unidad(Nothing)
+    End Sub
+
+    Private Shared Sub Unidad(ByVal modelo As String)
+        Environment.SetEnvironmentVariable("TALDAVO_STANDIN", modelo)
+        Using l As New CyUSB.USBDeviceList(0)
+        End Using
+    End Sub
+
+    Private Shared Function Esperar(ByVal cond As Func(Of Boolean)) As Boolean
+        For i As Integer = 1 To 100
+            If Ui.Run(cond) Then Return True
+            Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+
+    ''' <summary>The channel's last value read from the unit (NaN while none came).</summary>
+    Private Shared Function Valor(ByVal id As String) As Single
+        Dim info As New valbezaBConfig.ChannelInfo
+        ConfigInternas.taldavo.GetInfoCHMonitor(id, info)
+        Return If(info.sts_mon, info.value, Single.NaN)
+    End Function
+
+    ''' <summary>
+    ''' Monitor Shift: the paddle-shift master is enabled in its "Configuración" dialog and the
+    ''' configuration sent; the graph's F00 curve then follows the unit's value.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitorShift_sigue_el_canal_enviado()
+        Conectar("SHIFT_VALBEZA")
+        Dim curva As ZedGraph.CurveItem = Nothing
+        Ui.Respuesta = DialogResult.Yes
+        Ui.AntesDeCerrar = Sub(f)
+                               If TypeOf f Is frmConfigMasterPadleShif Then
+                                   Dim c = DirectCast(f, frmConfigMasterPadleShif)
+                                   c.btnEstado.PerformClick()
+                                   c.btnAceptar.PerformClick()
+                               End If
+                           End Sub
+        Ui.Run(Sub()
+                   m.btnPaddleShift2.PerformClick()
+                   taldaNix.My.MyProject.Forms.frmListaShiftsPaddle.btnConfigOtro.PerformClick()
+                   m.btnEnviar.PerformClick()
+                   m.btnMonitorShift.PerformClick()
+                   curva = taldaNix.My.MyProject.Forms.frmMonitorShift.zgcShift.GraphPane.CurveList(0)
+                   Assert.StartsWith("F00", curva.Label.Text)
+               End Sub)
+        Assert.True(Esperar(Function() curva.Points.Count > 1 AndAlso curva.Points(curva.Points.Count - 1).Y = Valor("F00")))
+    End Sub
+
+    ''' <summary>Scoring's own Reset writes 0 to the ticked bands E01-E08 on the unit.</summary>
+    <Fact>
+    Public Sub Scoring_reset_pone_las_bandas_a_cero()
+        Conectar("SHIFT_VALBEZA")
+        Ui.Respuesta = DialogResult.Yes
+        Ui.Run(Sub()
+                   m.btnScoring2.PerformClick()
+                   taldaNix.My.MyProject.Forms.frmScoring.btnReset.PerformClick()
+               End Sub)
+        Assert.True(Esperar(Function() Enumerable.Range(1, 8).All(Function(i) Valor("E0" & i) = 0)))
+    End Sub
+
+    ''' <summary>
+    ''' Live buttons: Control's RPM limit changes in edit mode with the unit's rights and is saved;
+    ''' Gear's Obtener copies the live value of the chosen input channel into the selected gear.
+    ''' </summary>
+    <Fact>
+    Public Sub Control_y_Gear_usan_el_equipo()
+        Conectar("SHIFT_VALBEZA")
+        Ui.Run(Sub()
+                   m.btncontrol.PerformClick()
+                   Dim c = taldaNix.My.MyProject.Forms.frmControl
+                   c.btnHabilitar.PerformClick()
+                   c.nupRpmLimit.Value += 500
+                   c.btnAceptar.PerformClick()
+                   Dim s As New valbezaBConfig.CHSpecial
+                   ConfigInternas.taldavo.GetConfigCH("S00", s)
+                   Assert.Equal(CSng(c.nupRpmLimit.Value), s.value_ref1)
+               End Sub)
+        Dim g As frmConfigGear = Nothing
+        Ui.AntesDeCerrar = Sub(f)
+                               If TypeOf f Is frmConfigGear Then
+                                   g = f
+                                   Ui.Respuesta = DialogResult.None
+                               ElseIf TypeOf f Is frmCanales Then
+                                   Dim l = DirectCast(f, frmCanales)
+                                   l.lstCanal.SelectedIndex = Enumerable.Range(0, l.lstCanal.Items.Count).First(Function(i) l.lstCanal.Items(i).ItemData = "M00")
+                                   l.btnAceptar.PerformClick()
+                               End If
+                           End Sub
+        m.BeginInvoke(New Action(AddressOf m.btnGear2.PerformClick))
+        Assert.True(Esperar(Function() g IsNot Nothing))
+        Ui.Run(Sub() g.btnCanales1.PerformClick())
+        Assert.True(Esperar(Function() g.lblValorActual.Text <> ""))
+        Ui.Run(Sub()
+                   ' a user's click on a gear's calibration cell
+                   GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.grilla, {New DataGridViewCellEventArgs(1, 2)})
+                   g.btnObtener.PerformClick()
+                   Assert.Equal(g.lblValorActual.Text, CStr(g.grilla(1, 2).Value))
+                   Ui.AntesDeCerrar = Nothing
+                   Ui.Respuesta = DialogResult.Cancel
+               End Sub)
+        Assert.True(Esperar(Function() Not g.Visible))
+    End Sub
+
+    ''' <summary>Signal generator, offline: the waveform exported to a .gsl file comes back on import.</summary>
+    <Fact>
+    Public Sub GenSenal_exporta_e_importa_gsl()
+        m = Ui.Run(Function() Ui.Principal(True))
+        Dim arc = Path.Combine(Ui.Carpeta, "senal.gsl")
+        Ui.Run(Sub()
+                   m.btnGenSignal.PerformClick()
+                   Dim g = taldaNix.My.MyProject.Forms.frmGenSegnal
+                   g.txtcic.Text = "7"
+                   Ui.Archivo = arc
+                   g.btnExportar.PerformClick()
+                   Assert.True(File.Exists(arc))
+                   g.txtcic.Text = "9"
+                   g.btnImportar.PerformClick()
+                   Assert.Equal("7", g.txtcic.Text)
+               End Sub)
+    End Sub
+
+    ''' <summary>Inputs/outputs' Calib, shown only to "super", starts the NG unit's calibration.</summary>
+    <Fact>
+    Public Sub Calib_de_entradas_para_super()
+        Conectar("NG")
+        Ui.Run(Sub()
+                   m.btnEntradasSalidas.PerformClick()
+                   Dim l = taldaNix.My.MyProject.Forms.frmListaEntradasSalidas
+                   Assert.True(l.tsbCalib.Available)
+                   l.tsbCalib.PerformClick()
+               End Sub)
+    End Sub
+End Class
