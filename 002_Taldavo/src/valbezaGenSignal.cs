@@ -253,34 +253,11 @@ namespace Taldavo
                 FileInfo file = new FileInfo(fullname);
 
                 //Actualizar el nombre de la configuracion
-                string name = file.Name.Substring(0, file.Name.Length - file.Extension.Length);
-                if (name.Length > valbezaBConfig.TAM_NAME_FILE_TEXT)
-                    name = name.Substring(0, valbezaBConfig.TAM_NAME_FILE_TEXT);
-                if (name.Length > 0)
-                    _header.name = name;
+                _header.name = NameFromFile(file, _header.name);
 
                 byte[] sbuf = null;
                 SaveConfig(ref sbuf, 1);
-
-                //Almacena modelo/firw + CRC
-                int off = sbuf.Length;
-                Array.Resize<byte>(ref sbuf, off + 60 + 60 + 2);
-                Convertion.String_to_Byte(_header.model, ref sbuf, off, 60);
-                off += 60;
-                Convertion.String_to_Byte(_header.firmware, ref sbuf, off, 60);
-                off += 60;
-                UInt16 crc = 0xFFFF;
-                valbezaDef.CalculeCRC(sbuf, 0, off, ref crc);
-                Convertion.UInt16_to_Byte(crc, ref sbuf, off, 1);
-                off += 2;
-
-                if (file.Exists)
-                    file.Delete();
-
-                //Escribe datos
-                BinaryWriter writer = new BinaryWriter(file.OpenWrite());
-                writer.BaseStream.Write(sbuf, 0, off);
-                writer.Close();
+                WriteFileCRC(file, sbuf, _header);
                 return true;
             }
             catch
@@ -296,30 +273,12 @@ namespace Taldavo
         {
             try
             {
-                FileInfo file = new FileInfo(fullname);
-                if (file.Exists == false)
+                byte[] sbuf = null;
+                int tam = ReadFileCRC(fullname, 1, ref sbuf);
+                if (tam < 0)
                     return false;
 
-                BinaryReader reader = new BinaryReader(file.OpenRead());
-                int fsize = (int)reader.BaseStream.Length;
-                if (fsize <= valbezaDef.TAM_ADDINFO_FILE)
-                {
-                    reader.Close();
-                    return false;
-                }
-                byte[] sbuf = new byte[fsize];
-                reader.BaseStream.Read(sbuf, 0, fsize);
-                reader.Close();
-
-                //Verificar CRC
-                UInt16 crc1 = 0;
-                Convertion.Byte_to_UInt16_NO_Swap(sbuf, fsize - 2, ref crc1, 1);
-                UInt16 crc = 0xFFFF;
-                valbezaDef.CalculeCRC(sbuf, 0, fsize - 2, ref crc);
-                if (crc != crc1)
-                    return false;
-
-                return LoadConfig(sbuf, fsize - valbezaDef.TAM_ADDINFO_FILE, 1);
+                return LoadConfig(sbuf, tam, 1);
             }
             catch
             {
@@ -339,6 +298,79 @@ namespace Taldavo
             if (src.marks != null)
                 dst.marks = (UInt16[])src.marks.Clone();
             return dst;
+        }
+
+        /*****************************************************************/
+        // Comunes a los archivos *.gsl y *.smd (también los usa valbezaMultiGen)
+
+        /// <summary>
+        /// Nombre de la configuración tomado del nombre del archivo (sin extensión); si queda vacío
+        /// se mantiene el actual.
+        /// </summary>
+        internal static string NameFromFile(FileInfo file, string actual)
+        {
+            string name = file.Name.Substring(0, file.Name.Length - file.Extension.Length);
+            if (name.Length > valbezaBConfig.TAM_NAME_FILE_TEXT)
+                name = name.Substring(0, valbezaBConfig.TAM_NAME_FILE_TEXT);
+            return (name.Length > 0) ? name : actual;
+        }
+
+        /// <summary>
+        /// Escribe el archivo: datos + modelo/firw (60 + 60) + CRC.
+        /// </summary>
+        internal static void WriteFileCRC(FileInfo file, byte[] sbuf, valbezaDef.HeaderFiles header)
+        {
+            //Almacena modelo/firw + CRC
+            int off = sbuf.Length;
+            Array.Resize<byte>(ref sbuf, off + 60 + 60 + 2);
+            Convertion.String_to_Byte(header.model, ref sbuf, off, 60);
+            off += 60;
+            Convertion.String_to_Byte(header.firmware, ref sbuf, off, 60);
+            off += 60;
+            UInt16 crc = 0xFFFF;
+            valbezaDef.CalculeCRC(sbuf, 0, off, ref crc);
+            Convertion.UInt16_to_Byte(crc, ref sbuf, off, 1);
+            off += 2;
+
+            if (file.Exists)
+                file.Delete();
+
+            //Escribe datos
+            BinaryWriter writer = new BinaryWriter(file.OpenWrite());
+            writer.BaseStream.Write(sbuf, 0, off);
+            writer.Close();
+        }
+
+        /// <summary>
+        /// Lee el archivo (inverso de WriteFileCRC) y verifica el CRC. Devuelve el tamaño de los datos
+        /// (sin modelo/firw + CRC), o -1 si no existe, tiene menos de tam_min datos o el CRC no coincide.
+        /// </summary>
+        internal static int ReadFileCRC(string fullname, int tam_min, ref byte[] sbuf)
+        {
+            FileInfo file = new FileInfo(fullname);
+            if (file.Exists == false)
+                return -1;
+
+            BinaryReader reader = new BinaryReader(file.OpenRead());
+            int fsize = (int)reader.BaseStream.Length;
+            if (fsize < tam_min + valbezaDef.TAM_ADDINFO_FILE)
+            {
+                reader.Close();
+                return -1;
+            }
+            sbuf = new byte[fsize];
+            reader.BaseStream.Read(sbuf, 0, fsize);
+            reader.Close();
+
+            //Verificar CRC
+            UInt16 crc1 = 0;
+            Convertion.Byte_to_UInt16_NO_Swap(sbuf, fsize - 2, ref crc1, 1);
+            UInt16 crc = 0xFFFF;
+            valbezaDef.CalculeCRC(sbuf, 0, fsize - 2, ref crc);
+            if (crc != crc1)
+                return -1;
+
+            return fsize - valbezaDef.TAM_ADDINFO_FILE;
         }
 
         #endregion

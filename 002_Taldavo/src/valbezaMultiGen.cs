@@ -303,41 +303,17 @@ namespace Taldavo
                 FileInfo file = new FileInfo(fullname);
 
                 //Actualizar el nombre de la configuracion
-                string name = file.Name.Substring(0, file.Name.Length - file.Extension.Length);
-                if (name.Length > valbezaBConfig.TAM_NAME_FILE_TEXT)
-                    name = name.Substring(0, valbezaBConfig.TAM_NAME_FILE_TEXT);
-                if (name.Length > 0)
-                    _header.name = name;
+                _header.name = valbezaGenSignal.NameFromFile(file, _header.name);
 
                 byte[] bcnf = null;
                 byte[] bdata = null;
                 SaveConfig(ref bcnf, 1);
                 SaveData(ref bdata, 1);
 
-                byte[] sbuf = new byte[bcnf.Length + bdata.Length + 60 + 60 + 2];
-                int off = 0;
-                Array.Copy(bcnf, 0, sbuf, off, bcnf.Length);
-                off += bcnf.Length;
-                Array.Copy(bdata, 0, sbuf, off, bdata.Length);
-                off += bdata.Length;
-
-                //Almacena modelo/firw + CRC
-                Convertion.String_to_Byte(_header.model, ref sbuf, off, 60);
-                off += 60;
-                Convertion.String_to_Byte(_header.firmware, ref sbuf, off, 60);
-                off += 60;
-                UInt16 crc = 0xFFFF;
-                valbezaDef.CalculeCRC(sbuf, 0, off, ref crc);
-                Convertion.UInt16_to_Byte(crc, ref sbuf, off, 1);
-                off += 2;
-
-                if (file.Exists)
-                    file.Delete();
-
-                //Escribe datos
-                BinaryWriter writer = new BinaryWriter(file.OpenWrite());
-                writer.BaseStream.Write(sbuf, 0, off);
-                writer.Close();
+                byte[] sbuf = new byte[bcnf.Length + bdata.Length];
+                Array.Copy(bcnf, 0, sbuf, 0, bcnf.Length);
+                Array.Copy(bdata, 0, sbuf, bcnf.Length, bdata.Length);
+                valbezaGenSignal.WriteFileCRC(file, sbuf, _header);
                 return true;
             }
             catch
@@ -353,30 +329,12 @@ namespace Taldavo
         {
             try
             {
-                FileInfo file = new FileInfo(fullname);
-                if (file.Exists == false)
+                byte[] sbuf = null;
+                int tam = valbezaGenSignal.ReadFileCRC(fullname, MGEN_TAM_CNF_FULL + MGEN_TAM_ENC_DATA, ref sbuf);
+                if (tam < 0)
                     return false;
 
-                BinaryReader reader = new BinaryReader(file.OpenRead());
-                int fsize = (int)reader.BaseStream.Length;
-                if (fsize < MGEN_TAM_CNF_FULL + MGEN_TAM_ENC_DATA + valbezaDef.TAM_ADDINFO_FILE)
-                {
-                    reader.Close();
-                    return false;
-                }
-                byte[] sbuf = new byte[fsize];
-                reader.BaseStream.Read(sbuf, 0, fsize);
-                reader.Close();
-
-                //Verificar CRC
-                UInt16 crc1 = 0;
-                Convertion.Byte_to_UInt16_NO_Swap(sbuf, fsize - 2, ref crc1, 1);
-                UInt16 crc = 0xFFFF;
-                valbezaDef.CalculeCRC(sbuf, 0, fsize - 2, ref crc);
-                if (crc != crc1)
-                    return false;
-
-                int tdata = fsize - MGEN_TAM_CNF_FULL - valbezaDef.TAM_ADDINFO_FILE;
+                int tdata = tam - MGEN_TAM_CNF_FULL;
                 byte[] bdata = new byte[tdata];
                 Array.Copy(sbuf, MGEN_TAM_CNF_FULL, bdata, 0, tdata);
 
