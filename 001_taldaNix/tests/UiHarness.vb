@@ -123,3 +123,96 @@ Public MustInherit Class ConPrincipal
         Ui.Run(Sub() Ui.Cerrar(m))
     End Sub
 End Class
+
+''' <summary>A test class that works in a main window with a stand-in unit; each test ends with the window closed and the unit pulled out.</summary>
+Public MustInherit Class ConUnidad
+    Implements IDisposable
+    Protected m As frmMDIGeneral
+    Private unidadNueva As Boolean
+
+    ''' <summary>
+    ''' Plugs in the stand-in of the model (nueva: a new one, whose first user is usuario with the same
+    ''' password), opens its main window (Taldavo Shift but for NG), waits for the connection and, given
+    ''' usuario, logs in with it.
+    ''' </summary>
+    Protected Sub Conectar(ByVal modelo As String, Optional ByVal usuario As String = Nothing, Optional ByVal nueva As Boolean = False)
+        unidadNueva = nueva
+        If nueva Then
+            Environment.SetEnvironmentVariable("TALDAVO_STANDIN_USER", usuario)
+            Environment.SetEnvironmentVariable("TALDAVO_STANDIN_PASS", usuario)
+            Unidad("BT")
+        End If
+        Unidad(modelo)
+        m = Ui.Run(Function() Ui.Principal(modelo <> "NG"))
+        If Not Esperar(Function() m.menuUsuarios.Enabled) Then
+            Dispose()
+            Assert.Fail("The stand-in unit did not connect.")
+        End If
+        If usuario IsNot Nothing Then Entrar(usuario, usuario)
+    End Sub
+
+    ''' <summary>Closes the window and pulls the unit out; after a new unit, the next one starts anew with its usual user.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            If m IsNot Nothing Then Ui.Run(Sub() Ui.Cerrar(m))
+            m = Nothing
+        Finally
+            If unidadNueva Then
+                Environment.SetEnvironmentVariable("TALDAVO_STANDIN_USER", Nothing)
+                Environment.SetEnvironmentVariable("TALDAVO_STANDIN_PASS", Nothing)
+                Unidad("BT")
+            End If
+            Unidad(Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a main window item as a user does and gives the dialog it opens, kept open for the
+    ''' test; every other dialog is answered OK (a file dialog with Ui.Archivo, if set).
+    ''' </summary>
+    Protected Function Abrir(Of T As Form)(ByVal item As ToolStripItem) As T
+        Ui.AntesDeCerrar = Sub(d) Ui.Respuesta = If(TypeOf d Is T, DialogResult.None, DialogResult.OK)
+        m.BeginInvoke(New Action(AddressOf item.PerformClick))
+        Dim f As T = Nothing
+        Assert.True(Esperar(Function()
+                                f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                Return f IsNot Nothing AndAlso f.Visible
+                            End Function))
+        Return f
+    End Function
+
+    ''' <summary>In frmLogin: the user picked from the list read from the unit, the password, Aceptar.</summary>
+    Protected Shared Sub Identificarse(ByVal l As frmLogin, ByVal usuario As String, ByVal clave As String)
+        Assert.True(Esperar(Function() l.cboNombre.FindStringExact(usuario) >= 0))
+        Ui.Run(Sub()
+                   l.cboNombre.SelectedIndex = l.cboNombre.FindStringExact(usuario)
+                   l.txtPass.Text = clave
+                   l.btnAceptar.PerformClick()
+               End Sub)
+        Assert.True(Esperar(Function() Not l.Visible))
+    End Sub
+
+    ''' <summary>Login from the main window's Login button.</summary>
+    Protected Sub Entrar(ByVal usuario As String, ByVal clave As String)
+        Identificarse(Abrir(Of frmLogin)(m.btnLogin), usuario, clave)
+        Assert.True(Esperar(Function() m.lblUser.Text.Contains(usuario)))
+        Ui.AntesDeCerrar = Nothing
+        Ui.Respuesta = DialogResult.OK
+    End Sub
+
+    ''' <summary>Names the stand-in unit's model (Nothing: none); a starting USB layer plugs it in or pulls it out.</summary>
+    Protected Shared Sub Unidad(ByVal modelo As String)
+        Environment.SetEnvironmentVariable("TALDAVO_STANDIN", modelo)
+        Using l As New CyUSB.USBDeviceList(0)
+        End Using
+    End Sub
+
+    ''' <summary>Waits (up to 15 s) until the condition, checked on the UI thread, holds.</summary>
+    Protected Shared Function Esperar(ByVal cond As Func(Of Boolean)) As Boolean
+        For i As Integer = 1 To 150
+            If Ui.Run(cond) Then Return True
+            Thread.Sleep(100)
+        Next
+        Return False
+    End Function
+End Class

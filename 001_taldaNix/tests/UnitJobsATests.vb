@@ -6,67 +6,10 @@ Imports Taldavo
 ''' each test and pulled out after it, so the other tests keep working without a unit.
 ''' </summary>
 Public Class UnitJobsATests
-    Implements IDisposable
-
-    Private m As frmMDIGeneral
+    Inherits ConUnidad
 
     Public Sub New()
-        Unidad("NG")
-        m = Ui.Run(Function() Ui.Principal(False))
-        If Not Esperar(Function() m.menuUsuarios.Enabled) Then
-            Dispose()
-            Assert.Fail("The stand-in unit did not connect.")
-        End If
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Ui.Run(Sub() Ui.Cerrar(m))
-        Finally
-            Unidad(Nothing)
-        End Try
-    End Sub
-
-    ''' <summary>Names the stand-in unit's model (Nothing: none); a starting USB layer plugs it in or pulls it out.</summary>
-    Private Shared Sub Unidad(ByVal modelo As String)
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN", modelo)
-        Using l As New CyUSB.USBDeviceList(0)
-        End Using
-    End Sub
-
-    ''' <summary>Waits (up to 15 s) until the condition, checked on the UI thread, holds.</summary>
-    Private Shared Function Esperar(ByVal cond As Func(Of Boolean)) As Boolean
-        For i As Integer = 1 To 150
-            If Ui.Run(cond) Then Return True
-            Threading.Thread.Sleep(100)
-        Next
-        Return False
-    End Function
-
-    ''' <summary>
-    ''' Clicks a main window item as a user does and gives the dialog it opens, kept open for the
-    ''' test; every other dialog is answered OK (a file dialog with Ui.Archivo, if set).
-    ''' </summary>
-    Private Function Abrir(Of T As Form)(ByVal item As ToolStripItem) As T
-        Ui.AntesDeCerrar = Sub(d) Ui.Respuesta = If(TypeOf d Is T, DialogResult.None, DialogResult.OK)
-        m.BeginInvoke(New Action(AddressOf item.PerformClick))
-        Dim f As T = Nothing
-        Assert.True(Esperar(Function()
-                                f = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                Return f IsNot Nothing AndAlso f.Visible
-                            End Function))
-        Return f
-    End Function
-
-    ''' <summary>In frmLogin: the user picked from the list read from the unit, the password, Aceptar.</summary>
-    Private Shared Sub Identificarse(ByVal l As frmLogin, ByVal usuario As String, ByVal clave As String)
-        Assert.True(Esperar(Function() l.cboNombre.FindStringExact(usuario) >= 0))
-        Ui.Run(Sub()
-                   l.cboNombre.SelectedIndex = l.cboNombre.FindStringExact(usuario)
-                   l.txtPass.Text = clave
-                   l.btnAceptar.PerformClick()
-               End Sub)
-        Assert.True(Esperar(Function() Not l.Visible))
+        Conectar("NG")
     End Sub
 
     ''' <summary>No busy, denied or error answer of a command was shown (resultProcessCmd).</summary>
@@ -80,14 +23,6 @@ Public Class UnitJobsATests
     Private Shared Function Mensajes() As List(Of String)
         Return Ui.Vistos.Where(Function(v) Not v.EndsWith("|")).ToList()
     End Function
-
-    ''' <summary>Login from the main window's menu.</summary>
-    Private Sub Entrar(ByVal usuario As String, ByVal clave As String)
-        Identificarse(Abrir(Of frmLogin)(m.menuLogin), usuario, clave)
-        Assert.True(Esperar(Function() m.lblUser.Text.Contains(usuario)))
-        Ui.AntesDeCerrar = Nothing
-        Ui.Respuesta = DialogResult.OK
-    End Sub
 
     ''' <summary>
     ''' Properties and the connection: serial and plate written from frmPropiedades reach the unit and the

@@ -7,41 +7,11 @@ Imports Taldavo
 ''' and the user "admin" logged in. The unit is pulled out again when each test ends.
 ''' </summary>
 Public Class UnitJobsBTests
-    Implements IDisposable
-
-    Private ReadOnly m As frmMDIGeneral
+    Inherits ConUnidad
 
     Public Sub New()
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN", "NG")
-        m = Ui.Run(Function() Ui.Principal(False))
-        Assert.True(Esperar(Function() EquipoConectado AndAlso m.btnarchivos.Enabled))
-        Ui.AntesDeCerrar = Sub(f)
-                               If TypeOf f Is frmLogin Then
-                                   Dim l = DirectCast(f, frmLogin)
-                                   l.cboNombre.Text = "admin"
-                                   l.txtPass.Text = "admin"
-                                   l.btnAceptar.PerformClick()
-                               End If
-                           End Sub
-        Ui.Run(Sub() m.btnLogin.PerformClick())
-        Assert.True(Esperar(Function() ConfigInternas.taldavo.info.access <> 0))
-        Ui.AntesDeCerrar = Nothing
+        Conectar("NG", "admin")
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Ui.Run(Sub() Ui.Cerrar(m))
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN", Nothing)
-    End Sub
-
-    ''' <summary>Waits, off the window's thread, until the condition holds on it.</summary>
-    Private Shared Function Esperar(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 10000) As Boolean
-        Dim t As Integer = Environment.TickCount
-        Do
-            If Ui.Run(Function() cond()) Then Return True
-            Thread.Sleep(100)
-        Loop While Environment.TickCount - t < ms
-        Return False
-    End Function
 
     Private Shared Function Valor(ByVal id As String) As Single
         Dim v As Single = -1

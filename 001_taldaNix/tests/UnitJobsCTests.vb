@@ -7,53 +7,7 @@ Imports Taldavo
 ''' and the calibration of the NG unit, as the user "super", the stand-in's first user here.
 ''' </summary>
 Public Class UnitJobsCTests
-    Implements IDisposable
-
-    Private m As frmMDIGeneral
-
-    ''' <summary>Plugs in a new stand-in of the model, opens its main window and logs in as "super".</summary>
-    Private Sub Conectar(ByVal modelo As String)
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_USER", "super")
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_PASS", "super")
-        Unidad("BT")
-        Unidad(modelo)
-        m = Ui.Run(Function() Ui.Principal(modelo <> "NG"))
-        Assert.True(Esperar(Function() m.menuUsuarios.Enabled))
-        Ui.AntesDeCerrar = Sub(f)
-                               If TypeOf f Is frmLogin Then
-                                   Dim l = DirectCast(f, frmLogin)
-                                   l.cboNombre.Text = "super"
-                                   l.txtPass.Text = "super"
-                                   l.btnAceptar.PerformClick()
-                               End If
-                           End Sub
-        Ui.Run(Sub() m.btnLogin.PerformClick())
-        Assert.True(Esperar(Function() ConfigInternas.taldavo.info.username = "super"))
-        Ui.AntesDeCerrar = Nothing
-    End Sub
-
-    ''' <summary>Closes the window; the next unit plugged in starts anew with its usual user.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If m IsNot Nothing Then Ui.Run(Sub() Ui.Cerrar(m))
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_USER", Nothing)
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN_PASS", Nothing)
-        Unidad("BT")
-        Unidad(Nothing)
-    End Sub
-
-    Private Shared Sub Unidad(ByVal modelo As String)
-        Environment.SetEnvironmentVariable("TALDAVO_STANDIN", modelo)
-        Using l As New CyUSB.USBDeviceList(0)
-        End Using
-    End Sub
-
-    Private Shared Function Esperar(ByVal cond As Func(Of Boolean)) As Boolean
-        For i As Integer = 1 To 100
-            If Ui.Run(cond) Then Return True
-            Thread.Sleep(100)
-        Next
-        Return False
-    End Function
+    Inherits ConUnidad
 
     ''' <summary>The channel's last value read from the unit (NaN while none came).</summary>
     Private Shared Function Valor(ByVal id As String) As Single
@@ -68,7 +22,7 @@ Public Class UnitJobsCTests
     ''' </summary>
     <Fact>
     Public Sub MonitorShift_sigue_el_canal_enviado()
-        Conectar("SHIFT_VALBEZA")
+        Conectar("SHIFT_VALBEZA", "super", True)
         Dim curva As ZedGraph.CurveItem = Nothing
         Ui.Respuesta = DialogResult.Yes
         Ui.AntesDeCerrar = Sub(f)
@@ -92,7 +46,7 @@ Public Class UnitJobsCTests
     ''' <summary>Scoring's own Reset writes 0 to the ticked bands E01-E08 on the unit.</summary>
     <Fact>
     Public Sub Scoring_reset_pone_las_bandas_a_cero()
-        Conectar("SHIFT_VALBEZA")
+        Conectar("SHIFT_VALBEZA", "super", True)
         Ui.Respuesta = DialogResult.Yes
         Ui.Run(Sub()
                    m.btnScoring2.PerformClick()
@@ -107,7 +61,7 @@ Public Class UnitJobsCTests
     ''' </summary>
     <Fact>
     Public Sub Control_y_Gear_usan_el_equipo()
-        Conectar("SHIFT_VALBEZA")
+        Conectar("SHIFT_VALBEZA", "super", True)
         Ui.Run(Sub()
                    m.btncontrol.PerformClick()
                    Dim c = taldaNix.My.MyProject.Forms.frmControl
@@ -165,7 +119,7 @@ Public Class UnitJobsCTests
     ''' <summary>Inputs/outputs' Calib, shown only to "super", starts the NG unit's calibration.</summary>
     <Fact>
     Public Sub Calib_de_entradas_para_super()
-        Conectar("NG")
+        Conectar("NG", "super", True)
         Ui.Run(Sub()
                    m.btnEntradasSalidas.PerformClick()
                    Dim l = taldaNix.My.MyProject.Forms.frmListaEntradasSalidas
