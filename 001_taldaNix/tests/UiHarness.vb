@@ -38,20 +38,26 @@ Public NotInheritable Class Ui
         Next
         Dim listo As New ManualResetEvent(False)
         Dim ctl As Control = Nothing
+        Dim fallo As Exception = Nothing
         Dim t As New Thread(Sub()
-                                ctl = New Control()
-                                ctl.CreateControl()
-                                Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
-                                AddHandler reloj.Tick, AddressOf Responder
-                                reloj.Start()
-                                AddHandler Application.ThreadException, Sub(o, ev) Errores.Add(ev.Exception)
+                                Try
+                                    ctl = New Control()
+                                    ctl.CreateControl()
+                                    Dim reloj As New Windows.Forms.Timer With {.Interval = 50}
+                                    AddHandler reloj.Tick, AddressOf Responder
+                                    reloj.Start()
+                                    AddHandler Application.ThreadException, Sub(o, ev) Errores.Add(ev.Exception)
+                                Catch ex As Exception
+                                    fallo = ex
+                                End Try
                                 listo.Set()
-                                Application.Run()
+                                If fallo Is Nothing Then Application.Run()
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
         listo.WaitOne()
+        If fallo IsNot Nothing Then Throw New InvalidOperationException("The UI thread did not start", fallo)
         Return ctl
     End Function
 

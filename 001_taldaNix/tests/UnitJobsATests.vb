@@ -133,15 +133,18 @@ Public Class UnitJobsATests
         Dim fila As Integer = -1
         Ui.Run(Sub()
                    Assert.True(d.gbReloj.Visible)
+                   d.lblPC.Text = ""
                    d.btnRTC.PerformClick()
                End Sub)
-        Assert.True(Esperar(Function() Math.Abs((Date.ParseExact(d.lblRTC.Text, "dd/MM/yyyy HH:mm:ss", Nothing) - Date.Now).TotalSeconds) < 3))
+        ' the unit's reply reloads the window, the PC's time too; only then is the unit free again
+        Assert.True(Esperar(Function() d.lblPC.Text <> "" AndAlso Math.Abs((Date.ParseExact(d.lblRTC.Text, "dd/MM/yyyy HH:mm:ss", Nothing) - Date.Now).TotalSeconds) < 3))
         Ui.Run(Sub()
                    fila = d.grilla.Rows.Cast(Of DataGridViewRow)().First(Function(r) Not r.Cells(2).ReadOnly).Index
                    d.grilla(2, fila).Value = "Circuito 7"
                    d.btnAceptar.PerformClick()
                End Sub)
-        Assert.True(Esperar(Function() Not d.Visible))
+        ' closed by the unit's reply; the menu opens it again once its modal loop has ended
+        Assert.True(Esperar(Function() Not d.Visible AndAlso Not d.Modal))
         d = Abrir(Of frmDetalle)(m.menuDetalle)
         Ui.Run(Sub()
                    taldavo.SetInfoParam(d.grilla(0, fila).Value, "")
