@@ -561,7 +561,7 @@ Partial Public Class frmMDIGeneral
 
         'Pregutnar si guarda o no los cambios cargar archivo
 
-        lst_cmd_new(15, lstFrmUnidadOpen, sender.Text)
+        If Not lst_cmd_new(15, lstFrmUnidadOpen, sender.Text) Then Exit Sub
 
         fileOpen = ""
         ' This path becomes the target for a later save.

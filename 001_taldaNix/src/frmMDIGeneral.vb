@@ -97,6 +97,13 @@ Partial Public Class frmMDIGeneral
         UniCargar("", frmUnidad.cboTypo, frmUnidad.lstunidad)
         file_error_del()
         Reciente_menu_carga()
+
+        ' Las ventanas favoritas de form.xml se abren al inicio.
+        Dim favoritos As New Xml.XmlDocument
+        favoritos.Load(PersonalFolder & "form.xml")
+        For Each nodo As Xml.XmlNode In favoritos.SelectNodes("/Inicio/Form[Favorito='Si']")
+            ReadXML("", CallByName(My.Forms, nodo.Attributes("id").Value, CallType.Get), False)
+        Next
     End Sub
 
     ''' <summary>
@@ -326,8 +333,9 @@ Partial Public Class frmMDIGeneral
     End Sub
 
     Private Sub GuardarComoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GuardarComoToolStripMenuItem.Click
+        Dim anterior As String = fileOpen
         fileOpen = ""
-        guardar_config()
+        If Not guardar_config() Then fileOpen = anterior
     End Sub
 
     ''' <summary>

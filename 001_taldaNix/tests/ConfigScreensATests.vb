@@ -83,6 +83,12 @@ Public Class ConfigScreensATests
                    Dim x As New Xml.XmlDocument
                    x.Load(Path.Combine(Ui.Carpeta, "taldaNix", "form.xml"))
                    Assert.Equal("Si", x.SelectSingleNode("/Inicio/Form[@id='frmConfigEntradasPulso']/Favorito").InnerText)
+                   ' At the next start the favourite window opens by itself.
+                   Ui.Cerrar(m)
+                   m = Ui.Principal(False)
+                   Assert.True(F.frmConfigEntradasPulso.Visible)
+                   F.frmConfigEntradasPulso.btnFavori.PerformClick()
+                   F.frmConfigEntradasPulso.Close()
                End Sub)
     End Sub
 

@@ -54,6 +54,7 @@ Public Class MenuTests
     <Fact>
     Public Sub La_lista_de_recientes_tiene_el_archivo_guardado_y_lo_reabre()
         Dim arc = Path.Combine(Ui.Carpeta, "reciente.c5n")
+        Dim otro = Path.Combine(Ui.Carpeta, "reciente2.c5n")
         Ui.Run(Sub()
                    Ui.Archivo = arc
                    m.GuardarComoToolStripMenuItem.PerformClick()
@@ -62,6 +63,26 @@ Public Class MenuTests
                    item.PerformClick()
                    Assert.Equal(arc, m.fileOpen)
                    Assert.Equal(texto(15, 42), m.tsslgral.Text)
+                   ' A recent file that is refused (now another model's) does not become the open file.
+                   Ui.Archivo = otro
+                   m.GuardarComoToolStripMenuItem.PerformClick()
+                   Assert.True(New valbezaBConfig(valbezaDevice.DevCodes.TALDAVO_SHIFT_VALBEZA).SaveFile(arc, 0))
+                   m.menuRecientes.DropDownItems(1).PerformClick()
+                   Assert.Contains(Ui.Vistos, Function(v) v.EndsWith(texto(0, 15)))
+                   Assert.Equal(otro, m.fileOpen)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Guardar_como_cancelado_deja_el_archivo_abierto()
+        Dim arc = Path.Combine(Ui.Carpeta, "abierto.c5n")
+        Ui.Run(Sub()
+                   Ui.Archivo = arc
+                   m.GuardarComoToolStripMenuItem.PerformClick()
+                   Ui.Archivo = Nothing
+                   Ui.Respuesta = DialogResult.Cancel
+                   m.GuardarComoToolStripMenuItem.PerformClick()
+                   Assert.Equal(arc, m.fileOpen)
                End Sub)
     End Sub
 
