@@ -129,6 +129,7 @@ Public Class frmCanalesAdquisicion
         End If
         ' Cell 0 holds the channel ID; the rate text must convert to UShort or CUShort throws.
         taldavo.SetFrecuencyCH(Me.dgv.Rows(e.RowIndex).Cells(0).Value.ToString, CUShort(dgv.Rows(e.RowIndex).Cells(2).Value))
+        faltaGuardar = True
         ActTiempo()
     End Sub
 

@@ -408,6 +408,7 @@ Public Class frmConfigChInternoControl
         taldavo.SetUnityCH("S12", btnUnidad1.Tag)
 
         ConfigInternas.frms_btnGuardar(Me, False)
+        faltaGuardar = True
 
         ' Reloading reads back what the device now holds. The save button ends up disabled.
         tsbActualizar_Click(Nothing, Nothing)

@@ -161,9 +161,9 @@ Public Class frmConfigEntradasPulso
         ' The status is only sent while the button is enabled, that is, while the settings are
         ' valid.
         If btnEstado.Enabled = True Then
-            If ConfigInternas.taldavo.SetStatusCH(lblId.Text, estado) = True Then Msg("estado", False, , MsgBoxStyle.Information)
+            If ConfigInternas.taldavo.SetStatusCH(lblId.Text, estado) = False Then Msg("estado", False, , MsgBoxStyle.Information)
         End If
-        If ConfigInternas.taldavo.SetUnityCH(lblId.Text, btnUnidad.Tag) = True Then Msg("unidad", False, , MsgBoxStyle.Information)
+        If ConfigInternas.taldavo.SetUnityCH(lblId.Text, btnUnidad.Tag) = False Then Msg("unidad", False, , MsgBoxStyle.Information)
 
         With infoc
             .type = cboTipo.Items(cboTipo.SelectedIndex).ItemData
@@ -178,6 +178,7 @@ Public Class frmConfigEntradasPulso
             End If
         End With
         If ConfigInternas.taldavo.SetConfigCH(lblId.Text, infoc) = False Then Msg("config", True, , MsgBoxStyle.Information)
+        faltaGuardar = True
         ConfigInternas.frms_btnGuardar(Me, False)
         ' The list row at ide_ant_ent_pul is refreshed only when that window is open.
         If frmListaEntradasSalidas.Visible Then _

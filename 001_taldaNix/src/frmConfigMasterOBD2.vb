@@ -185,6 +185,7 @@ Public Class frmConfigMasterOBD2
         If Not taldavo.SetConfigCH("B00", config) Then Msg("config", True, "", MsgBoxStyle.Information)
         ' The status is written only while the toggle is enabled.
         If (chkHabilitado.Enabled) Then taldavo.SetStatusCH(lblId.Text, chkHabilitado.Checked)
+        faltaGuardar = True
 
     End Sub
 

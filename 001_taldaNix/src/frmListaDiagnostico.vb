@@ -64,12 +64,12 @@ Public Class frmListaDiagnostico
     End Sub
 
     Private Sub btnHabilitar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHabilitar.Click
-        estado_cambiar(dgvDiagnostico, 5, True)
+        estado_cambiar(dgvDiagnostico, 4, True)
 
     End Sub
 
     Private Sub btnDeshabilitar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeshabilitar.Click
-        estado_cambiar(dgvDiagnostico, 5, False)
+        estado_cambiar(dgvDiagnostico, 4, False)
 
     End Sub
 End Class

@@ -93,6 +93,22 @@ Public Class ConfigScreensATests
     End Sub
 
     <Fact>
+    Public Sub Entradas_PulsoGuardadoSinErrorEnElLog()
+        Dim log = Path.Combine(Environment.CurrentDirectory, "errores.log")
+        Dim antes = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+        Ui.Run(Sub()
+                   m.menuEntradas.PerformClick()
+                   F.frmListaEntradasSalidas.tsbEntradasPulso.PerformClick()
+                   Clic(F.frmListaEntradasSalidas.dgvEntradasPulso, 0)
+                   F.frmConfigEntradasPulso.txtNombre.Text = "Rueda"
+                   F.frmConfigEntradasPulso.btnAceptar.PerformClick()
+                   Assert.Equal("Rueda", F.frmListaEntradasSalidas.dgvEntradasPulso(3, 0).Value)
+                   ConfigScreensBTests.NuevoPregunta(m)
+               End Sub)
+        Assert.DoesNotContain("Error al guardar", If(File.Exists(log), File.ReadAllText(log).Substring(antes), ""))
+    End Sub
+
+    <Fact>
     Public Sub Gps_LineaDeLlegadaGuardada()
         Ui.Run(Sub()
                    m.MenuGPS.PerformClick()

@@ -24,6 +24,13 @@ Public Class ConfigScreensBTests
         GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(c, r)})
     End Sub
 
+    ''' <summary>Nuevo asks to save the changes first (answered Cancel, so nothing is lost).</summary>
+    Friend Shared Sub NuevoPregunta(ByVal m As frmMDIGeneral)
+        Ui.Respuesta = DialogResult.Cancel
+        m.menuNuevo.PerformClick()
+        Assert.Contains(Ui.Vistos, Function(v) v.EndsWith(ConfigInternas.texto(15, 40, False)))
+    End Sub
+
     Friend Shared Function Canal(ByVal id As String) As ChannelInfo
         Dim ci As New ChannelInfo
         ConfigInternas.taldavo.GetInfoCH(id, ci)
@@ -79,7 +86,28 @@ Public Class ConfigScreensBTests
 
     <Fact>
     Public Sub Diagnostico_NombreGuardadoSeVeEnLista()
-        Ui.Run(Sub() Renombrar(m.menuDiagnóstico, F.frmListaDiagnostico.dgvDiagnostico, F.frmConfigDiagnostico, F.frmConfigDiagnostico.txtNombre, F.frmConfigDiagnostico.btnAceptar, "Diag1"))
+        Ui.AntesDeCerrar = Sub(d)
+                               If d Is F.frmCanales Then
+                                   F.frmCanales.lstCanal.SelectedIndex = 0
+                                   F.frmCanales.btnAceptar.PerformClick()
+                               End If
+                           End Sub
+        Ui.Run(Sub()
+                   Dim g = F.frmListaDiagnostico.dgvDiagnostico
+                   Renombrar(m.menuDiagnóstico, g, F.frmConfigDiagnostico, F.frmConfigDiagnostico.txtNombre, F.frmConfigDiagnostico.btnAceptar, "Diag1")
+                   ' Once it watches a channel, Habilitar changes its Estado column (4) and leaves Unidad (5) as it was.
+                   F.frmConfigDiagnostico.btnCanales.PerformClick()
+                   F.frmConfigDiagnostico.chkLimitHigh.Checked = True
+                   F.frmConfigDiagnostico.txtLimitHigh.Text = "5"
+                   F.frmConfigDiagnostico.btnAceptar.PerformClick()
+                   Dim estado = g(4, 0).Value, unidad = g(5, 0).Value
+                   g.ClearSelection()
+                   g.Rows(0).Selected = True
+                   F.frmListaDiagnostico.btnHabilitar.PerformClick()
+                   Assert.Equal(1, CInt(Canal(g(0, 0).Value).status))
+                   Assert.NotSame(estado, g(4, 0).Value)
+                   Assert.Equal(unidad, g(5, 0).Value)
+               End Sub)
     End Sub
 
     <Fact>
@@ -152,6 +180,7 @@ Public Class ConfigScreensBTests
                    p.Close()
                    Assert.False(p.Visible)
                    Assert.Equal("Ctrl", Canal("S12").name)
+                   NuevoPregunta(m)
                End Sub)
     End Sub
 
@@ -186,6 +215,7 @@ Public Class ConfigScreensBTests
                    c.cboAdq.SelectedIndex = 3
                    c.btnCambiar.PerformClick()
                    Assert.Equal(ADQ_SAMPLING(3), ConfigInternas.taldavo.list_ch_adq(0).f_muestreo)
+                   NuevoPregunta(m)
                End Sub)
     End Sub
 
@@ -263,6 +293,7 @@ Public Class ConfigScreensBTaldavoTests
                    Dim cnf As New CHOBD2
                    ConfigInternas.taldavo.GetConfigCH("B00", cnf)
                    Assert.Equal(1, CInt(CType(CType(cnf.config, CHOBD2_Master).config, CHOBD2_KW1281).bloques(0)))
+                   ConfigScreensBTests.NuevoPregunta(m)
                End Sub)
         Ui.AntesDeCerrar = Nothing
     End Sub

@@ -116,6 +116,7 @@ Public NotInheritable Class Ui
         AntesDeCerrar = Nothing
         Archivo = Nothing
         m.Close()
+        frms_cant_open = 0
         Vistos.Clear()
     End Sub
 End Class
