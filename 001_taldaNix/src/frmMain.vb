@@ -5,6 +5,9 @@ Public Class frmMain
     Public Shared SelectedConfigType As Integer = 1 ' 1: Taldavo, 4: Taldavo Shift
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' El programa trabaja en cultura española (coma decimal, fechas día/mes), también en los hilos de talraRia.
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("es-ES")
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         ' Solo configuración GUI
         Me.lblInfo.Text = "Seleccione el tipo de dispositivo"
         Me.PictureBox1.Image = My.Resources.logo

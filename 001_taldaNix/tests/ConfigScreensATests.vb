@@ -117,6 +117,9 @@ Public Class ConfigScreensATests
                    Ui.AntesDeCerrar = AddressOf PrimerCanal
                    g.btnCanalRef1.PerformClick()
                    g.txtNombre0.Text = "Receptor"
+                   ' latitude and longitude as typed: the key filter turns "." into the decimal comma
+                   g.txtCom0.Text = "-34,6"
+                   g.txtCom1.Text = "-58,4"
                    g.txtCom2.Text = "12"
                    g.txtOrient.Text = "90"
                    g.btnAceptar.PerformClick()
@@ -125,6 +128,13 @@ Public Class ConfigScreensATests
                    Assert.Equal(12090.0F, sp.value_ref3)
                    Assert.Equal("L00", sp.ch_ref1)
                    Assert.Equal("Receptor", Nombre("R00"))
+                   ' kept through Guardar Como, Nuevo and Abrir
+                   Ui.Archivo = Temporal(".c5n")
+                   m.GuardarComoToolStripMenuItem.PerformClick()
+                   m.menuNuevo.PerformClick()
+                   m.menuAbrir.PerformClick()
+                   ConfigInternas.taldavo.GetConfigCH("S01", sp)
+                   Assert.Equal({-34.6F, -58.4F}, {sp.value_ref1, sp.value_ref2})
                End Sub)
     End Sub
 

@@ -29,13 +29,16 @@ Public Class UnitJobsBTests
         Dim destino = Path.Combine(Ui.Carpeta, "descargas")
         Directory.CreateDirectory(destino)
         Dim a As frmAdquisicion = Nothing
-        Dim nombre As String = ""
+        Dim nombre As String = "", fecha As String = ""
         Ui.Respuesta = DialogResult.OK
         Ui.Run(Sub()
                    m.btnarchivos.PerformClick()
                    a = taldaNix.My.MyProject.Forms.frmAdquisicion
                    Assert.Equal(1, a.gridListFile.Rows.Count)
                    nombre = CStr(a.gridListFile.Rows(0).Cells("colName").Value)
+                   ' the recording's own date and time, from its name (yymmdd-hhmmss)
+                   fecha = DateTime.ParseExact(Left(nombre, 13), "yyMMdd-HHmmss", Globalization.CultureInfo.InvariantCulture).ToString()
+                   Assert.Equal(fecha, a.gridListFile.Rows(0).Cells("colFecha").Value)
                    a.dateFiles_First.Checked = True
                    a.dateFiles_First.Value = DateTime.Today.AddDays(1)
                    Assert.False(a.gridListFile.Rows(0).Visible)
@@ -71,6 +74,7 @@ Public Class UnitJobsBTests
         ' both end in the unit's reply, which refreshes the list: the recording is still there
         Thread.Sleep(1000)
         Assert.True(Esperar(Function() a.gridListFile.Rows.Count = 1))
+        Assert.Equal(fecha, Ui.Run(Function() a.gridListFile.Rows(0).Cells("colFecha").Value))
         Ui.Respuesta = DialogResult.Yes
         Ui.Run(Sub()
                    a.tspTodo.PerformClick()
