@@ -2,9 +2,10 @@
 // There is no unit on these machines. When the environment variable TALDAVO_STANDIN names a model
 // (NG, SHIFT, BT, SHIFT_VALBEZA or MOTO_DRIVER) this plain unit is plugged in; without it nothing is.
 // Its first user comes from TALDAVO_STANDIN_USER / TALDAVO_STANDIN_PASS (default admin / admin).
-// It answers the frame protocol talraRia speaks, keeps what it is sent and returns it, and makes one
-// recording from its own configuration and values. It reports no function active and refuses every
-// activation code. For a firmware update see StandInUnitBoot.cs.
+// It answers the frame protocol talraRia speaks, keeps what it is sent and returns it, refuses a command
+// the logged-in user has no right to, and makes one recording from its own configuration and values.
+// It reports no function active and refuses every activation code. For a firmware update see
+// StandInUnitBoot.cs.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -247,6 +248,10 @@ namespace Taldavo
             char more = (char)q[9];
             byte[] ok = { 0 };
             uint t = (uint)(Environment.TickCount - start);
+            // a command the logged-in user has no right to gets the no-access reply
+            uint need = (uint)Right(key + (wr ? "W" : "R"), f);
+            if ((access & need) != need)
+                return Reply(q, 'S', 'A', ok);
             switch (key + (wr ? "W" : "R"))
             {
                 case "G1R":
@@ -429,6 +434,43 @@ namespace Taldavo
                         new byte[2], BitConverter.GetBytes((ushort)(used / 65536)), BitConverter.GetBytes(TOTAL - used));
             }
             return Reply(q, 'F', 'N', ok);
+        }
+
+        // the right (valbezaDef.AccessMask) the unit asks of the logged-in user for a command
+        valbezaDef.AccessMask Right(string cmd, byte[][] f)
+        {
+            switch (cmd)
+            {
+                case "C6W":
+                case "C8W":
+                    return valbezaDef.AccessMask.NSERIE;
+                case "C3W":
+                    return valbezaDef.AccessMask.RTC;
+                case "C2W":
+                    return valbezaDef.AccessMask.INFO;
+                case "C1W":
+                case "C5W":
+                    return valbezaDef.AccessMask.CONFIG;
+                case "A3W":
+                case "A4W":
+                    return valbezaDef.AccessMask.DEL_FILES;
+                case "C14W":
+                    return valbezaDef.AccessMask.CONFIG_ADDASH;
+                case "G2W":
+                    return f[0][0] == 'U' ? valbezaDef.AccessMask.UPGRADE : valbezaDef.AccessMask.NONE;
+                case "T1W":
+                    // bytes go to the AdDash; the VIN calibration (M00) is set with the serial and plate
+                    if (f[1].Length != 4)
+                        return valbezaDef.AccessMask.CONFIG_ADDASH;
+                    return Str(f[0]) == "M00" ? valbezaDef.AccessMask.NSERIE : valbezaDef.AccessMask.VALUE_CH;
+                case "C7W":
+                    // users changing their own password keep their name and rights
+                    int s = f[0][0];
+                    bool own = s < users.Count && users[s][0] == user && Str(f[1]) == user
+                        && BitConverter.ToUInt32(f[3], 0).ToString() == users[s][2];
+                    return own ? valbezaDef.AccessMask.USER_PASS : valbezaDef.AccessMask.USERS;
+            }
+            return valbezaDef.AccessMask.NONE;
         }
 
         int Find(byte[] name)

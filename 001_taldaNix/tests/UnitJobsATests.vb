@@ -129,6 +129,7 @@ Public Class UnitJobsATests
     ''' </summary>
     <Fact>
     Public Sub El_detalle_cambiado_se_envia_y_se_lee_de_la_unidad()
+        Entrar("admin", "admin")
         Dim d = Abrir(Of frmDetalle)(m.menuDetalle)
         Dim fila As Integer = -1
         Ui.Run(Sub()

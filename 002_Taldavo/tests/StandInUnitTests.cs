@@ -37,6 +37,16 @@ namespace Taldavo.Tests
                 dev = new talraRia(valbezaDevice.DevCodes.TALDAVO_NG, form, u => ui.Add(u));
                 dev.Start();
                 Assert.True(Wait(() => dev.dev_init == talraRia.InitializeCodes.COMPLETE));
+                // the unit keeps each job to the rights of the user logged in: the tests work as its admin
+                Assert.Equal(talraRia.ProcCodes.OK, Run(talraRia.CmdRxCodes.AUTHENTICATE, User("admin", "admin")));
+            }
+
+            public static talraRia.userTaldavo User(string name, string password)
+            {
+                talraRia.userTaldavo user = new talraRia.userTaldavo();
+                user.username = name;
+                user.password = password;
+                return user;
             }
 
             public bool Wait(Func<bool> done, int ms = 15000)
@@ -115,6 +125,23 @@ namespace Taldavo.Tests
                 Assert.Equal(talraRia.ProcCodes.OK, p.Run(talraRia.CmdRxCodes.AUTHENTICATE, user));
                 Assert.Equal("admin", p.dev.info.username);
                 Assert.Equal((uint)valbezaDef.AccessMask.ADMIN_MASK, p.dev.info.access);
+            }
+        }
+
+        [Fact]
+        public void ACommandIsRefusedWithoutItsRight()
+        {
+            using (Program p = new Program())
+            {
+                talraRia.setUserTaldavo slot = new talraRia.setUserTaldavo();
+                slot.num = 2;
+                slot.info = Program.User("lector", "clave");
+                slot.info.access = (uint)(valbezaDef.AccessMask.DONWLOAD | valbezaDef.AccessMask.INFO);
+                Assert.Equal(talraRia.ProcCodes.OK, p.Run(talraRia.CmdRxCodes.SET_USER, slot));
+                Assert.Equal(talraRia.ProcCodes.OK, p.Run(talraRia.CmdRxCodes.AUTHENTICATE, slot.info));
+                Assert.Equal(talraRia.ProcCodes.DENY_ACCESS, p.Run(talraRia.CmdRxCodes.SET_SERIAL, "00005678"));
+                Assert.Equal(talraRia.ProcCodes.OK, p.Run(talraRia.CmdRxCodes.AUTHENTICATE, Program.User("admin", "admin")));
+                Assert.Equal(talraRia.ProcCodes.OK, p.Run(talraRia.CmdRxCodes.SET_SERIAL, "00001234"));
             }
         }
 
