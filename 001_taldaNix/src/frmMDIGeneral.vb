@@ -364,6 +364,12 @@ Partial Public Class frmMDIGeneral
 #Region "Equipo"
 
     Private Sub menuEnviarConfig_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuEnviarConfig.Click, btnEnviar.Click
+        ' Los cambios de las ventanas abiertas se guardan o descartan antes de enviar la configuración.
+        If frms_cant_open > 0 Then
+            frms_resut = frms_guardar_pregunta()
+            If frms_resut = 0 Then Exit Sub
+            frms_guardar_todo()
+        End If
         If MessageBox.Show(texto(15, 29, False), texto(15, 30, False), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then Exit Sub
         If (taldavo.info.access And diccionario.access.programar) = 0 Then
             frmLogin.ShowDialog(Me)

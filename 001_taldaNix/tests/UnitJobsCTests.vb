@@ -17,30 +17,42 @@ Public Class UnitJobsCTests
     End Function
 
     ''' <summary>
-    ''' Monitor Shift: the paddle-shift master is enabled in its "Configuración" dialog and the
-    ''' configuration sent; the graph's F00 curve then follows the unit's value.
+    ''' Monitor Shift: the paddle-shift master is enabled in its "Configuración" dialog, and Up Shift given an
+    ''' input and enabled in its window, left open; the configuration is sent (the window's changes saved
+    ''' first) and got back. The graph's F00 and F01 curves then follow the unit's values.
     ''' </summary>
     <Fact>
     Public Sub MonitorShift_sigue_el_canal_enviado()
         Conectar("SHIFT_VALBEZA", "super", True)
-        Dim curva As ZedGraph.CurveItem = Nothing
+        Dim curvas As ZedGraph.CurveList = Nothing
         Ui.Respuesta = DialogResult.Yes
         Ui.AntesDeCerrar = Sub(f)
                                If TypeOf f Is frmConfigMasterPadleShif Then
                                    Dim c = DirectCast(f, frmConfigMasterPadleShif)
                                    c.btnEstado.PerformClick()
                                    c.btnAceptar.PerformClick()
+                               ElseIf TypeOf f Is frmCanales Then
+                                   DirectCast(f, frmCanales).lstCanal.SelectedIndex = 0
+                                   DirectCast(f, frmCanales).btnAceptar.PerformClick()
                                End If
                            End Sub
         Ui.Run(Sub()
                    m.btnPaddleShift2.PerformClick()
                    taldaNix.My.MyProject.Forms.frmListaShiftsPaddle.btnConfigOtro.PerformClick()
+                   m.btnShiftUp2.PerformClick()
+                   taldaNix.My.MyProject.Forms.frmConfigShifts.btnCanal1.PerformClick()
+                   taldaNix.My.MyProject.Forms.frmConfigShifts.btnEstado.PerformClick()
                    m.btnEnviar.PerformClick()
-                   m.btnMonitorShift.PerformClick()
-                   curva = taldaNix.My.MyProject.Forms.frmMonitorShift.zgcShift.GraphPane.CurveList(0)
-                   Assert.StartsWith("F00", curva.Label.Text)
                End Sub)
-        Assert.True(Esperar(Function() curva.Points.Count > 1 AndAlso curva.Points(curva.Points.Count - 1).Y = Valor("F00")))
+        Assert.True(Esperar(Function() m.tsslgral.Text = texto(15, 56)))
+        Ui.Run(Sub()
+                   m.btnObtener.PerformClick()
+                   m.btnMonitorShift.PerformClick()
+                   curvas = taldaNix.My.MyProject.Forms.frmMonitorShift.zgcShift.GraphPane.CurveList
+                   Assert.StartsWith("F00", curvas(0).Label.Text)
+                   Assert.StartsWith("F01", curvas(1).Label.Text)
+               End Sub)
+        Assert.True(Esperar(Function() {0, 1}.All(Function(i) curvas(i).Points.Count > 1 AndAlso curvas(i).Points(curvas(i).Points.Count - 1).Y = Valor("F0" & i))))
     End Sub
 
     ''' <summary>Scoring's own Reset writes 0 to the ticked bands E01-E08 on the unit.</summary>
