@@ -249,10 +249,11 @@ namespace Taldavo
             byte[] ok = { 0 };
             uint t = (uint)(Environment.TickCount - start);
             // a command the logged-in user has no right to gets the no-access reply
-            uint need = (uint)Right(key + (wr ? "W" : "R"), f);
+            string cmd = key + (wr ? "W" : "R");
+            uint need = (uint)Right(cmd, f);
             if ((access & need) != need)
                 return Reply(q, 'S', 'A', ok);
-            switch (key + (wr ? "W" : "R"))
+            switch (cmd)
             {
                 case "G1R":
                     return Reply(q, 'A', 'N', new byte[] { (byte)'K' });

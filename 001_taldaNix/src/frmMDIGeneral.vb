@@ -271,15 +271,24 @@ Partial Public Class frmMDIGeneral
 #Region "Archivos"
 
     ''' <summary>
-    ''' Pregunta por los formularios y la configuración sin guardar. Devuelve False si el usuario
-    ''' cancela.
+    ''' Pregunta una vez por las ventanas con cambios sin guardar y los guarda o descarta. Devuelve
+    ''' False si el usuario cancela.
     ''' </summary>
-    Private Function guardar_pendientes(ByVal pregunta As String) As Boolean
+    Private Function guardar_ventanas() As Boolean
         If frms_cant_open > 0 Then
             frms_resut = frms_guardar_pregunta()
             If frms_resut = 0 Then Return False
             frms_guardar_todo()
         End If
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Pregunta por los formularios y la configuración sin guardar. Devuelve False si el usuario
+    ''' cancela.
+    ''' </summary>
+    Private Function guardar_pendientes(ByVal pregunta As String) As Boolean
+        If Not guardar_ventanas() Then Return False
         If faltaGuardar Then
             Select Case MessageBox.Show(pregunta, texto(0, 7, False), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Cancel
@@ -365,11 +374,7 @@ Partial Public Class frmMDIGeneral
 
     Private Sub menuEnviarConfig_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuEnviarConfig.Click, btnEnviar.Click
         ' Los cambios de las ventanas abiertas se guardan o descartan antes de enviar la configuración.
-        If frms_cant_open > 0 Then
-            frms_resut = frms_guardar_pregunta()
-            If frms_resut = 0 Then Exit Sub
-            frms_guardar_todo()
-        End If
+        If Not guardar_ventanas() Then Exit Sub
         If MessageBox.Show(texto(15, 29, False), texto(15, 30, False), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then Exit Sub
         If (taldavo.info.access And diccionario.access.programar) = 0 Then
             frmLogin.ShowDialog(Me)
@@ -402,11 +407,7 @@ Partial Public Class frmMDIGeneral
     End Sub
 
     Private Sub menuCerrar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuCerrar.Click
-        If frms_cant_open > 0 Then
-            frms_resut = frms_guardar_pregunta()
-            If frms_resut = 0 Then Exit Sub
-            frms_guardar_todo()
-        End If
+        If Not guardar_ventanas() Then Exit Sub
         For Each f As Form In Me.MdiChildren
             f.Close()
         Next
