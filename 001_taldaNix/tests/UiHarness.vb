@@ -30,6 +30,9 @@ Public NotInheritable Class Ui
         Directory.CreateDirectory(Carpeta)
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub(o, ev) Directory.Delete(Carpeta, True)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Carpeta)
+        ' Mono's file dialogs start on the desktop when the last folder they kept in ~/.mono is gone, and
+        ' refuse every name while that desktop folder is missing: the desktop is the user folder too.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Carpeta)
         ' The program takes its data files from beside its exe, which here is the test host's
         ' folder: the user folder starts with the copies that sit beside the tests.
         Directory.CreateDirectory(Path.Combine(Carpeta, "taldaNix"))
