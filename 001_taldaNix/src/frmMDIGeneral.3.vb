@@ -509,16 +509,8 @@ Partial Public Class frmMDIGeneral
             Exit Sub
         End If
 
-        ' A result of 0 means the user cancelled, so the file is not opened.
-        If frms_cant_open > 0 Then
-            frms_resut = frms_guardar_pregunta()
-            If frms_resut <> 0 Then
-                'No cerro la pregunta o eligió no guardar
-                frms_guardar_todo()
-            Else
-                Exit Sub
-            End If
-        End If
+        ' If the user cancels the question about the open windows, the file is not opened.
+        If Not guardar_ventanas() Then Exit Sub
 
         If faltaGuardar Then
             Select Case MessageBox.Show(texto(15, 40, False), texto(0, 7, False), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
