@@ -685,6 +685,11 @@ namespace Taldavo
         /// </summary>
         private void InitializeThread()
         {
+            if (tTaldavo != null && tTaldavo.IsAlive && tTaldavo != Thread.CurrentThread)
+            {
+                tRunning = false;
+                tTaldavo.Join(TIMEOUT_THREAD_JOIN);
+            }
             tRunning = true;
             tTaldavo = new Thread(new ThreadStart(valbezaThread));
             tTaldavo.IsBackground = true;
@@ -715,10 +720,17 @@ namespace Taldavo
             string msg = "";
             int cnt_beginInit = 0;
             // Whole-machine CPU load, read during polling to slow down or speed up channel reads.
-            PerformanceCounter cpuCounter = new PerformanceCounter("Processor", "% Processor Time", "_Total", true);
+            PerformanceCounter cpuCounter = null;
             try
             {
-                while (tRunning)
+                cpuCounter = new PerformanceCounter("Processor", "% Processor Time", "_Total", true);
+            }
+            catch
+            {
+            }
+            try
+            {
+                while (tRunning && tTaldavo == Thread.CurrentThread)
                 {
                     Exception ex = devValbeza.dev_exception;
                     // In boot mode the normal protocol is not available. Only SEND_FIRMWARE is
@@ -1749,19 +1761,27 @@ namespace Taldavo
                                         case CmdRxCodes.SEND_CONFIG_ADDASH:
                                             // The path is checked (exists, check value) inside
                                             // SetCmdConfigDash, not here.
-                                            string path_dash = Convert.ToString(receivUi.data);
-                                            res = SetCmdConfigDash(path_dash);
-                                            if (res == ReturnCodes.OK)
+                                            status = ProcCodes.ERR;
+                                            try
                                             {
-                                                status = ProcCodes.OK;
+                                                string path_dash = Convert.ToString(receivUi.data);
+                                                res = SetCmdConfigDash(path_dash);
+                                                if (res == ReturnCodes.OK)
+                                                {
+                                                    status = ProcCodes.OK;
+                                                }
+                                                else if (res == ReturnCodes.ERR_NO_ACCESS)
+                                                {
+                                                    status = ProcCodes.DENY_ACCESS;
+                                                }
+                                                else
+                                                {
+                                                    status = ProcCodes.ERR;
+                                                }
                                             }
-                                            else if (res == ReturnCodes.ERR_NO_ACCESS)
+                                            catch (Exception exc)
                                             {
-                                                status = ProcCodes.DENY_ACCESS;
-                                            }
-                                            else
-                                            {
-                                                status = ProcCodes.ERR;
+                                                _exception = exc;
                                             }
                                             break;
                                         case CmdRxCodes.GET_LIST_FILES:
