@@ -415,6 +415,7 @@ namespace Taldavo
                 return ReturnCodes.ERR;
             if (buf_src.Length < (off_src + tam_src))
                 return ReturnCodes.ERR;
+            int off_end = off_src + tam_src;
             try
             {
                 bsrc.ID_Block = Convertion.Byte_to_String(buf_src, off_src, (10 - 1));//9
@@ -449,7 +450,7 @@ namespace Taldavo
                     off_src += 4;
                     // The field's declared size must fit in what remains of the block, or
                     // Array.Copy would read past it.
-                    if ((bsrc.tam_cmp[idx]) > (tam_src - off_src))
+                    if ((bsrc.tam_cmp[idx]) > (off_end - off_src))
                         return ReturnCodes.ERR;
                     bsrc.data_cmp[idx] = new byte[bsrc.tam_cmp[idx]];
                     Array.Copy(buf_src, off_src, bsrc.data_cmp[idx], 0, bsrc.tam_cmp[idx]);
@@ -1289,7 +1290,7 @@ namespace Taldavo
                             add_time = (12 * 60 * 60 * 1000); //Grabo la mitad del dia
                         else if (ts_off.TotalMilliseconds > 0)
                             add_time = (int)ts_off.TotalMilliseconds;
-                        dt_init_extend.AddMilliseconds(add_time);
+                        dt_init_extend = dt_init_extend.AddMilliseconds(add_time);
                         // The RTC offset includes the clock gap between sessions; time_offset does
                         // not.
                         bext[idx].rtc_offset = _geninfo.duration + (UInt32)add_time;
@@ -1509,6 +1510,7 @@ namespace Taldavo
                 return ReturnCodes.ERR;
             if (buf_src.Length < (off_src + tam_src))
                 return ReturnCodes.ERR;
+            int off_end = off_src + tam_src;
             try
             {
                 bsrc.ID_Block = Convertion.Byte_to_String(buf_src, off_src, (10 - 1));//9
@@ -1539,7 +1541,7 @@ namespace Taldavo
                     off_src += 15;
                     Convertion.Byte_to_UInt32(buf_src, off_src, ref bsrc.tam_cmp[idx], align);
                     off_src += 4;
-                    if ((bsrc.tam_cmp[idx]) > (tam_src - off_src))
+                    if ((bsrc.tam_cmp[idx]) > (off_end - off_src))
                         return ReturnCodes.ERR;
                     bsrc.data_cmp[idx] = new byte[bsrc.tam_cmp[idx]];
                     Array.Copy(buf_src, off_src, bsrc.data_cmp[idx], 0, bsrc.tam_cmp[idx]);
@@ -1614,6 +1616,7 @@ namespace Taldavo
                 return ReturnCodes.ERR;
             if (buf_src.Length < (off_src + tam_src))
                 return ReturnCodes.ERR;
+            int off_end = off_src + tam_src;
             try
             {
                 bsrc.ID_Block = Convertion.Byte_to_String(buf_src, off_src, (10 - 1));//9
@@ -1645,7 +1648,7 @@ namespace Taldavo
                     off_src += 15;
                     Convertion.Byte_to_UInt32_NO_Swap(buf_src, off_src, ref bsrc.tam_cmp[idx], align);
                     off_src += 4;
-                    if ((bsrc.tam_cmp[idx]) > (tam_src - off_src))
+                    if ((bsrc.tam_cmp[idx]) > (off_end - off_src))
                         return ReturnCodes.ERR;
                     bsrc.data_cmp[idx] = new byte[bsrc.tam_cmp[idx]];
                     Array.Copy(buf_src, off_src, bsrc.data_cmp[idx], 0, bsrc.tam_cmp[idx]);
@@ -2000,8 +2003,8 @@ namespace Taldavo
             }
             if (cant_chs == 0)
                 return false;
-            // Example: a rate of 100 gives a frequency of 100.
-            mergeCh.frequency = 10000 / rate;
+            // Example: a rate of 100 gives a frequency of 10.
+            mergeCh.frequency = 1000 / rate;
 
             double[] values_aux = new double[mergeCh.cant];
             for (int idx_aux = 0; idx_aux < chs.Length; idx_aux++)
