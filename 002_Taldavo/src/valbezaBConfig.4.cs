@@ -224,7 +224,7 @@ namespace Taldavo
                 if (cnf_str.ch_id != ID_CH_OBD_MASTER) return valbezaBConfig.ConfigCodes.Invalid;
                 // The master payload is protocol 1 + inner length 2 + 32 block bytes = 35, or 38
                 // bytes with the header.
-                if (cnf_str.tam_cnf < 3) return ConfigCodes.Invalid;
+                if (cnf_str.tam_cnf != 35) return ConfigCodes.Invalid;
 
                 CHOBD2_Master m_str = new CHOBD2_Master();
                 m_str.protocol = cnf_buf[e++];
