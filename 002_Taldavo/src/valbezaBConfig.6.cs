@@ -216,6 +216,8 @@ namespace Taldavo
 
                         if (iLen < 9) return ConfigCodes.Invalid;
 
+                        if (cnf_str.tam_str < 2) return ConfigCodes.Invalid;
+
                         CHEventLogic str = new CHEventLogic();
 
                         // For logic channels numbered 9 to 12 the result is forced to 'U', and for
