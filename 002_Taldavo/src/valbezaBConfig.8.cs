@@ -531,6 +531,7 @@ public partial class valbezaBConfig : System.ICloneable
 		if (off_src < 0) return ReturnCodes.ERR;
 		if (tam_src < 3000) return ReturnCodes.ERR;
 		if (buf_src.Length < (off_src + tam_src)) return ReturnCodes.ERR;
+		int off_ini = off_src;
 		try {
 			//Bloque
 			tmpConfig.ID_Block = Convertion.Byte_to_String(buf_src, off_src, 9);
@@ -555,7 +556,7 @@ public partial class valbezaBConfig : System.ICloneable
 				off_src += 15;
 				Convertion.Byte_to_UInt32(buf_src, off_src, ref tmpConfig.tam_cmp[i], align);
 				off_src += 4;
-				if (tmpConfig.tam_cmp[i] > (tam_src - off_src)) return ReturnCodes.ERR;
+				if (tmpConfig.tam_cmp[i] > (tam_src - (off_src - off_ini))) return ReturnCodes.ERR;
 				tmpConfig.value_cmp[i].n_subg = buf_src[off_src]; off_src++;
 				if (tmpConfig.value_cmp[i].n_subg > block.value_cmp[i].n_subg) return ReturnCodes.ERR;
 				byte n_subg = tmpConfig.value_cmp[i].n_subg;
@@ -663,13 +664,13 @@ public partial class valbezaBConfig : System.ICloneable
 			_exception = new Exception("Configuración incorreta");
 			return false;
 		}
-		if (LoadConfig(buf_src, off_src, tam_src, align, align) != ReturnCodes.OK) return false;
 		try {
 	    	float _old = Convert.ToSingle(enc.firmware, System.Globalization.CultureInfo.InvariantCulture.NumberFormat);
 			if(_old < valbezaDef.SUPPORT_MODELS_FIRMWARE[_n_model][0])
 				return false;
 			if(_old > valbezaDef.SUPPORT_MODELS_FIRMWARE[_n_model][2])
 				return false;
+			if (LoadConfig(buf_src, off_src, tam_src, align, align) != ReturnCodes.OK) return false;
 	    	float _new = Convert.ToSingle(_header.firmware, System.Globalization.CultureInfo.InvariantCulture.NumberFormat);
 			if(_new < _old)
 				_header.firmware = enc.firmware;

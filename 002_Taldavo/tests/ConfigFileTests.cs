@@ -64,5 +64,27 @@ namespace Taldavo.Tests
             File.WriteAllBytes(path, data);
             Assert.False(new valbezaBConfig(valbezaDevice.DevCodes.TALDAVO_NG).LoadFile(path, 0));
         }
+
+        [Fact]
+        public void FileOfUnsupportedFirmwareIsRefusedAndLeavesTheOpenConfiguration()
+        {
+            valbezaBConfig saved = new valbezaBConfig(valbezaDevice.DevCodes.TALDAVO_NG);
+            Assert.True(saved.ChangeName("A00", "Presion"));
+            string path = Path.Combine(dir, "prueba.cfg");
+            Assert.True(saved.SaveFile(path, 0));
+            // the trailer's firmware, above what the model supports, with its CRC made again
+            byte[] data = File.ReadAllBytes(path);
+            Convertion.String_to_Byte("9.50", ref data, data.Length - 62, 60);
+            ushort crc = 0xFFFF;
+            valbezaDef.CalculeCRC(data, 0, data.Length - 2, ref crc);
+            Convertion.UInt16_to_Byte(crc, ref data, data.Length - 2, 1);
+            File.WriteAllBytes(path, data);
+
+            valbezaBConfig open = new valbezaBConfig(valbezaDevice.DevCodes.TALDAVO_NG);
+            Assert.False(open.LoadFile(path, 0));
+            valbezaBConfig.ChannelInfo info = new valbezaBConfig.ChannelInfo();
+            Assert.True(open.GetInfoCH("A00", ref info));
+            Assert.NotEqual("Presion", info.name);
+        }
     }
 }
