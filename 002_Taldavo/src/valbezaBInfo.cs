@@ -331,6 +331,8 @@ namespace Taldavo
             if (buf_src.Length < off_src + tam_src)
                 return ReturnCodes.ERR;
 
+            int off_end = off_src + tam_src;
+
             try
             {
                 //					Identificación del Bloque de Datos:
@@ -380,7 +382,7 @@ namespace Taldavo
                     off_src += 4;
 
                     // A field may not claim more bytes than remain.
-                    if (info.tam_cmp[i] > tam_src - off_src)
+                    if (info.tam_cmp[i] > off_end - off_src)
                         return ReturnCodes.ERR;
 
 
@@ -409,6 +411,8 @@ namespace Taldavo
                 // id_cmp, write_cmp and n_campos are kept, and only sizes, names and values come
                 // from the buffer. With 14 fields, index 14 keeps its old entries.
                 block.tam_block = info.tam_block;
+                for (int i = n_cmp; i < block.n_campos; i++)
+                    block.tam_block += 29 + block.tam_cmp[i];
 
 				for( int i = 0; i < n_cmp; i++ )
 				{

@@ -125,5 +125,23 @@ namespace Taldavo.Tests
             Array.Resize(ref part, part.Length - 1); // a raw part cut short
             Assert.NotEqual(valbezaAdq.ReturnCodes.OK, valbezaAdq.SaveFile(pla, Recording(part), new valbezaBInfo(), "", 0));
         }
+
+        [Fact]
+        public void InfoOfFourteenFieldsIsWrittenAgainWithItsFifteenth()
+        {
+            // the default info block with its last field left out, as a recording of an older unit holds it
+            byte[] full = null;
+            Assert.Equal(valbezaBInfo.ReturnCodes.OK, new valbezaBInfo().GenInfo(ref full, 0));
+            byte[] fourteen = new byte[15 + 14 * 89];
+            Array.Copy(full, fourteen, fourteen.Length);
+            fourteen[14] = 14;
+            Convertion.UInt32_to_Byte((uint)(fourteen.Length - 14), ref fourteen, 10, 0);
+
+            valbezaBInfo info = new valbezaBInfo();
+            Assert.Equal(valbezaBInfo.ReturnCodes.OK, info.LoadInfo(fourteen, 0, fourteen.Length, 0));
+            byte[] again = null;
+            Assert.Equal(valbezaBInfo.ReturnCodes.OK, info.GenInfo(ref again, 0));
+            Assert.Equal(full.Length, again.Length);
+        }
     }
 }
