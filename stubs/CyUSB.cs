@@ -116,13 +116,13 @@ namespace CyUSB
     public class CyHidReport
     {
         public readonly int RptByteLen;
-        // Byte 0 is the report id, the report data follows.
+        // Byte 0 is the report id, the report data follows; RptByteLen counts both.
         public readonly byte[] DataBuf;
 
         internal CyHidReport(int len)
         {
             RptByteLen = len;
-            DataBuf = new byte[len + 1];
+            DataBuf = new byte[len];
         }
 
         public void Clear()

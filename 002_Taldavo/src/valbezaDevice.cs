@@ -436,6 +436,8 @@ namespace Taldavo
             {
                 CyUSBDevice _usbDevice = null;
                 if (_vid_pid != null) _usbDevice = (CyUSBDevice)usbDevices[_vid_pid[USB_VID_IDX], _vid_pid[USB_PID_IDX]];
+                if ((_usbDevice != null) && ((((UInt16)_usbDevice.BcdDevice) & TALDAVO_MASK_DEV) != ((UInt16)_vid_pid[USB_REV_IDX])))
+                    _usbDevice = null;
 
                 if (_usbDevice != null)
                 {
@@ -967,7 +969,7 @@ namespace Taldavo
 
 
                 // The input data starts at offset 1, past the report ID byte.
-                Buffer.BlockCopy(valbezaUsbDevBoot.Inputs.DataBuf, 1, buf, 0, valbezaUsbDevBoot.Inputs.RptByteLen);
+                Buffer.BlockCopy(valbezaUsbDevBoot.Inputs.DataBuf, 1, buf, 0, valbezaUsbDevBoot.Inputs.RptByteLen - 1);
 
 
                 // Cleared so the next read does not see stale report data.
