@@ -74,7 +74,10 @@ namespace Taldavo
                         // fits. The copy below trims it to the bytes actually read.
                         byte[] bytes = new byte[EncryptedBytes.Length];
                         
-                        int sizeOfDecryptedBytes = cs.Read(bytes, 0, bytes.Length);
+                        int sizeOfDecryptedBytes = 0;
+                        int read;
+                        while ((read = cs.Read(bytes, sizeOfDecryptedBytes, bytes.Length - sizeOfDecryptedBytes)) > 0)
+                            sizeOfDecryptedBytes += read;
                         cs.Close();
                         decryptedBytes = new byte[sizeOfDecryptedBytes];
 
