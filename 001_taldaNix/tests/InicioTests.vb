@@ -1,7 +1,7 @@
 Imports taldaNix
 Imports Taldavo
 
-''' <summary>Issue 4: the start through frmMain, and every form of the program.</summary>
+''' <summary>The start through frmMain, and every form of the program.</summary>
 Public Class InicioTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports taldaNix
 Imports Taldavo
 
-''' <summary>Issue 5: the main window's menu items, through its own handlers.</summary>
+''' <summary>The main window's menu items, through its own handlers.</summary>
 Public Class MenuTests
     Inherits ConPrincipal
 

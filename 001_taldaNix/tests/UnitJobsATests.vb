@@ -2,7 +2,7 @@ Imports taldaNix
 Imports Taldavo
 
 ''' <summary>
-''' Issue 7: the unit's jobs from the main window, with the stand-in unit (model NG) plugged in for
+''' The unit's jobs from the main window, with the stand-in unit (model NG) plugged in for
 ''' each test and pulled out after it, so the other tests keep working without a unit.
 ''' </summary>
 Public Class UnitJobsATests

@@ -3,7 +3,7 @@ Imports taldaNix
 Imports Taldavo
 
 ''' <summary>
-''' Issue 7: the unit's live jobs from the Taldavo main window, with the stand-in NG unit attached
+''' The unit's live jobs from the Taldavo main window, with the stand-in NG unit attached
 ''' and the user "admin" logged in. The unit is pulled out again when each test ends.
 ''' </summary>
 Public Class UnitJobsBTests

@@ -3,7 +3,7 @@ Imports taldaNix
 Imports Taldavo
 
 ''' <summary>
-''' Issue 7: the rest of the unit's jobs from the Taldavo Shift main window (stand-in Shift VALBEZA)
+''' The rest of the unit's jobs from the Taldavo Shift main window (stand-in Shift VALBEZA)
 ''' and the calibration of the NG unit, as the user "super", the stand-in's first user here.
 ''' </summary>
 Public Class UnitJobsCTests
