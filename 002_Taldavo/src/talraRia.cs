@@ -3010,7 +3010,7 @@ namespace Taldavo
                 return ReturnCodes.ERR_INVALID_FILE;
             }
 
-            int tam = data.Length - 122;
+            int tam = data.Length - valbezaDef.TAM_ADDINFO_FILE;
             int off = 0;
             strTx.flag_2 = valbezaDef.FlagCodes.INIT;
             while (tam > 0)

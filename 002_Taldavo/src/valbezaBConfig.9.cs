@@ -245,15 +245,15 @@ namespace Taldavo
                 
                 
                 
-                byte[] buf_cfg = new byte[(nbuf.Length - 128) - 122];
+                byte[] buf_cfg = new byte[(nbuf.Length - 128) - valbezaDef.TAM_ADDINFO_FILE];
                 System.Array.Copy(nbuf, 128, buf_cfg, 0, buf_cfg.Length);
 
                 string nmodel;
                 string nfirw;
 
                 //Datos de cabecera
-                byte[] sbuf = new byte[122];
-                System.Array.Copy(nbuf, 128 + buf_cfg.Length, sbuf, 0, 122);
+                byte[] sbuf = new byte[valbezaDef.TAM_ADDINFO_FILE];
+                System.Array.Copy(nbuf, 128 + buf_cfg.Length, sbuf, 0, valbezaDef.TAM_ADDINFO_FILE);
                 off=0;
                 nmodel = Convertion.Byte_to_String(sbuf, off, 59);
                 off += 60;
@@ -317,21 +317,21 @@ namespace Taldavo
                 BinaryReader reader = new BinaryReader(file.OpenRead());
 
                 int fsize = (int)reader.BaseStream.Length;
-                if (fsize <= 122)
+                if (fsize <= valbezaDef.TAM_ADDINFO_FILE)
                 {
                     reader.Close();
                     return false;
                 }
 
 
-                byte[] buf_cfg = new byte[fsize-122];
-                reader.BaseStream.Read(buf_cfg, 0, fsize-122);
+                byte[] buf_cfg = new byte[fsize-valbezaDef.TAM_ADDINFO_FILE];
+                reader.BaseStream.Read(buf_cfg, 0, fsize-valbezaDef.TAM_ADDINFO_FILE);
                 
                 byte[] nbuf = null;
   
              
                 //Cargar el modelo y el firmware
-                nbuf = new byte[122];
+                nbuf = new byte[valbezaDef.TAM_ADDINFO_FILE];
                 reader.BaseStream.Read(nbuf, 0, 60+60+2);
                 reader.Close();
 
@@ -590,7 +590,7 @@ namespace Taldavo
 
 
                 //Cabecera
-                int off = fsize - 122;
+                int off = fsize - valbezaDef.TAM_ADDINFO_FILE;
                 string nmodel;
                 string nfirw;
                 nmodel = Convertion.Byte_to_String(sbuf, off, 59);
@@ -690,7 +690,7 @@ namespace Taldavo
                 //1.2 guardar datos
                 BinaryWriter writer = new BinaryWriter(file.OpenWrite());
 
-                int tbuf = tbuf1 + tbuf2 + 2 + 122 + 13;
+                int tbuf = tbuf1 + tbuf2 + 2 + valbezaDef.TAM_ADDINFO_FILE + valbezaDef.TAM_ADDINFO_CNF_FILE_INI;
                 byte[] sbuf = new byte[tbuf];
 
                 int off = 0;
@@ -772,7 +772,7 @@ namespace Taldavo
                 reader.Close();
             
                 //Cabecera
-                int off = fsize - 122;
+                int off = fsize - valbezaDef.TAM_ADDINFO_FILE;
                 string nmodel;
                 string nfirw;
                 nmodel = Convertion.Byte_to_String(sbuf, off, 59);
@@ -805,7 +805,7 @@ namespace Taldavo
                 Convertion.Byte_to_UInt16(sbuf, off, ref tbuf1, 1);
                 off += 2;
 
-                if (tbuf1 + 122 + 13 > fsize)
+                if (tbuf1 + valbezaDef.TAM_ADDINFO_FILE + valbezaDef.TAM_ADDINFO_CNF_FILE_INI > fsize)
                     return false;//No hay suficientes datos.
 
                 byte[] buf1 = new byte[tbuf1];
@@ -818,13 +818,13 @@ namespace Taldavo
                 off += tbuf1;
 
                 //Existen extra datos
-                if ((off + 122) < fsize)
+                if ((off + valbezaDef.TAM_ADDINFO_FILE) < fsize)
                 {
                     UInt16 tbuf2 = 0;
                     Convertion.Byte_to_UInt16(sbuf, off, ref tbuf2, 1);
                     off += 2;
 
-                    if (off + tbuf2 + 122 != fsize)
+                    if (off + tbuf2 + valbezaDef.TAM_ADDINFO_FILE != fsize)
                         return false;
 
                     if (tbuf2 > 0)

@@ -412,7 +412,7 @@ namespace Taldavo
                 // from the buffer. With 14 fields, index 14 keeps its old entries.
                 block.tam_block = info.tam_block;
                 for (int i = n_cmp; i < block.n_campos; i++)
-                    block.tam_block += 29 + block.tam_cmp[i];
+                    block.tam_block += valbezaDef.FADQ_TAM_ENC_CAMPO + block.tam_cmp[i];
 
 				for( int i = 0; i < n_cmp; i++ )
 				{
@@ -528,7 +528,7 @@ namespace Taldavo
 
                 //ENCABEZADO
                 int i = buff_block.Length;
-                Array.Resize<byte>(ref buff_block, i + 122);
+                Array.Resize<byte>(ref buff_block, i + valbezaDef.TAM_ADDINFO_FILE);
                      
                 //Implementacion del encabezado
                 Convertion.String_to_Byte(header.model, ref buff_block, i, FADQ_BINFO_TAM_CMP);
