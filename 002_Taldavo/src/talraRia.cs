@@ -2970,7 +2970,6 @@ namespace Taldavo
             {
                 return ReturnCodes.ERR_FORMAT;
             }
-            string aux = iValbeza.bconfig.name_config_full;
             return ReturnCodes.OK;
         }
         /// <summary>
