@@ -250,7 +250,7 @@ namespace Taldavo
             public userTaldavo user;
 
             public valbezaBInfo binfo;
-            public valbezaBInfo bifo_adq;
+            public valbezaBInfo binfo_adq;
             public valbezaBConfig bconfig;
             public valbezaBConfig bcfg_dev;
             public string fileadq_dt;
@@ -423,7 +423,7 @@ namespace Taldavo
             _model = model;
 
             iValbeza.binfo = new valbezaBInfo();
-            iValbeza.bifo_adq = new valbezaBInfo();
+            iValbeza.binfo_adq = new valbezaBInfo();
             iValbeza.memory = new memoryTaldavo();
             iValbeza.calib = new calibTaldavo();
             iValbeza.gsignal = new valbezaGenSignal();
@@ -1394,8 +1394,8 @@ namespace Taldavo
                                             status = ProcCodes.ERR;
                                             try
                                             {
-                                                string user = (string)receivUi.data;
-                                                res = SetCmdDelAllFilesAuth(user);
+                                                string filename = (string)receivUi.data;
+                                                res = SetCmdDelAllFilesAuth(filename);
                                                 if (res == ReturnCodes.OK)
                                                 {
                                                     status = ProcCodes.OK;
@@ -2862,7 +2862,7 @@ namespace Taldavo
             }
             valbezaBInfo.InfoItem[] lst = null;
             iValbeza.binfo.GetList(ref lst);
-            iValbeza.bifo_adq.SetList(lst);
+            iValbeza.binfo_adq.SetList(lst);
 
             return ReturnCodes.OK;
         }
@@ -3421,14 +3421,14 @@ namespace Taldavo
             int tam = data.Length;
             int off = 0;
             strTx.flag_2 = valbezaDef.FlagCodes.INIT;
-            int tam_urs = tam;
+            int tam_total = tam;
             while (tam > 0)
             {
-                int timeout = (off * TIMEOUT_AUTO_READ_INIT) / tam_urs;
-                if (timeout > TIMEOUT_AUTO_READ_INIT)
-                    timeout = TIMEOUT_AUTO_READ_INIT;
+                int progress = (off * TIMEOUT_AUTO_READ_INIT) / tam_total;
+                if (progress > TIMEOUT_AUTO_READ_INIT)
+                    progress = TIMEOUT_AUTO_READ_INIT;
 
-                paramUi.code = timeout;
+                paramUi.code = progress;
                 paramUi.cmd = CmdCodes.VALBEZA_UPLOAD_PROGRESS;
                 paramUi.data = null;
                 paramUi.msg = "";
@@ -3494,7 +3494,7 @@ namespace Taldavo
             strTx.n_cmp = 0;
             strTx.tam_data = 0;
             int tam = TIMEOUT_AUTO_READ_INIT;
-            int timeout = 0;
+            int progress = 0;
             byte[] data = null;
             try
             {
@@ -3518,11 +3518,11 @@ namespace Taldavo
                             return res;
                         }
                     }
-                    timeout = (off * TIMEOUT_AUTO_READ_INIT) / tam;
-                    if (timeout > TIMEOUT_AUTO_READ_INIT)
-                        timeout = TIMEOUT_AUTO_READ_INIT;
+                    progress = (off * TIMEOUT_AUTO_READ_INIT) / tam;
+                    if (progress > TIMEOUT_AUTO_READ_INIT)
+                        progress = TIMEOUT_AUTO_READ_INIT;
 
-                    paramUi.code = timeout;
+                    paramUi.code = progress;
                     paramUi.cmd = CmdCodes.VALBEZA_DOWNLOAD_PROGRESS;
                     paramUi.data = null;
                     paramUi.msg = "";
@@ -3555,8 +3555,8 @@ namespace Taldavo
                     if (strRx.flag_2 == valbezaDef.FlagCodes.I_ERR)
                         break;
                 }
-                timeout = TIMEOUT_AUTO_READ_INIT;
-                paramUi.code = timeout;
+                progress = TIMEOUT_AUTO_READ_INIT;
+                paramUi.code = progress;
                 paramUi.cmd = CmdCodes.VALBEZA_DOWNLOAD_PROGRESS;
                 paramUi.data = null;
                 paramUi.msg = "";
@@ -4444,7 +4444,7 @@ namespace Taldavo
                         }
                     }
                 }
-                if (valbezaAdq.SaveFile(dfilename, iValbeza.files[idx], iValbeza.bifo_adq, file_dt, devValbeza.alignment) != valbezaAdq.ReturnCodes.OK)
+                if (valbezaAdq.SaveFile(dfilename, iValbeza.files[idx], iValbeza.binfo_adq, file_dt, devValbeza.alignment) != valbezaAdq.ReturnCodes.OK)
                 {
                     dfilename = ifile.path + ifile.name;
                     try
@@ -4981,7 +4981,7 @@ namespace Taldavo
                             }
                         }
                         ori_file = ori_file.Remove(ori_file.Length - 1) + ".pla";
-                        if (valbezaAdq.SaveFile(ori_file, adq_file, iValbeza.bifo_adq, "", devValbeza.alignment) == valbezaAdq.ReturnCodes.OK)
+                        if (valbezaAdq.SaveFile(ori_file, adq_file, iValbeza.binfo_adq, "", devValbeza.alignment) == valbezaAdq.ReturnCodes.OK)
                         {
                             ret = ProcCodes.OK;
                         }
@@ -5213,7 +5213,7 @@ namespace Taldavo
         }
         public bool SetInfoParamAdq(string id, string value)
         {
-            return iValbeza.bifo_adq.SetValueByID(id, value);
+            return iValbeza.binfo_adq.SetValueByID(id, value);
         }
 
         public void SetAdqFileDate(string dt)
@@ -5364,10 +5364,10 @@ namespace Taldavo
         {
             get
             {
-                int tsec = (int)(iValbeza.memory.tam_available / 1024);
+                int minutes = (int)(iValbeza.memory.tam_available / 1024);
                 if (kb_min_adq != 0)
-                    tsec /= (int)kb_min_adq;
-                return new TimeSpan(0, tsec, 0);
+                    minutes /= (int)kb_min_adq;
+                return new TimeSpan(0, minutes, 0);
             }
         }
         public memoryTaldavo memory_sts
