@@ -3846,7 +3846,6 @@ namespace Taldavo
             try
             {
                 int off = 0;
-                string id_aux = Convertion.Byte_to_String(strRx.campos[1].dato, 0, 3);
                 off += 4;
                 if (strRx.campos[1].dato[off++] == 80)
                 {

@@ -1038,17 +1038,15 @@ namespace Taldavo
         /// </summary>
         private int GetChIdx(byte sub_id)
         {
-            int vueltas = -1;
             for (int idx_ch = 0; idx_ch < _chdata.Length; idx_ch++)
             {
                 if (_chdata[idx_ch].sub_id == sub_id)
                     return idx_ch;
             }
-            return vueltas;
+            return -1;
         }
         private int GetChIdx(string id)
         {
-            int vueltas = -1;
             for (int idx_ch = 0; idx_ch < block.d_channel.n_ch; idx_ch++)
             {
                 if (block.d_channel.list_ch[idx_ch].id == id)
@@ -1062,7 +1060,7 @@ namespace Taldavo
                     return idx_ch;
                 }
             }
-            return vueltas;
+            return -1;
         }
 
         public UInt32 time_offset { get { return _time_off; } set { _time_off = value; } }
@@ -2029,11 +2027,9 @@ namespace Taldavo
 
             }
 
-            UInt32 off_tmp = 0;
-            mergeCh.cant -= off_tmp;
 
             mergeCh.values = new double[mergeCh.cant];
-            Array.Copy(values_aux, off_tmp, mergeCh.values, 0, mergeCh.cant);
+            Array.Copy(values_aux, 0, mergeCh.values, 0, mergeCh.cant);
 
             return true;
         }

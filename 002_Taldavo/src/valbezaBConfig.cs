@@ -653,13 +653,12 @@ namespace Taldavo
             get { return _header.name; }
             set
             {
-                string value2 = value;
-                if (value2.Length > 0)
+                if (value.Length > 0)
                 {
-                    if (value2.Length > TAM_NAME_FILE_TEXT)
-                        _header.name = value2.Substring(0, TAM_NAME_FILE_TEXT);
+                    if (value.Length > TAM_NAME_FILE_TEXT)
+                        _header.name = value.Substring(0, TAM_NAME_FILE_TEXT);
                     else
-                        _header.name = value2;
+                        _header.name = value;
                 }
             }
         }
