@@ -1161,7 +1161,7 @@ namespace Taldavo
                                                 // afterwards so that ident.username and ident.access
                                                 // show what the unit actually granted.
                                                 userTaldavo udata = (userTaldavo)receivUi.data;
-                                                iValbeza.user = (userTaldavo)udata;
+                                                iValbeza.user = udata;
                                                 res = SetCmdAccess();
                                                 if (res == ReturnCodes.OK)
                                                 {

@@ -33,7 +33,7 @@ namespace Taldavo
                 master.delay_afault = 800;
                 master.delay_inh = MDRV_LIMIT_PWM_HIGH;
                 master.ch_fault = null;
-                master.cmp_fault = (char)'=';
+                master.cmp_fault = '=';
                 master.value_fault = 0;
                 // Master size is 1 + 2 + 2 + 4 + 1 + 4 = 14 bytes. It must stay in step with the
                 // field layout SaveDataPShift writes, or the block sizes will not match the
@@ -47,7 +47,7 @@ namespace Taldavo
                 CHPShift_Shifts shifts;
                 shifts = new CHPShift_Shifts();
                 shifts.ch_in = null;
-                shifts.type_activ = (char)'=';
+                shifts.type_activ = '=';
                 shifts.value_activ = 0;
                 shifts.retention = 0;
                 // Only the shift-down input gets a retention of 200 by default; every other shift
@@ -58,7 +58,7 @@ namespace Taldavo
                 shifts.reint_up = 0;
                 shifts.reint_down = 0;
                 shifts.ch_in2 = null;
-                shifts.type_activ2 = (char)'=';
+                shifts.type_activ2 = '=';
                 shifts.value_activ2 = 0;
                 shifts.retention2 = 0;
                 // Exactly two inhibit entries; the fixed size of 48 below counts on this number.
@@ -67,7 +67,7 @@ namespace Taldavo
                 {
                     shifts.inh[i].ch_in = null;
                     shifts.inh[i].delay = 0;
-                    shifts.inh[i].type_cmp = (char)'=';
+                    shifts.inh[i].type_cmp = '=';
                     shifts.inh[i].value = 0;
                 }
                 // Fixed size of the shift record. Change it together with the inh array length and
@@ -93,7 +93,7 @@ namespace Taldavo
                     valve.gears[i].delay = 0;
                     valve.gears[i].duration = 0;
                     valve.gears[i].ch_inh = null;
-                    valve.gears[i].type_comp = (char)'=';
+                    valve.gears[i].type_comp = '=';
                     valve.gears[i].value = 0;
                     // The default mode NEVER keeps a new valve from firing on any gear until it is
                     // set up.
@@ -126,16 +126,16 @@ namespace Taldavo
                 ctrl = new CHMotoDriver_Ctrl();
                 ctrl.start.ch = "";
                 ctrl.start.value = 0;
-                ctrl.start.type_cmp = (char)'=';
+                ctrl.start.type_cmp = '=';
                 ctrl.pause.ch = "";
                 ctrl.pause.value = 0;
-                ctrl.pause.type_cmp = (char)'=';
+                ctrl.pause.type_cmp = '=';
                 ctrl.stop.ch = "";
                 ctrl.stop.value = 0;
-                ctrl.stop.type_cmp = (char)'=';
+                ctrl.stop.type_cmp = '=';
                 ctrl.emergency.ch = "";
                 ctrl.emergency.value = 0;
-                ctrl.emergency.type_cmp = (char)'=';
+                ctrl.emergency.type_cmp = '=';
                 // Four triggers (start, pause, stop, emergency) of 9 bytes each, 36 in all.
                 cnf.tam_cnf = (byte)(9 + 9 + 9 + 9);
                 cnf.config = ctrl;
@@ -275,7 +275,7 @@ namespace Taldavo
             cnf.ch_id = id;
             cnf.ch_input = "";
             cnf.value_in = 0;
-            cnf.type_comp = (char)'=';
+            cnf.type_comp = '=';
             cnf.n_date = (byte)0;
             return (ushort)(10 + cnf.n_date * 7);
         }
@@ -335,9 +335,9 @@ namespace Taldavo
             cnf.value_ref1 = 0;
             cnf.value_ref2 = 0;
             cnf.value_ref3 = 0;
-            cnf.type_cmp1 = (char)'=';
-            cnf.type_cmp2 = (char)'=';
-            cnf.type_cmp3 = (char)'=';
+            cnf.type_cmp1 = '=';
+            cnf.type_cmp2 = '=';
+            cnf.type_cmp3 = '=';
             switch (id)
             {
                 case ID_CH_RUN_LAP_TIME:
@@ -355,10 +355,10 @@ namespace Taldavo
                         cnf.ch_ref1 = ID_CH_GPS_SPEED;
                         // The beacon default fires when GPS speed is above 5 and the lap time has
                         // run past 3 seconds.
-                        cnf.type_cmp1 = (char)'>';
+                        cnf.type_cmp1 = '>';
                         cnf.value_ref1 = 5;
                         cnf.ch_ref2 = ID_CH_RUN_LAP_TIME;
-                        cnf.type_cmp2 = (char)'>';
+                        cnf.type_cmp2 = '>';
                         cnf.value_ref2 = 3; //segundos
                         sts_cnf = true;
                     }
@@ -487,7 +487,7 @@ namespace Taldavo
                 cond_eval.n_band = (byte)0;
                 cond_eval.ch_in = "";
                 cond_eval.value_in = 0;
-                cond_eval.type_cmp = (char)'=';
+                cond_eval.type_cmp = '=';
                 cond_eval.bandas = new valbezaBConfig.CHEventEvalBand[cond_eval.n_band];
                 int j = CONFIG_PROPIOS_EVT;
                 GetOffConfigRev(CONFIG_PROPIOS, ref j);
@@ -534,7 +534,7 @@ namespace Taldavo
                         cond_log.oper[0][n].ch_oper_1 = "";
                         cond_log.oper[0][n].ch_oper_2 = "";
                         cond_log.oper[0][n].value_2 = 0;
-                        cond_log.oper[0][n].type_comp = (char)'=';
+                        cond_log.oper[0][n].type_comp = '=';
                         cond_log.oper[0][n].time = 0;
                         if (n == 0)
                         {
@@ -718,7 +718,7 @@ namespace Taldavo
                     break;
             }
             if (res == ConfigCodes.Invalid)
-                _exception = (Exception)(new Exception(id + ": Configuración Inválida"));
+                _exception = new Exception(id + ": Configuración Inválida");
             return res;
         }
         /// <summary>
@@ -903,7 +903,7 @@ namespace Taldavo
             }
             if (res == ConfigCodes.Invalid)
             {
-                _exception = (Exception)(new Exception(id + ": Configuración Inválida"));
+                _exception = new Exception(id + ": Configuración Inválida");
                 return false;
             }
             return true;

@@ -353,7 +353,7 @@ namespace Taldavo
 
                 //					Campos de datos
                 //					Número de Campos
-                int n_cmp = info.n_campos = (byte)buf_src[off_src++];
+                int n_cmp = info.n_campos = buf_src[off_src++];
 
                 if (info.n_campos != CANT_INFO_PARAM && info.n_campos != CANT_INFO_PARAM_VALID)
                     return ReturnCodes.ERR;
