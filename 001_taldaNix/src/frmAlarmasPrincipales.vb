@@ -4,7 +4,7 @@ Public Class frmAlarmasPrincipales
     ''' <summary>
     ''' Index 0 to 2 maps to channels 1 to 3 (S07 to S09).
     ''' </summary>
-    Dim estado(2), autoHab(2), nomOK(2) As Boolean
+    Dim estado(2), autoHab(2), nombreRechazado(2) As Boolean
 
     Private Sub frmAlarmasPrincipales_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim infoAlarma As New Taldavo.valbezaBConfig.ChannelInfo
@@ -45,7 +45,7 @@ Public Class frmAlarmasPrincipales
             txtNombre1.ForeColor = Color.Red
             estado(0) = btnEstado(btnEstado1, False)
 
-            nomOK(0) = True          'Verdadero cuando el nombre es inválido
+            nombreRechazado(0) = True          'Verdadero cuando el nombre es inválido
             Exit Sub
         End If
 
@@ -58,7 +58,7 @@ Public Class frmAlarmasPrincipales
         End If
 
         txtNombre1.ForeColor = Color.Black
-        nomOK(0) = False
+        nombreRechazado(0) = False
     End Sub
 
     Private Sub txtNombre2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre2.TextChanged     'CAMBIA EL NOMBRE 2
@@ -66,7 +66,7 @@ Public Class frmAlarmasPrincipales
             txtNombre2.ForeColor = Color.Red
             estado(1) = btnEstado(btnEstado2, False)
 
-            nomOK(1) = True
+            nombreRechazado(1) = True
             Exit Sub
         End If
 
@@ -77,7 +77,7 @@ Public Class frmAlarmasPrincipales
         End If
 
         txtNombre2.ForeColor = Color.Black
-        nomOK(1) = False
+        nombreRechazado(1) = False
     End Sub
 
     Private Sub txtNombre3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre3.TextChanged    'CAMBIA EL NOMBRE 3
@@ -85,7 +85,7 @@ Public Class frmAlarmasPrincipales
             txtNombre3.ForeColor = Color.Red
             estado(2) = btnEstado(btnEstado3, False)
 
-            nomOK(2) = True
+            nombreRechazado(2) = True
             Exit Sub
         End If
 
@@ -96,7 +96,7 @@ Public Class frmAlarmasPrincipales
         End If
 
         txtNombre3.ForeColor = Color.Black
-        nomOK(2) = False
+        nombreRechazado(2) = False
     End Sub
 
 
@@ -129,7 +129,7 @@ Public Class frmAlarmasPrincipales
 
     Private Sub btnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
         ' Saving is blocked while any name is flagged invalid.
-        If nomOK(0) = True Or nomOK(1) = True Or nomOK(2) = True Then
+        If nombreRechazado(0) = True Or nombreRechazado(1) = True Or nombreRechazado(2) = True Then
             Msg("", True, texto(15, 1, False), MsgBoxStyle.Information)
             Exit Sub
         End If

@@ -8,12 +8,12 @@ Public Class frmCalendario
 
 #Region "General"
     ''' <summary>
-    ''' estado is the enabled state sent on save. autoHab is the state habilitar restores, and nomOk
+    ''' estado is the enabled state sent on save. autoHab is the state habilitar restores, and nombreRechazado
     ''' is True while CheckNameCH rejects the name.
     ''' </summary>
     Dim estado As Boolean = False
     Public Anclar, Favori As Boolean
-    Dim nomOk As Boolean
+    Dim nombreRechazado As Boolean
     Public frm_cambio As Boolean = False
     Dim autoHab As Boolean
     Dim habili As Boolean
@@ -410,7 +410,7 @@ Public Class frmCalendario
 
         cfgcanal = New CHCalendar
 
-        If nomOk Then
+        If nombreRechazado Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             txtNombre.Focus()
             Return False
@@ -499,7 +499,7 @@ Public Class frmCalendario
     ''' chosen, or the list is empty. Otherwise it restores the state the user last chose (autoHab).
     ''' </summary>
     Private Function habilitar()
-        If nomOk Or txtNombre.Text = "" Or btnCanales.Tag = "" Or gridListDate.Rows.Count = 0 Then
+        If nombreRechazado Or txtNombre.Text = "" Or btnCanales.Tag = "" Or gridListDate.Rows.Count = 0 Then
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
         ElseIf autoHab Then
             estado = ConfigInternas.btnEstado(btnEstado, True, False)
@@ -523,10 +523,10 @@ Public Class frmCalendario
 
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         frms_btnGuardar(Me, True)
         habilitar()

@@ -1,7 +1,7 @@
 Public Class frmCalendarioChSalida
 
     Public llamada As String
-    Private nomOk As Integer = 0
+    Private nombresRechazados As Integer = 0
 
     Private Sub frm_HelpButtonClicked(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
         frmMDIGeneral.menuAyuda_Click(Nothing, Nothing)
@@ -119,9 +119,9 @@ Public Class frmCalendarioChSalida
     End Sub
 
     Private Function btnGuardar(ByVal id As Integer) As Boolean
-        ' Any positive nomOk blocks every save. Returning False also keeps the select handlers
+        ' Any positive nombresRechazados blocks every save. Returning False also keeps the select handlers
         ' from closing the dialog.
-        If nomOk > 0 Then
+        If nombresRechazados > 0 Then
             Msg("canalselect", True, , MsgBoxStyle.Critical)
             Return False
         End If

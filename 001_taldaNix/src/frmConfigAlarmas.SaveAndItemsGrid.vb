@@ -21,7 +21,7 @@ Partial Public Class frmConfigAlarmas
 
         ' This is the only early exit, and nothing has been written to the device before it. A
         ' failed name, unit or config write shows a message and saving continues.
-        If txtNombre.Text <> "" And nomOk Then
+        If txtNombre.Text <> "" And nombreRechazado Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Return False
         End If

@@ -105,14 +105,14 @@ Partial Public Class frmConfigAlarmas
     End Sub
 
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        ' nomOk is True when CheckNameCH rejects the name, shown in red, and Habilitar then keeps
+        ' nombreRechazado is True when CheckNameCH rejects the name, shown in red, and Habilitar then keeps
         ' the state button off.
         If Not ConfigInternas.taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Drawing.Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Drawing.Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         Habilitar()
     End Sub
@@ -142,7 +142,7 @@ Partial Public Class frmConfigAlarmas
             End If
         End If
 
-        If nomOk Or txtNombre.Text = "" Or btnCanales1.Tag = "" Then
+        If nombreRechazado Or txtNombre.Text = "" Or btnCanales1.Tag = "" Then
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
         Else
             If autoHab Then

@@ -32,7 +32,7 @@ Partial Public Class frmConfigAlarmas
     Friend WithEvents Label11 As System.Windows.Forms.Label
 
     Private estado As Boolean
-    Private nomOk As Boolean
+    Private nombreRechazado As Boolean
 
     ' Almacena la lista de puntos
     Dim point_list_1 = New ZedGraph.PointPairList

@@ -7,7 +7,7 @@ Public Class frmConfigCAN
     ''' it off.
     ''' </summary>
     Private estado(1) As Boolean, autoHab(1) As Boolean
-    Private cantCom As Integer, cantSubCH As Integer, nomOk(1) As Boolean
+    Private cantCom As Integer, cantSubCH As Integer, nombreRechazado(1) As Boolean
     ''' <summary>
     ''' lo is True while frm_Load runs, so change handlers neither flag the form as changed nor
     ''' discard data. lolo is True while a sub-channel's values are put into the text boxes, so that
@@ -405,14 +405,14 @@ Public Class frmConfigCAN
         End Select
     End Sub
     Private Sub txtNombre0_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre0.TextChanged
-        ' nomOk is True when the name is rejected, either because the name check fails or because
+        ' nombreRechazado is True when the name is rejected, either because the name check fails or because
         ' it equals the sub-channel's name.
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre0.Text) Or txtNombre0.Text = txtNombre1.Text Then
             txtNombre0.ForeColor = Color.Red
-            nomOk(0) = True
+            nombreRechazado(0) = True
         Else
             txtNombre0.ForeColor = Color.Black
-            nomOk(0) = False
+            nombreRechazado(0) = False
         End If
         habilitar(0)
         frms_btnGuardar(Me, True)
@@ -421,10 +421,10 @@ Public Class frmConfigCAN
     Private Sub txtNombre1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre1.TextChanged
         If Not taldavo.CheckNameCH(lblid1.Text, txtNombre1.Text) Or txtNombre0.Text = txtNombre1.Text Then
             txtNombre1.ForeColor = Color.Red
-            nomOk(1) = True
+            nombreRechazado(1) = True
         Else
             txtNombre1.ForeColor = Color.Black
-            nomOk(1) = False
+            nombreRechazado(1) = False
         End If
         habilitar(1)
         If btnMod.Enabled = False Then btnMod.Enabled = True
@@ -829,7 +829,7 @@ Public Class frmConfigCAN
         End If
 
         ' An empty name passes; only a rejected non-empty name stops the edit.
-        If nomOk(1) And txtNombre1.Text <> "" Then
+        If nombreRechazado(1) And txtNombre1.Text <> "" Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Exit Sub
         End If
@@ -924,7 +924,7 @@ Public Class frmConfigCAN
     ''' </summary>
     Public Function Guardar(ByVal click_ As Boolean) As Boolean
         '---verifica que exista el nombre
-        If Trim(txtNombre0.Text) <> "" And nomOk(0) Then
+        If Trim(txtNombre0.Text) <> "" And nombreRechazado(0) Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Return False
         End If
@@ -1097,7 +1097,7 @@ Public Class frmConfigCAN
         End If
 
         If tipo = 0 Then
-            If nomOk(0) Or txtNombre0.Text = txtNombre1.Text Or GSC(nCanal).lst_ch Is Nothing Then
+            If nombreRechazado(0) Or txtNombre0.Text = txtNombre1.Text Or GSC(nCanal).lst_ch Is Nothing Then
                 estado(0) = btnEstado(btnEstado0, False, False)
             Else
                 If autoHab(0) Then
@@ -1107,7 +1107,7 @@ Public Class frmConfigCAN
                 End If
             End If
         ElseIf tipo = 1 Then
-            If nomOk(1) Or txtNombre0.Text = txtNombre1.Text Then
+            If nombreRechazado(1) Or txtNombre0.Text = txtNombre1.Text Then
                 estado(1) = btnEstado(btnEstado1, False, False)
             Else
                 btnEstado1.Enabled = True

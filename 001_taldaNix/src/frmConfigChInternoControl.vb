@@ -40,9 +40,9 @@ Public Class frmConfigChInternoControl
 #Region "Load"
 
     ''' <summary>
-    ''' Index 0 to 5 matches the six channel slots. nomOk, estado and autoHab only use 0 and 1.
+    ''' Index 0 to 5 matches the six channel slots. nombreRechazado, estado and autoHab only use 0 and 1.
     ''' </summary>
-    Private nomOk(5) As Boolean
+    Private nombreRechazado(5) As Boolean
     Private estado(5) As Boolean
     Private canalNom(5) As String
     Private autoHab(5) As Boolean
@@ -226,12 +226,12 @@ Public Class frmConfigChInternoControl
 
             If Not Ok Then
                 sender.ForeColor = Color.Red
-                ' nomOk is True when the name is rejected, either by the device check or because
+                ' nombreRechazado is True when the name is rejected, either by the device check or because
                 ' it matches the other channel's name.
-                nomOk(id) = True
+                nombreRechazado(id) = True
             Else
                 sender.ForeColor = Color.Black
-                nomOk(id) = False
+                nombreRechazado(id) = False
             End If
 
             ConfigInternas.frms_btnGuardar(Me, True)
@@ -245,9 +245,9 @@ Public Class frmConfigChInternoControl
 
         ' While the name is rejected, the state button is disabled. Otherwise the remembered
         ' autoHab choice is applied again.
-        If nomOk(id) Then
+        If nombreRechazado(id) Then
 
-            estado(id) = nomOk(id)
+            estado(id) = nombreRechazado(id)
 
             Dim obj As Object = Me.Controls("gbx" & id).Controls("btnEstado" & id)
 

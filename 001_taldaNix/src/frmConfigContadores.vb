@@ -6,9 +6,9 @@ Public Class frmConfigContadores
     Dim CanalAsignado(2, 5) As String
     Dim rr As Integer = -1
     Dim cc As Integer = -1
-    Dim nomOk As Boolean
+    Dim nombreRechazado As Boolean
     Dim ope()() As CHEventLogicOper
-    Dim comOk As Integer = 0
+    Dim cantCondiciones As Integer = 0
     Dim condicion As Char
 
     Dim autoHab As Boolean
@@ -52,7 +52,7 @@ Public Class frmConfigContadores
             paramOp = paramE.str
             ope = paramOp.oper
             ' Reset before grillaCargar recounts, so reloading does not double the count.
-            comOk = 0
+            cantCondiciones = 0
             grillaCargar()
             ' After loading, the first condition cell is the default target for Agregar and Del.
             .rr = 0
@@ -87,8 +87,8 @@ Public Class frmConfigContadores
     Public Function Guardar(Optional ByVal clik_ As Boolean = False) As Boolean
         Dim paramE As New CHEvent
         With Me
-            ' nomOk is True when CheckNameCH rejected the name, so saving stops here.
-            If .txtNombre.Text <> "" And nomOk Then
+            ' nombreRechazado is True when CheckNameCH rejected the name, so saving stops here.
+            If .txtNombre.Text <> "" And nombreRechazado Then
                 Msg("canalexi", True, "", vbInformation)
                 Return False
             End If
@@ -181,9 +181,9 @@ Public Class frmConfigContadores
                 For rowi = 0 To Me.dgvContadores.Rows.Count - 1
                     If Not hecho Then
                         If ope(rowi)(operAux).ch_oper_1 <> "" Then
-                            ' comOk counts the non-empty conditions. Habilitar keeps the channel
+                            ' cantCondiciones counts the non-empty conditions. Habilitar keeps the channel
                             ' disabled while it is 0.
-                            comOk += 1
+                            cantCondiciones += 1
                             If ope(rowi)(operAux).ch_oper_2 <> "" Then
 
                                 taldavo.GetInfoCH(ope(rowi)(operAux).ch_oper_1, paramch)
@@ -254,10 +254,10 @@ Public Class frmConfigContadores
             ope(rr)(cc / 2).time = 0
             ope(rr)(cc / 2).type_comp = "="c
             ope(rr)(cc / 2).value_2 = 0
-            ' Decremented only for a non-empty cell, so comOk keeps matching the number of filled
+            ' Decremented only for a non-empty cell, so cantCondiciones keeps matching the number of filled
             ' conditions.
             If Me.dgvContadores.CurrentCell.Value <> "" Then
-                comOk -= 1
+                cantCondiciones -= 1
             End If
             Me.dgvContadores.CurrentCell.Value = ""
             Me.dgvContadores.CurrentCell.Tag = ""
@@ -390,7 +390,7 @@ Public Class frmConfigContadores
             ope(rr)(cc / 2).value_2 = CSng(Me.txtValor.Text)
             Me.dgvContadores(cc, rr).Value = Me.btnCanal1.Text.Substring(0, InStr(Me.btnCanal1.Text, "(") - 1) & Me.cboRelacion.Text & "  " & Me.txtValor.Text & "  " & frmConfigEventos.tie_completo(Me.maskMilseg.Text) & "00 ms"
         End If
-        comOk += 1
+        cantCondiciones += 1
         Habilitar()
         btnCanal1.Text = "" : btnCanal2.Text = ""
         btnCanal1.Tag = "" : btnCanal2.Tag = ""
@@ -417,7 +417,7 @@ Public Class frmConfigContadores
     End Sub
     Private Function Habilitar()
         ' The channel is forced off while the name is empty or rejected, or no condition is set.
-        If Me.txtNombre.Text = "" Or nomOk Or comOk = 0 Then
+        If Me.txtNombre.Text = "" Or nombreRechazado Or cantCondiciones = 0 Then
             Me.chkHabilitado.Checked = btnEstado(Me.chkHabilitado, False, False)
         Else
             If autoHab Then
@@ -485,10 +485,10 @@ Public Class frmConfigContadores
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If taldavo.CheckNameCH(Me.lblId.Text, txtNombre.Text) = False Then
             Me.txtNombre.ForeColor = Red
-            nomOk = True
+            nombreRechazado = True
         Else
             Me.txtNombre.ForeColor = Black
-            nomOk = False
+            nombreRechazado = False
         End If
         Habilitar()
     End Sub

@@ -1,5 +1,5 @@
 Public Class frmConfigDiagnostico
-    Dim nomOk As Boolean = False
+    Dim nombreRechazado As Boolean = False
     Dim estado As Boolean = False
     Private autoHab As Boolean
     Public frm_Cambio As Boolean
@@ -20,8 +20,8 @@ Public Class frmConfigDiagnostico
         Call Guardar(False)
     End Sub
     Function Guardar(ByVal clic_ As Boolean) As Boolean
-        ' nomOk is set when CheckNameCH rejects the text. An empty name skips this check.
-        If Me.nomOk = True And Trim(txtNombre.Text) <> "" Then
+        ' nombreRechazado is set when CheckNameCH rejects the text. An empty name skips this check.
+        If Me.nombreRechazado = True And Trim(txtNombre.Text) <> "" Then
             ConfigInternas.Msg("canalexi", True, "", MsgBoxStyle.Information)
             txtNombre.Focus()
             Return False
@@ -199,7 +199,7 @@ Public Class frmConfigDiagnostico
 
         If txtNombre.Text = "" Then habiliar = False
 
-        If Me.nomOk = True Then habiliar = False
+        If Me.nombreRechazado = True Then habiliar = False
 
         If chkLimitHigh.Checked And chkLimitLow.Checked Then
             If txtLimitLow.Text = "" Or txtLimitHigh.Text = "" Then
@@ -277,11 +277,11 @@ Public Class frmConfigDiagnostico
     Private Sub txtNombreCanalDiag_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         ' A False result marks the name as unusable, which blocks saving in Guardar and habilitar.
         If ConfigInternas.taldavo.CheckNameCH(lblId.Text, txtNombre.Text) = False Then
-            Me.nomOk = True
+            Me.nombreRechazado = True
             txtNombre.ForeColor = Color.Red
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
         Else
-            Me.nomOk = False
+            Me.nombreRechazado = False
             txtNombre.ForeColor = Color.Black
         End If
         habilitar()

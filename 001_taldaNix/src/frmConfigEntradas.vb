@@ -2,7 +2,7 @@ Imports Taldavo
 Imports Taldavo.valbezaBConfig
 Public Class frmConfigEntradas
     Private estado As Boolean = False 'estado activo o no del canal
-    Private nomOk As Boolean = True 'true = el nombre ya esxiste; false =  no esxiste (nombre disponible para el canal)
+    Private nombreRechazado As Boolean = True 'true = el nombre ya esxiste; false =  no esxiste (nombre disponible para el canal)
     Dim autoHab As Boolean 'auto habilita el canal si toda su configuracion es buena
     Public frm_Cambio As Boolean
     Public Anclar As Boolean
@@ -119,11 +119,11 @@ Public Class frmConfigEntradas
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If ConfigInternas.taldavo.CheckNameCH(lblId.Text, txtNombre.Text) = False Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
             Habilitar()
         End If
     End Sub
@@ -142,7 +142,7 @@ Public Class frmConfigEntradas
         ConfigInternas.taldavo.GetConfigCH(lblId.Text, obj)
         infoc = CType(obj, CHMixerIN)
 
-        If Trim(txtNombre.Text) <> "" And nomOk = True Then
+        If Trim(txtNombre.Text) <> "" And nombreRechazado = True Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Return False
         End If
@@ -211,7 +211,7 @@ Public Class frmConfigEntradas
 
         ConfigInternas.frms_btnGuardar(Me, True)
 
-        If txtNombre.Text = "" Or nomOk = True Then habilitar_ = False
+        If txtNombre.Text = "" Or nombreRechazado = True Then habilitar_ = False
         If cboTipo.SelectedIndex = -1 Then habilitar_ = False
 
         If habilitar_ = True Then

@@ -1,7 +1,7 @@
 Imports Taldavo.valbezaBConfig
 Public Class frmConfigEntradasPulso
     Private estado As Boolean = False 'estado activo o no del canal
-    Private nomOk As Boolean = True 'true = el nombre ya esxiste; false =  no esxiste (nombre disponible para el canal)
+    Private nombreRechazado As Boolean = True 'true = el nombre ya esxiste; false =  no esxiste (nombre disponible para el canal)
     Dim autoHab As Boolean 'auto habilita el canal si toda su configuracion es buena
     Public frm_Cambio As Boolean
     Public Anclar As Boolean
@@ -124,15 +124,15 @@ Public Class frmConfigEntradasPulso
         If txtDiametro.Text = "" Then txtDiametro.Text = "0"
     End Sub
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        ' A False result means the name cannot be used, so nomOk is set True and the channel is
+        ' A False result means the name cannot be used, so nombreRechazado is set True and the channel is
         ' switched off.
         If ConfigInternas.taldavo.CheckNameCH(lblId.Text, txtNombre.Text) = False Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
             Habilitar()
         End If
     End Sub
@@ -153,7 +153,7 @@ Public Class frmConfigEntradasPulso
         infoc = CType(obj, CHPulseIN)
 
         ' A name already in use blocks the save; an empty name passes this check.
-        If Trim(txtNombre.Text) <> "" And nomOk = True Then
+        If Trim(txtNombre.Text) <> "" And nombreRechazado = True Then
             Msg("canalexi", True, , MsgBoxStyle.Information)
             Return False
         End If
@@ -198,7 +198,7 @@ Public Class frmConfigEntradasPulso
         ' Every re-check marks the form as having unsaved changes.
         ConfigInternas.frms_btnGuardar(Me, True)
 
-        If txtNombre.Text = "" Or nomOk = True Then habilitar_ = False
+        If txtNombre.Text = "" Or nombreRechazado = True Then habilitar_ = False
 
         If cboTipo.SelectedIndex = -1 Then
             habilitar_ = False

@@ -15,9 +15,9 @@ Public Class frmConfigEventos
     ''' </summary>
     Dim rr As Integer = -1
     Dim cc As Integer = -1
-    Dim nomOk As Boolean
+    Dim nombreRechazado As Boolean
     Dim ope As Taldavo.valbezaBConfig.CHEventLogicOper()()
-    Dim comOk As Integer = 0
+    Dim cantCondiciones As Integer = 0
     ''' <summary>
     ''' The user's last manual enabled choice, re-applied by Habilitar once the channel is valid
     ''' again.
@@ -72,7 +72,7 @@ Public Class frmConfigEventos
         End If
         ' grillaCargar counts the conditions again, so the count must start from zero, also when
         ' Cancel reloads the form.
-        comOk = 0
+        cantCondiciones = 0
         ' This runs after the mode selection above. That selection's change event sets type_m and
         ' rebuilds an empty grid, so the stored conditions must be loaded here, in that mode.
         grillaCargar(cmdLogica)
@@ -111,7 +111,7 @@ Public Class frmConfigEventos
         Dim cmd As New Taldavo.valbezaBConfig.CHEvent
         ' A rejected non-empty name blocks the whole save. The calls below only report a failure
         ' and the save continues, still returning True.
-        If txtNombre.Text <> "" And nomOk = True Then
+        If txtNombre.Text <> "" And nombreRechazado = True Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Return False
         End If
@@ -327,7 +327,7 @@ Public Class frmConfigEventos
                                 Next
                             End If
 
-                            comOk += 1
+                            cantCondiciones += 1
 
                         Else
                             If oper.oper(f)(col2).ch_oper_1 <> "" Then
@@ -345,7 +345,7 @@ Public Class frmConfigEventos
                                      & " " & frmConfigContadores.textoTOnro(oper.oper(f)(col2).time.ToString, False) & "00 ms"
 
                                 End If
-                                comOk += 1
+                                cantCondiciones += 1
 
 
                             Else
@@ -407,7 +407,7 @@ Public Class frmConfigEventos
                     Dim col As Integer = Int(cc + 1)
                     dgvEventos.Item(col, rr).Value = ""
                     If dgvEventos.CurrentCell.Value <> "" Then
-                        comOk -= 1
+                        cantCondiciones -= 1
                     End If
                     dgvEventos.CurrentCell.Value = ""
                     dgvEventos.CurrentCell.Tag = ""
@@ -543,9 +543,9 @@ Public Class frmConfigEventos
         dgvEventos.Item(cc, rr).Value = mostrar
 
 
-        ' This counts toward comOk, which Habilitar needs above zero before the channel can be
+        ' This counts toward cantCondiciones, which Habilitar needs above zero before the channel can be
         ' enabled.
-        comOk += 1
+        cantCondiciones += 1
 
         Habilitar()
         btnCanal1.Text = ""
@@ -590,7 +590,7 @@ Public Class frmConfigEventos
         frms_btnGuardar(Me, True)
         ' The channel is forced off while the name is empty, the name is rejected, or no condition
         ' exists. Otherwise the user's last choice kept in autoHab is restored.
-        If txtNombre.Text = "" Or nomOk = True Or comOk = 0 Then
+        If txtNombre.Text = "" Or nombreRechazado = True Or cantCondiciones = 0 Then
             chkHabilitado.Checked = btnEstado(chkHabilitado, False, False)
 
         Else
@@ -697,15 +697,15 @@ Public Class frmConfigEventos
         e.KeyChar = soloLetrasNum(Asc(e.KeyChar))
     End Sub
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        ' nomOk is True when the name is rejected, not when it is valid. Guardar refuses to save
+        ' nombreRechazado is True when the name is rejected, not when it is valid. Guardar refuses to save
         ' in that case.
         If Not (taldavo.CheckNameCH(lblId.Text, txtNombre.Text)) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
 
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         Habilitar()
 

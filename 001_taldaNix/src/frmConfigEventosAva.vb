@@ -17,7 +17,7 @@ Public Class frmConfigEventosAva
     ''' True when CheckNameCH rejected the typed name. A True value blocks saving and forces the
     ''' enabled toggle off.
     ''' </summary>
-    Private nomOk As Boolean
+    Private nombreRechazado As Boolean
     ''' <summary>
     ''' Jagged array: 4 rows of 3 conditions, filled by grillaCargar and written back by the add,
     ''' delete and operator-selection handlers.
@@ -26,7 +26,7 @@ Public Class frmConfigEventosAva
     ''' <summary>
     ''' Count of filled condition cells. Zero forces the enabled toggle off in Habilitar.
     ''' </summary>
-    Private comOk As Integer = 0
+    Private cantCondiciones As Integer = 0
     ''' <summary>
     ''' The user's last choice on the enabled toggle, so Habilitar can restore it once the name and
     ''' conditions become valid again.
@@ -84,9 +84,9 @@ Public Class frmConfigEventosAva
                 cboModo.SelectedIndex = cboModo.Items.Count - 1
             End If
         Next
-        ' grillaCargar increments comOk per loaded condition, so reset it first to avoid counting
+        ' grillaCargar increments cantCondiciones per loaded condition, so reset it first to avoid counting
         ' the previous load.
-        comOk = 0
+        cantCondiciones = 0
         grillaCargar(logica)
 
         ' Start with the first condition cell as the editor target.
@@ -126,7 +126,7 @@ Public Class frmConfigEventosAva
 
 
         ' An empty name skips the clash check.
-        If txtNombre.Text <> "" And nomOk Then
+        If txtNombre.Text <> "" And nombreRechazado Then
             ConfigInternas.Msg("canalexi", True, "", MsgBoxStyle.Information)
             Return False
         End If
@@ -326,7 +326,7 @@ Public Class frmConfigEventosAva
                                 Next
 
                             End If
-                            comOk += 1
+                            cantCondiciones += 1
                         Else
                             ' In logic mode a condition exists only when it has a first channel.
                             ' Otherwise the cell is left empty and is not counted.
@@ -340,7 +340,7 @@ Public Class frmConfigEventosAva
                                     ConfigInternas.taldavo.GetInfoCH(oper.oper(j)(inc).ch_oper_1, Info_m)
                                     dgvEventos.Item(i, j).Value = Info_m.name + " " + oper.oper(j)(inc).type_comp + " " + oper.oper(j)(inc).value_2.ToString + " " + frmConfigContadores.textoTOnro(oper.oper(j)(inc).time.ToString, False) + "00 ms"
                                 End If
-                                comOk += 1
+                                cantCondiciones += 1
                             Else
                                 dgvEventos.Item(i, j).Value = ""
                             End If
@@ -409,7 +409,7 @@ Public Class frmConfigEventosAva
 
         dgvEventos.Item(ee, rr).Value = ""
         ' Decrement only when the cell had content, and before it is cleared below.
-        If dgvEventos.CurrentCell.Value <> "" Then comOk -= 1
+        If dgvEventos.CurrentCell.Value <> "" Then cantCondiciones -= 1
 
         dgvEventos.CurrentCell.Value = ""
         dgvEventos.CurrentCell.Tag = ""
@@ -538,9 +538,9 @@ Public Class frmConfigEventosAva
         End If
 
         dgvEventos.Item(cc, rr).Value = resp
-        comOk += 1
+        cantCondiciones += 1
 
-        ' Habilitar reads comOk, so it runs after the increment above.
+        ' Habilitar reads cantCondiciones, so it runs after the increment above.
         Habilitar()
         btnCanal1.Text = ""
         btnCanal2.Text = ""
@@ -589,7 +589,7 @@ Public Class frmConfigEventosAva
 
         ConfigInternas.frms_btnGuardar(Me, True)
 
-        If txtNombre.Text = "" Or nomOk Or comOk = 0 Then
+        If txtNombre.Text = "" Or nombreRechazado Or cantCondiciones = 0 Then
             chkHabilitado.Checked = ConfigInternas.btnEstado(chkHabilitado, False, False)
 
 
@@ -686,10 +686,10 @@ Public Class frmConfigEventosAva
         ' False means the name is rejected; it turns red and blocks saving.
         If Not ConfigInternas.taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
 
         Habilitar()

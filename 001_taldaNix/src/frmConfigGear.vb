@@ -3,7 +3,7 @@ Imports Taldavo.valbeza
 Public Class frmConfigGear
 
     Dim estado As Boolean
-    Dim nomOk As Boolean
+    Dim nombreRechazado As Boolean
     Dim autoHab As Boolean
     Dim items_gear As valbezaBConfig.CHSystem_GearItem()
     Dim load_ As Boolean = False
@@ -156,17 +156,17 @@ Public Class frmConfigGear
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtNombre.TextChanged
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         Me.habilitar()
     End Sub
 
     Private Function habilitar()
         ' The status is forced off while the name is rejected or no input channel is chosen.
-        If nomOk Or btnCanales1.Tag = "" Then
+        If nombreRechazado Or btnCanales1.Tag = "" Then
             btnEstado.Enabled = ConfigInternas.btnEstado(btnEstado, False, False)
         Else
             If autoHab Then
@@ -375,9 +375,9 @@ Public Class frmConfigGear
         Dim CHRpmLimt As valbezaBConfig.CHSystem = New valbezaBConfig.CHSystem
         Dim RpmLimt As valbezaBConfig.CHSystem_RPMLimit = New valbezaBConfig.CHSystem_RPMLimit
 
-        ' nomOk is True when CheckNameCH rejected the name, so saving stops only for a non-empty
+        ' nombreRechazado is True when CheckNameCH rejected the name, so saving stops only for a non-empty
         ' rejected name.
-        If txtNombre.Text <> "" And nomOk = True Then
+        If txtNombre.Text <> "" And nombreRechazado = True Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Exit Sub
         End If

@@ -1,7 +1,7 @@
 Imports Taldavo
 Public Class frmConfigMasterCAN
     Dim estado As Boolean = False 'false off true on
-    Dim nomOk As Boolean = True  'false ok true no
+    Dim nombreRechazado As Boolean = True  'false ok true no
     Dim autoHab As Boolean
     Private Sub btnEstado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEstado.Click
         estado = ConfigInternas.btnEstado(btnEstado, estado, True)
@@ -21,10 +21,10 @@ Public Class frmConfigMasterCAN
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If Not taldavo.CheckNameCH(lblid.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         habilitar()
     End Sub
@@ -33,7 +33,7 @@ Public Class frmConfigMasterCAN
     ''' one leaves the button usable.
     ''' </summary>
     Private Sub habilitar()
-        If nomOk Then
+        If nombreRechazado Then
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
             Exit Sub
         End If
@@ -49,7 +49,7 @@ Public Class frmConfigMasterCAN
         Dim masterConfig As New valbezaBConfig.CHCANBus_Master
         ' A blank name is let through even when it clashes; only a non-blank clashing name stops
         ' the save.
-        If Trim(txtNombre.Text) <> "" And nomOk Then
+        If Trim(txtNombre.Text) <> "" And nombreRechazado Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Exit Sub
         End If

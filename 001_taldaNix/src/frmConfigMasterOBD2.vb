@@ -7,7 +7,7 @@ Public Class frmConfigMasterOBD2
     ''' <summary>
     ''' True when CheckNameCH rejects the typed name; a rejected, non-empty name blocks saving.
     ''' </summary>
-    Dim nomOk As Boolean
+    Dim nombreRechazado As Boolean
 
     ''' <summary>
     ''' Holds the user's enabled choice so habilitar can restore it once the name is accepted again.
@@ -114,7 +114,7 @@ Public Class frmConfigMasterOBD2
     End Sub
 
     Private Sub btnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAceptar.Click
-        If nomOk And Trim(txtNombre.Text) <> "" Then
+        If nombreRechazado And Trim(txtNombre.Text) <> "" Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             txtNombre.Focus()
             Exit Sub
@@ -202,10 +202,10 @@ Public Class frmConfigMasterOBD2
 
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
-            nomOk = True
+            nombreRechazado = True
             txtNombre.ForeColor = Color.Red
         Else
-            nomOk = False
+            nombreRechazado = False
             txtNombre.ForeColor = Color.Black
         End If
         habilitar()
@@ -213,7 +213,7 @@ Public Class frmConfigMasterOBD2
 
     Private Sub chkHabilitado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkHabilitado.Click
         ' A rejected or empty name forces the channel off before the click state is applied.
-        If nomOk Or txtNombre.Text = "" Then chkHabilitado.Checked = btnEstado(chkHabilitado, False, False)
+        If nombreRechazado Or txtNombre.Text = "" Then chkHabilitado.Checked = btnEstado(chkHabilitado, False, False)
         chkHabilitado.Checked = btnEstado(chkHabilitado, chkHabilitado.Checked, True)
         autoHab = chkHabilitado.Checked
     End Sub
@@ -224,7 +224,7 @@ Public Class frmConfigMasterOBD2
 
 
     Private Function habilitar()
-        If nomOk Then
+        If nombreRechazado Then
             chkHabilitado.Checked = btnEstado(chkHabilitado, False, False)
         ElseIf autoHab Then
             chkHabilitado.Checked = btnEstado(chkHabilitado, True, False)

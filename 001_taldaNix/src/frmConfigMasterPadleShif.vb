@@ -2,7 +2,7 @@ Imports System.ComponentModel
 
 Public Class frmConfigMasterPadleShif
     Dim estado As Boolean = False
-    Dim nomOk As Boolean = True
+    Dim nombreRechazado As Boolean = True
     Dim autoHab As Boolean
     Private Sub btnEstado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEstado.Click
         estado = ConfigInternas.btnEstado(Me.btnEstado, estado, True)
@@ -17,22 +17,22 @@ Public Class frmConfigMasterPadleShif
     End Sub
 
     ''' <summary>
-    ''' When CheckNameCH rejects the name, nomOk becomes True and the text turns red. habilitar
+    ''' When CheckNameCH rejects the name, nombreRechazado becomes True and the text turns red. habilitar
     ''' relies on this: True forces the state button off.
     ''' </summary>
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If Not taldavo.CheckNameCH(lblid.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
 
         habilitar()
     End Sub
     Private Sub habilitar()
-        If nomOk Then
+        If nombreRechazado Then
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
         Else
             If autoHab Then
@@ -53,7 +53,7 @@ Public Class frmConfigMasterPadleShif
 
 
         ' A save stops only for a non-empty rejected name. A blank name goes on to SetNameCH.
-        If Trim(txtNombre.Text) <> "" And nomOk = True Then
+        If Trim(txtNombre.Text) <> "" And nombreRechazado = True Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Exit Sub
         End If

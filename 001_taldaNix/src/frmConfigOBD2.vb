@@ -2,7 +2,7 @@ Imports Taldavo
 
 Public Class frmConfigOBD2
     Dim estado As Boolean
-    Dim nomOk As Boolean
+    Dim nombreRechazado As Boolean
     Dim autoHab As Boolean
 
     Public frm_Cambio As Boolean = False
@@ -46,10 +46,10 @@ Public Class frmConfigOBD2
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If Not (taldavo.CheckNameCH(lblId.Text, txtNombre.Text)) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         habilitar()
     End Sub
@@ -99,7 +99,7 @@ Public Class frmConfigOBD2
     ''' </summary>
     Private Function habilitar()
         frms_btnGuardar(Me, True)
-        If nomOk Then
+        If nombreRechazado Then
             btnEstado.Enabled = ConfigInternas.btnEstado(btnEstado, False, False)
         ElseIf autoHab Then
             btnEstado.Enabled = ConfigInternas.btnEstado(btnEstado, True, False)
@@ -147,8 +147,8 @@ Public Class frmConfigOBD2
     ''' refreshes the list row at ide_ant; False refreshes the current row.
     ''' </summary>
     Public Function Guardar(ByVal click_ As Boolean) As Boolean
-        ' nomOk is True when CheckNameCH rejects the name. A blank name still passes this check.
-        If (nomOk And Trim(txtNombre.Text) <> "") Then
+        ' nombreRechazado is True when CheckNameCH rejects the name. A blank name still passes this check.
+        If (nombreRechazado And Trim(txtNombre.Text) <> "") Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             txtNombre.Focus()
             Return False

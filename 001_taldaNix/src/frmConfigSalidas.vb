@@ -3,7 +3,7 @@
 ''' form loads.
 ''' </summary>
 Public Class frmConfigSalidas
-    Dim estado As Boolean = False, nomOk As Boolean = True, autoHab As Boolean
+    Dim estado As Boolean = False, nombreRechazado As Boolean = True, autoHab As Boolean
     Public frm_Cambio As Boolean
     Public Anclar, Favori As Boolean
     Private Sub btnAnclar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnclar.Click
@@ -61,20 +61,20 @@ Public Class frmConfigSalidas
         e.KeyChar = soloLetrasNum(Asc(e.KeyChar))
     End Sub
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        ' nomOk is True when CheckNameCH rejects the name; the text turns red and Guardar refuses
+        ' nombreRechazado is True when CheckNameCH rejects the name; the text turns red and Guardar refuses
         ' any non-blank name.
         If taldavo.CheckNameCH(lblid.Text, txtNombre.Text) = False Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         habilitar()
     End Sub
     Private Sub habilitar()
         ' A rejected name or a blank control channel Tag forces the status off.
-        If nomOk = True Or Trim(btnCanales.Tag) = "" Then
+        If nombreRechazado = True Or Trim(btnCanales.Tag) = "" Then
             estado = ConfigInternas.btnEstado(btnEstado, False, False)
         ElseIf autoHab = True Then
             estado = ConfigInternas.btnEstado(btnEstado, True, False)
@@ -89,8 +89,8 @@ Public Class frmConfigSalidas
     End Sub
     Public Function Guardar(ByVal click_ As Boolean) As Boolean
         Dim ConfigCanal As New Taldavo.valbezaBConfig.CHOutLog
-        ' A blank name passes this check even while nomOk is True.
-        If Trim(txtNombre.Text) <> "" And nomOk Then
+        ' A blank name passes this check even while nombreRechazado is True.
+        If Trim(txtNombre.Text) <> "" And nombreRechazado Then
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             Return False
         Else

@@ -6,7 +6,7 @@ Public Class frmConfigSalidasPWM
     ''' True here means the name check failed (see txtNombre_TextChanged). It blocks saving and
     ''' forces the channel state off.
     ''' </summary>
-    Dim nomOk As Boolean = True
+    Dim nombreRechazado As Boolean = True
     ''' <summary>
     ''' Remembers whether the channel was on, so habilitar can switch it back on once the inputs are
     ''' valid again.
@@ -123,7 +123,7 @@ Public Class frmConfigSalidasPWM
 
         ' This is the only check that aborts the save and returns False. Later failures show a
         ' message and the save continues.
-        If txtNombre.Text <> "" And nomOk Then
+        If txtNombre.Text <> "" And nombreRechazado Then
             Msg("canalexi", True,, MsgBoxStyle.Information)
             Guardar = False
             Exit Function
@@ -182,7 +182,7 @@ Public Class frmConfigSalidasPWM
         txtDiv.ForeColor = Color.Black
         txtFre.ForeColor = Color.Black
         ' When var is True the channel is forced off and the state button disabled.
-        If nomOk Or btnAct.Tag = "" Or txtNombre.Text = "" Or txtDiv.Text = "" Or txtFre.Text = "" Then
+        If nombreRechazado Or btnAct.Tag = "" Or txtNombre.Text = "" Or txtDiv.Text = "" Or txtFre.Text = "" Then
             var = True
         End If
         If txtDiv.Text <> "" Then
@@ -220,13 +220,13 @@ Public Class frmConfigSalidasPWM
     End Sub
 
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
-        ' CheckNameCH returning False marks the name as rejected (nomOk = True).
+        ' CheckNameCH returning False marks the name as rejected (nombreRechazado = True).
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         habilitar()
     End Sub

@@ -5,7 +5,7 @@ Imports Taldavo.valbezaBConfig
 Public Class frmConfigShifts
     Private estado As Boolean
     '--------------------------------------------------------------------------------
-    Private nomOk As Boolean
+    Private nombreRechazado As Boolean
     Private autoHab As Boolean
     Public frm_Cambio As Boolean
     Public Anclar As Boolean
@@ -114,17 +114,17 @@ Public Class frmConfigShifts
     Private Sub txtNombre_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         habilitar()
         frms_btnGuardar(Me, True)
     End Sub
 
     Private Function habilitar()
-        If nomOk Or txtNombre.Text = "" Then
+        If nombreRechazado Or txtNombre.Text = "" Then
             btnEstado.Enabled = ConfigInternas.btnEstado(btnEstado, False, False)
         ElseIf autoHab Then
             btnEstado.Enabled = ConfigInternas.btnEstado(btnEstado, True, False)
@@ -175,7 +175,7 @@ Public Class frmConfigShifts
         Dim shf As CHPShift_Shifts
 
         ' A taken name blocks the whole save, but an empty name passes this check.
-        If txtNombre.Text <> "" And nomOk Then
+        If txtNombre.Text <> "" And nombreRechazado Then
             Msg("canalexi", True, "", MsgBoxStyle.Information) 'El canal ya existe.
             Guardar = False
             Exit Function

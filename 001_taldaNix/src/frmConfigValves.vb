@@ -4,7 +4,7 @@ Imports Taldavo.valbezaBConfig
 Public Class frmConfigValves
     Private estado As Boolean
     '--------------------------------------------------------------------------------
-    Private nomOk As Boolean
+    Private nombreRechazado As Boolean
     Private autoHab As Boolean
     Private borrar As Boolean = False
     Private cnf0 As CHPShift_Valves = Nothing
@@ -95,19 +95,19 @@ Public Class frmConfigValves
         '  Elementos Comunes
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
             txtNombre.ForeColor = Color.Red
-            ' nomOk is True when CheckNameCH rejects the name, so True means the name is taken,
+            ' nombreRechazado is True when CheckNameCH rejects the name, so True means the name is taken,
             ' not that it is valid.
-            nomOk = True
+            nombreRechazado = True
         Else
             txtNombre.ForeColor = Color.Black
-            nomOk = False
+            nombreRechazado = False
         End If
         habilitar()
         frms_btnGuardar(Me, True)
     End Sub
 
     Private Function habilitar()
-        If nomOk Or txtNombre.Text = "" Then
+        If nombreRechazado Or txtNombre.Text = "" Then
             ' An empty or taken name forces the disabled state and locks the button.
             btnEstado.Enabled = ConfigInternas.btnEstado(btnEstado, False, False)
         ElseIf autoHab Then
@@ -148,7 +148,7 @@ Public Class frmConfigValves
         Dim cnf As New CHPShift
 
         ' A taken name blocks the whole save, but an empty name passes this check.
-        If txtNombre.Text <> "" And nomOk Then
+        If txtNombre.Text <> "" And nombreRechazado Then
             Msg("canalexi", True, "", MsgBoxStyle.Information) 'El canal ya existe.
             Guardar = False
             Exit Function

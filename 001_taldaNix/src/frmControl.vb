@@ -2,7 +2,7 @@ Imports Taldavo
 Imports System.Convert
 Public Class frmControl
     Public Anclar, Favori As Boolean
-    Private nomOk(2), estado(2) As Boolean
+    Private nombreRechazado(2), estado(2) As Boolean
     Public frm_cambio As Boolean
     Private canalNom(2) As String
     Private autoHab(2) As Boolean
@@ -304,20 +304,20 @@ Public Class frmControl
         If habili = False Then Exit Sub
         ConfigInternas.frms_btnGuardar(Me, True)
         ' Red text marks a rejected name, and Guardar refuses to save while any name is red.
-        If taldavo.CheckNameCH(canalNom(0), txtNombre0.Text) = False Then txtNombre0.ForeColor = Color.Red : nomOk(0) = True Else txtNombre0.ForeColor = Color.Black : nomOk(0) = False
+        If taldavo.CheckNameCH(canalNom(0), txtNombre0.Text) = False Then txtNombre0.ForeColor = Color.Red : nombreRechazado(0) = True Else txtNombre0.ForeColor = Color.Black : nombreRechazado(0) = False
         habilitar(0)
     End Sub
     Private Sub txtNombre1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre1.TextChanged
         If habili = False Then Exit Sub
         ConfigInternas.frms_btnGuardar(Me, True)
-        If taldavo.CheckNameCH(canalNom(1), txtNombre1.Text) = False Then txtNombre1.ForeColor = Color.Red : nomOk(1) = True Else txtNombre1.ForeColor = Color.Black : nomOk(1) = False
+        If taldavo.CheckNameCH(canalNom(1), txtNombre1.Text) = False Then txtNombre1.ForeColor = Color.Red : nombreRechazado(1) = True Else txtNombre1.ForeColor = Color.Black : nombreRechazado(1) = False
         habilitar(1)
     End Sub
 
     Private Sub txtNombre2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre2.TextChanged
         If habili = False Then Exit Sub
         ConfigInternas.frms_btnGuardar(Me, True)
-        If taldavo.CheckNameCH(canalNom(2), txtNombre2.Text) = False Then txtNombre2.ForeColor = Color.Red : nomOk(2) = True Else txtNombre2.ForeColor = Color.Black : nomOk(2) = False
+        If taldavo.CheckNameCH(canalNom(2), txtNombre2.Text) = False Then txtNombre2.ForeColor = Color.Red : nombreRechazado(2) = True Else txtNombre2.ForeColor = Color.Black : nombreRechazado(2) = False
         habilitar(2)
     End Sub
 
@@ -333,9 +333,9 @@ Public Class frmControl
         estado_mom = True
         Select Case tipo
             Case 0
-                If nomOk(tipo) Or btnCanal0.Tag = "" Then
+                If nombreRechazado(tipo) Or btnCanal0.Tag = "" Then
 
-                    estado(tipo) = nomOk(tipo)
+                    estado(tipo) = nombreRechazado(tipo)
                     estado_mom = False
                 Else
 
@@ -350,8 +350,8 @@ Public Class frmControl
                     estado_mom = True
                 End If
             Case 1
-                If nomOk(tipo) Or (btnCanal1.Tag = "" And btnCanal2.Tag = "" And btnCanal3.Tag = "") Then
-                    estado(tipo) = nomOk(tipo)
+                If nombreRechazado(tipo) Or (btnCanal1.Tag = "" And btnCanal2.Tag = "" And btnCanal3.Tag = "") Then
+                    estado(tipo) = nombreRechazado(tipo)
                     estado_mom = False
                 Else
                     If autoHab(1) Then
@@ -364,8 +364,8 @@ Public Class frmControl
             Case 2
                 ' Or here: either empty link of S10 blocks it. This is unlike S02, where a single
                 ' link is enough.
-                If nomOk(tipo) Or btnCanal4.Tag = "" Or btnCanal5.Tag = "" Then
-                    estado(tipo) = nomOk(tipo)
+                If nombreRechazado(tipo) Or btnCanal4.Tag = "" Or btnCanal5.Tag = "" Then
+                    estado(tipo) = nombreRechazado(tipo)
                     estado_mom = False
                 Else
                     If autoHab(2) Then
@@ -426,9 +426,9 @@ Public Class frmControl
     Function Guardar(ByVal click_ As Object) As Boolean
         Dim CHConfSpecific As valbezaBConfig.CHSpecial
 
-        ' nomOk(i) is True when CheckNameCH rejected the name. Saving stops at the first rejected
+        ' nombreRechazado(i) is True when CheckNameCH rejected the name. Saving stops at the first rejected
         ' name. By then the names of earlier channels have already been sent.
-        If nomOk(0) = True Then
+        If nombreRechazado(0) = True Then
             ConfigInternas.Msg("canalexi", True, "", vbInformation)
 
             txtNombre0.Focus() : Guardar = False : Exit Function
@@ -439,7 +439,7 @@ Public Class frmControl
             End If
         End If
 
-        If nomOk(1) = True Then
+        If nombreRechazado(1) = True Then
             ConfigInternas.Msg("canalexi", True, "", vbInformation)
 
             txtNombre1.Focus() : Guardar = False : Exit Function
@@ -450,7 +450,7 @@ Public Class frmControl
             End If
         End If
 
-        If nomOk(2) = True Then
+        If nombreRechazado(2) = True Then
             ConfigInternas.Msg("canalexi", True, "", vbInformation)
 
             txtNombre2.Focus() : Guardar = False : Exit Function

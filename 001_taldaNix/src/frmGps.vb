@@ -30,7 +30,7 @@ Public Class frmGps
 #End Region
 
 #Region "Privadas"
-    Private nomOk(1) As Boolean
+    Private nombreRechazado(1) As Boolean
     Private estado(1) As Boolean, autoHab(1) As Boolean
     Private canalNom(1) As String
     ''' <summary>
@@ -233,9 +233,9 @@ Public Class frmGps
                 Return True
             End If
 
-            ' nomOk(i) True means CheckNameCH rejected the name, so nothing is saved. Name 0 is
+            ' nombreRechazado(i) True means CheckNameCH rejected the name, so nothing is saved. Name 0 is
             ' written before name 1 is checked, so a rejected name 1 still leaves name 0 saved.
-            If nomOk(0) Then
+            If nombreRechazado(0) Then
                 ConfigInternas.Msg("canalexi", True, "", MsgBoxStyle.Information)
                 txtNombre0.Focus()
                 Return True
@@ -244,7 +244,7 @@ Public Class frmGps
                     ConfigInternas.Msg("nombre", True, " Id: " & canalNom(0), MsgBoxStyle.Information)
                 End If
             
-                If nomOk(1) Then
+                If nombreRechazado(1) Then
                     ConfigInternas.Msg("canalexi", True, "", MsgBoxStyle.Information)
                     txtNombre1.Focus()
                     Return True
@@ -392,9 +392,9 @@ Public Class frmGps
         If habili Then
             ConfigInternas.frms_btnGuardar(Me, True)
             If taldavo.CheckNameCH(canalNom(0), txtNombre0.Text) Then
-                txtNombre0.ForeColor = Color.Black : nomOk(0) = False
+                txtNombre0.ForeColor = Color.Black : nombreRechazado(0) = False
             Else
-                txtNombre0.ForeColor = Color.Red : nomOk(0) = True
+                txtNombre0.ForeColor = Color.Red : nombreRechazado(0) = True
             End If
             habilitar(0)
         End If
@@ -404,9 +404,9 @@ Public Class frmGps
         If habili Then
             ConfigInternas.frms_btnGuardar(Me, True)
             If taldavo.CheckNameCH(canalNom(1), txtNombre1.Text) Then
-                txtNombre1.ForeColor = Color.Black : nomOk(1) = False
+                txtNombre1.ForeColor = Color.Black : nombreRechazado(1) = False
             Else
-                txtNombre1.ForeColor = Color.Red : nomOk(1) = True
+                txtNombre1.ForeColor = Color.Red : nombreRechazado(1) = True
             End If
             habilitar(1)
         End If
@@ -420,8 +420,8 @@ Public Class frmGps
         ConfigInternas.frms_btnGuardar(Me, True)
         Select Case tipo
             Case 0
-                If nomOk(tipo) Then
-                    nomOk(tipo) = ConfigInternas.btnEstado(btnEstado0, False, False)
+                If nombreRechazado(tipo) Then
+                    nombreRechazado(tipo) = ConfigInternas.btnEstado(btnEstado0, False, False)
                     Return False
                 Else
                     If autoHab(0) Then
@@ -433,8 +433,8 @@ Public Class frmGps
                 End If
 
             Case 1
-                If nomOk(tipo) Then
-                    nomOk(tipo) = ConfigInternas.btnEstado(btnEstado1, False, False)
+                If nombreRechazado(tipo) Then
+                    nombreRechazado(tipo) = ConfigInternas.btnEstado(btnEstado1, False, False)
                     Return False
                 Else
                     If autoHab(1) Then

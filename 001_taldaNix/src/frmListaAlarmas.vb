@@ -10,7 +10,7 @@ Public Class frmListaAlarmas
     Public ide_ant As Integer
 
     Private estado(2) As Boolean
-    Private nomOK(2) As Boolean
+    Private nombreRechazado(2) As Boolean
 
     Private Sub btnFavori_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFavori.Click
         Favori = CIFavorito(sender, Favori)

@@ -76,7 +76,7 @@ Partial Public Class frmScoring
     End Sub
     Public Function Guardar(Optional ByVal click_ As Boolean = False) As Boolean
         'Si los nombres estan ok
-        If nomOk And Not Trim(txtNombre.Text) = "" Then
+        If nombreRechazado And Not Trim(txtNombre.Text) = "" Then
 
             Msg("canalexi", True, "", MsgBoxStyle.Information)
             txtNombre.Focus()

@@ -181,12 +181,12 @@ Partial Public Class frmScoring
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         ConfigInternas.frms_btnGuardar(Me, True)
 
-        ' nomOk becomes True when CheckNameCH rejects the name, and the text then turns red.
+        ' nombreRechazado becomes True when CheckNameCH rejects the name, and the text then turns red.
         If Not taldavo.CheckNameCH(lblId.Text, txtNombre.Text) Then
-            nomOk = True
+            nombreRechazado = True
             txtNombre.ForeColor = Color.Red
         Else
-            nomOk = False
+            nombreRechazado = False
             txtNombre.ForeColor = Color.Black
         End If
         habilitar()
@@ -196,7 +196,7 @@ Partial Public Class frmScoring
 
         ' Enabling is forced off when the name was rejected, when there are zero bands, or when no
         ' input channel is set.
-        If nomOk = True Or cmbBoxScoring.Text = "0" Or btnCanales.Tag = "" Then
+        If nombreRechazado = True Or cmbBoxScoring.Text = "0" Or btnCanales.Tag = "" Then
             chkHabilitado.Checked = btnEstado(chkHabilitado, False, False)
         Else
             If txtCantScor1.Text = "" Then

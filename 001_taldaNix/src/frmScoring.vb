@@ -31,7 +31,7 @@ Partial Public Class frmScoring
     ''' <summary>
     ''' Dim at class level declares a Private field.
     ''' </summary>
-    Dim nomOk As Boolean = False
+    Dim nombreRechazado As Boolean = False
     Public Anclar As Boolean                'Bandera que indica la ventana esta anclada
     Public Favori As Boolean                'Bandera que indica la ventana esta en favoritos
     ''' <summary>
