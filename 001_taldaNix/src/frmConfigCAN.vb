@@ -9,11 +9,11 @@ Public Class frmConfigCAN
     Private estado(1) As Boolean, autoHab(1) As Boolean
     Private cantCom As Integer, cantSubCH As Integer, nombreRechazado(1) As Boolean
     ''' <summary>
-    ''' lo is True while frm_Load runs, so change handlers neither flag the form as changed nor
-    ''' discard data. lolo is True while a sub-channel's values are put into the text boxes, so that
+    ''' cargando is True while frm_Load runs, so change handlers neither flag the form as changed nor
+    ''' discard data. llenandoSubCanal is True while a sub-channel's values are put into the text boxes, so that
     ''' filling does not enable btnMod.
     ''' </summary>
-    Private lo As Boolean = True, lolo As Boolean = True
+    Private cargando As Boolean = True, llenandoSubCanal As Boolean = True
     ''' <summary>
     ''' These hold the last accepted combo index, used to go back when the user answers No to a
     ''' warning.
@@ -23,9 +23,9 @@ Public Class frmConfigCAN
     ''' Set just before a combo is reverted by code, so the SelectedIndexChanged that the revert
     ''' raises exits once without asking again.
     ''' </summary>
-    Private la As Boolean = False
+    Private revirtiendoCombo As Boolean = False
 
-    Public Accion As Boolean
+    Public soloRecepcion As Boolean
 
     ''' <summary>
     ''' GinfoCAN is the whole channel record sent to the device and GcnfCAN is its config part. GSC
@@ -125,7 +125,7 @@ Public Class frmConfigCAN
     ''' restoring the original values.
     ''' </summary>
     Public Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        lo = True
+        cargando = True
 
         frms_load(Me)
 
@@ -188,7 +188,7 @@ Public Class frmConfigCAN
 
         For i As Integer = 0 To valbezaBConfig.CAN_TDATA_STR.Length - 1
             cboTipo.Items.Add(New Cls_lista(valbezaBConfig.CAN_TDATA_STR(i), valbezaBConfig.CAN_TDATA(i)))
-            ' Setting SelectedIndex here raises cboTipo_SelectedIndexChanged while lo is True, so
+            ' Setting SelectedIndex here raises cboTipo_SelectedIndexChanged while cargando is True, so
             ' a non-composite type leaves the groups untouched.
             If GcnfCAN.type = valbezaBConfig.CAN_TDATA(i) Then
                 cboTipo.SelectedIndex = i
@@ -235,9 +235,9 @@ Public Class frmConfigCAN
             End If
             selAcc = cboAccion.SelectedIndex
         Next
-        ' When Accion is set, the direction is fixed to the first entry and cannot be changed.
-        ' Because lo is still True, the change handler does not clear the sub-channels.
-        If Accion Then
+        ' When soloRecepcion is set, the direction is fixed to the first entry and cannot be changed.
+        ' Because cargando is still True, the change handler does not clear the sub-channels.
+        If soloRecepcion Then
             cboAccion.Enabled = False
             cboAccion.SelectedIndex = 0
         Else
@@ -320,9 +320,9 @@ Public Class frmConfigCAN
 
         habilitar(0)
 
-        ' lo is cleared only here so the handlers fired during load do not mark the form as
+        ' cargando is cleared only here so the handlers fired during load do not mark the form as
         ' changed.
-        lo = False
+        cargando = False
         frms_btnGuardar(Me, False)
     End Sub
 
@@ -431,7 +431,7 @@ Public Class frmConfigCAN
     End Sub
     Private Sub cboTipo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTipo.SelectedIndexChanged
         ' Skips the event raised by reverting the combo below.
-        If la Then la = False : Exit Sub
+        If revirtiendoCombo Then revirtiendoCombo = False : Exit Sub
         If cboTipo.Items.Item(cboTipo.SelectedIndex).ItemData = 3 Or cboTipo.Items.Item(cboTipo.SelectedIndex).ItemData = 4 Then
             gbxCompuestos.Visible = True
             Me.Height = 641
@@ -445,12 +445,12 @@ Public Class frmConfigCAN
             End If
         Else
             ' During load a non-composite type keeps all stored groups.
-            If lo Then Exit Sub
+            If cargando Then Exit Sub
             ' Leaving a composite type drops every group but the first, so the user is asked first
             ' when there is more than one.
             If GSC.Length > 1 Then
                 If MessageBox.Show(texto(5, 1, False), texto(0, 7, False), System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
-                    la = True
+                    revirtiendoCombo = True
                     cboTipo.SelectedIndex = selTipo
                     frms_btnGuardar(Me, True)
                     Exit Sub
@@ -481,14 +481,14 @@ Public Class frmConfigCAN
 
     Private Sub cboAccion_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAccion.SelectedIndexChanged
         ' Ignored during load and when the selection is cleared.
-        If cboAccion.SelectedIndex = -1 Or lo Then Exit Sub
+        If cboAccion.SelectedIndex = -1 Or cargando Then Exit Sub
 
-        If la Then la = False : Exit Sub
+        If revirtiendoCombo Then revirtiendoCombo = False : Exit Sub
         ' Changing direction discards every sub-channel and group. Confirmation is asked only when
         ' sub-channels exist.
         If dgvCanSubCH.Rows.Count > 0 Then
             If MessageBox.Show(texto(5, 2, False), texto(0, 7, False), System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
-                la = True
+                revirtiendoCombo = True
                 cboAccion.SelectedIndex = selAcc
                 frms_btnGuardar(Me, True)
                 Exit Sub
@@ -516,7 +516,7 @@ Public Class frmConfigCAN
             txtNombre1.ReadOnly = True
         End If
 
-        If Not lo Then
+        If Not cargando Then
             dgvCanSubCH.Rows.Clear()
             dgvCompuestos.Rows.Clear()
             dgvCompuestos.Rows.Add("Grupo " & "0", "0", "0", "0")
@@ -784,7 +784,7 @@ Public Class frmConfigCAN
         Dim i As Integer = 0
 
         If e.RowIndex <> -1 Then
-            lolo = True
+            llenandoSubCanal = True
             If dgvCompuestos.CurrentRow Is Nothing Then
                 nCanal = 0
             Else
@@ -807,7 +807,7 @@ Public Class frmConfigCAN
             txtSum.Text = GSC(nCanal).lst_ch(i).adder
 
             btnMod.Enabled = False
-            lolo = False
+            llenandoSubCanal = False
             aselect = i
             txtNombre1.Focus()
             btnQuitar.Enabled = True
@@ -1088,7 +1088,7 @@ Public Class frmConfigCAN
     ''' sub-channels. Otherwise the user's last choice in autoHab(0) is put back.
     ''' </summary>
     Private Sub habilitar(ByVal tipo As Integer)
-        If GSC Is Nothing Or lo Then Exit Sub
+        If GSC Is Nothing Or cargando Then Exit Sub
         Dim nCanal As Integer = 0
         If dgvCompuestos.CurrentRow Is Nothing Then
             nCanal = 0
@@ -1160,7 +1160,7 @@ Public Class frmConfigCAN
                                                                                                    txtSum.TextChanged, _
                                                                                                    txtMas.TextChanged
         ' Edits made while a sub-channel is being loaded do not enable btnMod.
-        If Not lolo Then
+        If Not llenandoSubCanal Then
             If btnMod.Enabled = False Then btnMod.Enabled = True
         End If
     End Sub
@@ -1401,7 +1401,7 @@ Public Class frmConfigCAN
     ''' Header edits only mark the form as changed; nothing is written until Guardar.
     ''' </summary>
     Private Sub cboId_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboId.SelectedIndexChanged, cboTrasmicion.SelectedIndexChanged, cboAlineacion.SelectedIndexChanged, txtResepcion.TextChanged, txtDevice.TextChanged
-        If Not lo Then frms_btnGuardar(Me, True)
+        If Not cargando Then frms_btnGuardar(Me, True)
     End Sub
     Private Sub dgvCompuestos_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCompuestos.CellEnter
         ' The sub-channel grid is reloaded only when the row changes, not on each cell.
@@ -1411,7 +1411,7 @@ Public Class frmConfigCAN
         End If
     End Sub
     Private Sub dgvCompuestos_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCompuestos.CellValueChanged
-        If Not lo Then
+        If Not cargando Then
             frms_btnGuardar(Me, True)
         End If
     End Sub

@@ -40,12 +40,12 @@ Public Class frmListaCAN
         ' Column 2 is the Config icon. Only a click there opens the channel settings window; any
         ' other column just refreshes the sub-channel grid.
         If e.ColumnIndex = 2 Then
-            ' Column 4 holds the "TX/RX" or "RX" text written by cargaGrilla1. frmConfigCAN.Accion
+            ' Column 4 holds the "TX/RX" or "RX" text written by cargaGrilla1. frmConfigCAN.soloRecepcion
             ' is True only for receive-only channels.
             If dgvCan.Rows(e.RowIndex).Cells(4).Value.ToString = "RX" Then
-                frmConfigCAN.Accion = True
+                frmConfigCAN.soloRecepcion = True
             Else
-                frmConfigCAN.Accion = False
+                frmConfigCAN.soloRecepcion = False
             End If
             If ConfigInternas.frm_open(frmConfigCAN, dgvCan.Rows(e.RowIndex).Cells(0).Value.ToString, ide_ant, dgvCan, _
                                        Nothing, Me) Then

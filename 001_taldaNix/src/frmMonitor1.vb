@@ -321,7 +321,7 @@ Public Class frmMonitor1
         lstBuscar.Visible = False
         lstBuscar.Items.Clear()
         lstBuscar.Columns.Add("Id", 150)
-        Dim igual As Boolean = True
+        Dim noEstaEnGrupo As Boolean = True
         If type = "TODOS" Then
 
             Dim Arr As String() = Nothing
@@ -342,15 +342,15 @@ Public Class frmMonitor1
                 ' same channel cannot be added twice from this list.
                 For w = 0 To lstGrupo.Items.Count - 1
                     If mom.id = lstGrupo.Items(w).Tag Then
-                        igual = False
+                        noEstaEnGrupo = False
                         Exit For
                     End If
                 Next
-                If igual Then
+                If noEstaEnGrupo Then
                     lstBuscar.Items.Add(mom.id & " - " & mom.name)
                     lstBuscar.Items(lstBuscar.Items.Count - 1).Tag = (mom.id)
                 Else
-                    igual = True
+                    noEstaEnGrupo = True
                 End If
 
             Next
@@ -367,15 +367,15 @@ Public Class frmMonitor1
                 End If
                 For w = 0 To lstGrupo.Items.Count - 1
                     If mom(i).id = lstGrupo.Items(w).Tag Then
-                        igual = False
+                        noEstaEnGrupo = False
                         Exit For
                     End If
                 Next
-                If igual Then
+                If noEstaEnGrupo Then
                     lstBuscar.Items.Add(mom(i).id & " - " & mom(i).name)
                     lstBuscar.Items(lstBuscar.Items.Count - 1).Tag = (mom(i).id)
                 Else
-                    igual = True
+                    noEstaEnGrupo = True
                 End If
 
             Next

@@ -221,7 +221,7 @@ Partial Public Class frmScoring
 
         ' While lo is set, the name, weight and order checks are all skipped, including the
         ' unsaved mark.
-        If lo Then Exit Sub
+        If cargando Then Exit Sub
         Try
             ' "txtLimitScor" is 12 characters, so index 12 is the band digit; "txtLimitScor3"
             ' gives 3. This only works while bands stay single-digit (1 to 8).
@@ -251,14 +251,14 @@ Partial Public Class frmScoring
         End Try
         frms_btnGuardar(Me, True)
 
-        limites_s()
+        validarLimites()
     End Sub
     ''' <summary>
     ''' Limits must rise strictly from 0, so the first limit must be above 0. For 10, 20, 20 the
     ''' third turns red. A red limit does not advance lim_act, so the next one is compared with the
     ''' last good limit.
     ''' </summary>
-    Function limites_s()
+    Function validarLimites()
         Dim lim_act As Integer = 0
         Dim malo As Boolean = False
         For bandas As Integer = 0 To canales - 1
@@ -273,8 +273,8 @@ Partial Public Class frmScoring
                 lim_act = Int(TableLayoutPanel1.Controls("txtLimitScor" & bandas + 1).Text)
             End If
         Next
-        ' limites ends up True when any limit is out of order, not when all are valid.
-        limites = malo
+        ' limitesInvalidos ends up True when any limit is out of order.
+        limitesInvalidos = malo
         habilitar()
 
     End Function
@@ -298,7 +298,7 @@ Partial Public Class frmScoring
 
         End Try
         frms_btnGuardar(Me, True)
-        limites_s()
+        validarLimites()
     End Sub
 
     Private Sub cmbBoxScoring_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbBoxScoring.Click

@@ -56,7 +56,7 @@ Partial Public Class frmScoring
         Dim i As Integer
 
         ' lo stays True while frm_carga fills the controls and is reset at the end.
-        lo = True
+        cargando = True
 
         cmbBoxScoring.Items.Clear()
         For i = 0 To 8
@@ -152,7 +152,7 @@ Partial Public Class frmScoring
         End If
 
 
-        lo = False
+        cargando = False
         Return Nothing
     End Function
     Public Function resett()
@@ -205,7 +205,7 @@ Partial Public Class frmScoring
                 chkHabilitado.Checked = btnEstado(chkHabilitado, False, False)
                 txtCantScor1.ForeColor = Color.Red
             Else
-                If limites Then
+                If limitesInvalidos Then
                     chkHabilitado.Checked = btnEstado(chkHabilitado, False, False)
                 Else
                     ' autoHab keeps the user's last choice, so the event is re-enabled
@@ -477,7 +477,7 @@ Partial Public Class frmScoring
             End If
         Next
 
-        limites_s()
+        validarLimites()
         print_porc_clear()
         ConfigInternas.frms_btnGuardar(Me, True)
 

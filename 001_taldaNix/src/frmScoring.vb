@@ -41,10 +41,10 @@ Partial Public Class frmScoring
     ''' <summary>
     ''' This flag starts True, unlike the other flags here, which start False.
     ''' </summary>
-    Private lo As Boolean = True            'Lectura completa
+    Private cargando As Boolean = True      'Lectura en curso
     Private canales As Integer = 0          'Canales disponibles
     Private autoHab As Boolean              'Bandera que indica el evento automatico y la habilitacion correspondiente.
-    Private limites As Boolean = False      'Bandera por si existen limites de banda pasante
+    Private limitesInvalidos As Boolean = False 'Bandera por si existen limites de banda pasante
     Private habili As Boolean               'Variable que informa el cambio de una posible habilitacion independiente del evento
     ''' <summary>
     ''' Public, so code outside the form can read or set it.
