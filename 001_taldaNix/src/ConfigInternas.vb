@@ -578,11 +578,11 @@ Module ConfigInternas
     End Sub
 
     ''' <summary>
-    ''' With id True, adds an empty Form element for nodo after the root's first child. With id
+    ''' With crearNuevo True, adds an empty Form element for nodo after the root's first child. With crearNuevo
     ''' False, fills the existing Form element whose id is nodo with default children: top and left
     ''' 100, width and height 500, Anclar and Favorito "No".
     ''' </summary>
-    Private Sub AgregarXML(ByVal arc As String, ByVal nodo As String, ByVal id As Boolean)
+    Private Sub AgregarXML(ByVal arc As String, ByVal nodo As String, ByVal crearNuevo As Boolean)
         Dim objectoXml As New Xml.XmlDocument
         objectoXml.Load(PersonalFolder & "form.xml")
 
@@ -590,7 +590,7 @@ Module ConfigInternas
         nodito = objectoXml.DocumentElement
         Dim elemento As Xml.XmlElement
 
-        If id = True Then
+        If crearNuevo = True Then
             elemento = objectoXml.CreateElement("Form")
             elemento.SetAttribute("id", nodo)
             nodito.InsertAfter(elemento, nodito.FirstChild)
@@ -656,22 +656,22 @@ Module ConfigInternas
     ''' anchor, Top, Left, Width, Height. A minimized form yields empty geometry, so CambiarXML
     ''' keeps the stored values.
     ''' </summary>
-    Public Function VectorXML(ByRef nId As Form, ByVal ancla As Boolean, ByVal favori As Boolean)
+    Public Function VectorXML(ByRef formulario As Form, ByVal ancla As Boolean, ByVal favori As Boolean)
         Dim arr(5) As String
 
         If favori = True Then arr(0) = "Si" Else arr(0) = "No"
         If ancla = True Then arr(1) = "Si" Else arr(1) = "No"
 
-        If nId.WindowState = FormWindowState.Minimized Then
+        If formulario.WindowState = FormWindowState.Minimized Then
             arr(2) = ""
             arr(3) = ""
             arr(4) = ""
             arr(5) = ""
         Else
-            arr(2) = nId.Top.ToString
-            arr(3) = nId.Left.ToString
-            arr(4) = nId.Width.ToString
-            arr(5) = nId.Height.ToString
+            arr(2) = formulario.Top.ToString
+            arr(3) = formulario.Left.ToString
+            arr(4) = formulario.Width.ToString
+            arr(5) = formulario.Height.ToString
         End If
 
         Return arr

@@ -64,7 +64,7 @@ Public Class frmAdquisicion
 
         Dim Fecha As Date
         k >>= 1
-        Dim FFFase As String = ""
+        Dim fechaTexto As String = ""
         Dim tempPalabra As String = ""
         ' Setting Value from the short date string drops the time of day, so a file dated on the
         ' start day is not filtered out. Example: 1 May 14:30 becomes 1 May 00:00. If this changes
@@ -76,12 +76,12 @@ Public Class frmAdquisicion
         j = k
         k = 0
         For i = 0 To j - 1
-            FFFase = PALABRA(i * 2).Remove(4) & "/"
+            fechaTexto = PALABRA(i * 2).Remove(4) & "/"
             tempPalabra = PALABRA(i * 2).Remove(0, 4) & "/"
-            FFFase &= tempPalabra.Remove(2) & "/"
+            fechaTexto &= tempPalabra.Remove(2) & "/"
             tempPalabra = PALABRA(i * 2).Remove(0, 6)
-            FFFase &= tempPalabra.Remove(2)
-            If IsDate(FFFase) Then
+            fechaTexto &= tempPalabra.Remove(2)
+            If IsDate(fechaTexto) Then
                 k += 1
             End If
         Next
@@ -93,14 +93,14 @@ Public Class frmAdquisicion
             Dim contk As Integer = 0
             For i = 0 To j - 1
                 filtro = True
-                FFFase = PALABRA(i * 2).Remove(4) & "/"
+                fechaTexto = PALABRA(i * 2).Remove(4) & "/"
                 tempPalabra = PALABRA(i * 2).Remove(0, 4) & "/"
-                FFFase &= tempPalabra.Remove(2) & "/"
+                fechaTexto &= tempPalabra.Remove(2) & "/"
                 tempPalabra = PALABRA(i * 2).Remove(0, 6)
-                FFFase &= tempPalabra.Remove(2)
+                fechaTexto &= tempPalabra.Remove(2)
 
-                If IsDate(FFFase) Then 'fecha valida
-                    Fecha = CDate(FFFase)
+                If IsDate(fechaTexto) Then 'fecha valida
+                    Fecha = CDate(fechaTexto)
                     If dateFiles_First.Checked Then
                         If Fecha < dateFiles_First.Value Then filtro = False
                     End If

@@ -655,8 +655,8 @@ Public Class frmConfigCAN
     End Sub
 
     Private Sub btnQuitar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnQuitar.Click
-        Dim sma As valbezaBConfig.CHCANBus_SID()
-        sma = Nothing
+        Dim subCanalesRestantes As valbezaBConfig.CHCANBus_SID()
+        subCanalesRestantes = Nothing
 
         ' A negative aselect means no sub-channel is selected.
         If aselect < 0 Then btnQuitar.Enabled = False : Exit Sub
@@ -673,18 +673,18 @@ Public Class frmConfigCAN
             ' matching lst_ch(i).
             For i As Integer = 0 To dgvCanSubCH.Rows.Count - 1
                 If aselect <> i Then
-                    If sma Is Nothing Then
-                        ReDim sma(0)
+                    If subCanalesRestantes Is Nothing Then
+                        ReDim subCanalesRestantes(0)
                     Else
-                        ReDim Preserve sma(sma.Length)
+                        ReDim Preserve subCanalesRestantes(subCanalesRestantes.Length)
                     End If
-                    sma(sma.Length - 1).adder = GSC(nCanal).lst_ch(i).adder
-                    sma(sma.Length - 1).ch_in = GSC(nCanal).lst_ch(i).ch_in
-                    sma(sma.Length - 1).divisor = GSC(nCanal).lst_ch(i).divisor
-                    sma(sma.Length - 1).length = GSC(nCanal).lst_ch(i).length
-                    sma(sma.Length - 1).mask = GSC(nCanal).lst_ch(i).mask
-                    sma(sma.Length - 1).multiplier = GSC(nCanal).lst_ch(i).multiplier
-                    sma(sma.Length - 1).offset = GSC(nCanal).lst_ch(i).offset
+                    subCanalesRestantes(subCanalesRestantes.Length - 1).adder = GSC(nCanal).lst_ch(i).adder
+                    subCanalesRestantes(subCanalesRestantes.Length - 1).ch_in = GSC(nCanal).lst_ch(i).ch_in
+                    subCanalesRestantes(subCanalesRestantes.Length - 1).divisor = GSC(nCanal).lst_ch(i).divisor
+                    subCanalesRestantes(subCanalesRestantes.Length - 1).length = GSC(nCanal).lst_ch(i).length
+                    subCanalesRestantes(subCanalesRestantes.Length - 1).mask = GSC(nCanal).lst_ch(i).mask
+                    subCanalesRestantes(subCanalesRestantes.Length - 1).multiplier = GSC(nCanal).lst_ch(i).multiplier
+                    subCanalesRestantes(subCanalesRestantes.Length - 1).offset = GSC(nCanal).lst_ch(i).offset
                 End If
             Next
             dgvCanSubCH.Rows.Remove(dgvCanSubCH.Rows(aselect))
@@ -697,8 +697,8 @@ Public Class frmConfigCAN
                 btnQuitar.Enabled = False
                 lblid1.Text = ""
             Else
-                GSC(nCanal).lst_ch = sma
-                GSC(nCanal).n_ch = sma.Length
+                GSC(nCanal).lst_ch = subCanalesRestantes
+                GSC(nCanal).n_ch = subCanalesRestantes.Length
                 dgvCanSubCH.Rows.Item(dgvCanSubCH.Rows.Count - 1).Selected = True
                 Dim dge = New DataGridViewCellEventArgs(0, dgvCanSubCH.Rows.Count - 1)
                 dgvCanSubCH_CellClick(dgvCanSubCH, dge)
@@ -1034,24 +1034,24 @@ Public Class frmConfigCAN
             MsgBox(texto(5, 6, False), MsgBoxStyle.Information, texto(0, 7, False))
             Exit Sub
         End If
-        Dim anuevoGSC() As valbezaBConfig.CHCANBus_SubCHList
-        anuevoGSC = Nothing
+        Dim gruposRestantes() As valbezaBConfig.CHCANBus_SubCHList
+        gruposRestantes = Nothing
 
         For i As Integer = 0 To dgvCompuestos.Rows.Count - 1
             If i <> dgvCompuestos.CurrentRow.Index Then
-                If anuevoGSC Is Nothing Then
-                    ReDim anuevoGSC(0)
+                If gruposRestantes Is Nothing Then
+                    ReDim gruposRestantes(0)
                 Else
-                    ReDim Preserve anuevoGSC(anuevoGSC.Length)
+                    ReDim Preserve gruposRestantes(gruposRestantes.Length)
                 End If
-                anuevoGSC(anuevoGSC.Length - 1).lst_ch = GSC(i).lst_ch
-                anuevoGSC(anuevoGSC.Length - 1).mask = GSC(i).mask
-                anuevoGSC(anuevoGSC.Length - 1).n_ch = GSC(i).n_ch
-                anuevoGSC(anuevoGSC.Length - 1).offset = GSC(i).offset
-                anuevoGSC(anuevoGSC.Length - 1).sub_id = GSC(i).sub_id
+                gruposRestantes(gruposRestantes.Length - 1).lst_ch = GSC(i).lst_ch
+                gruposRestantes(gruposRestantes.Length - 1).mask = GSC(i).mask
+                gruposRestantes(gruposRestantes.Length - 1).n_ch = GSC(i).n_ch
+                gruposRestantes(gruposRestantes.Length - 1).offset = GSC(i).offset
+                gruposRestantes(gruposRestantes.Length - 1).sub_id = GSC(i).sub_id
             End If
         Next
-        GSC = anuevoGSC
+        GSC = gruposRestantes
         Guardar2()
         dgvCompuestos.Rows.Remove(dgvCompuestos.CurrentRow)
         dgvCompuestos.ClearSelection()

@@ -559,13 +559,13 @@ Public Class frmConfigEventosAva
     ''' :05," becomes "0:00:05,0".
     ''' </summary>
     Public Function tie_completo(ByVal nro As String) As String
-        Dim ooo As String
-        ooo = Replace(nro, " ", "0")
-        If ooo.Length = 8 Then
-            ooo += "0"
+        Dim tiempoCompleto As String
+        tiempoCompleto = Replace(nro, " ", "0")
+        If tiempoCompleto.Length = 8 Then
+            tiempoCompleto += "0"
         End If
 
-        Return ooo
+        Return tiempoCompleto
     End Function
     Private Sub btnUnidad1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnidad1.Click
         modUnidad.UnidadEstado(btnUnidad1)

@@ -696,8 +696,8 @@ Public Class frmGenSegnal
             Case g_ondas, g_semi_onda
                 Dim yy As Double
                 Dim j As Double, k As Double, z As Double, factor As Double
-                Dim lisa As PointPairList
-                lisa = New PointPairList
+                Dim cicloOnda As PointPairList
+                cicloOnda = New PointPairList
                 ' Parabola that is zero at the start and reaches the rectangle height at z = start
                 ' + cic_a_dibujar. With a height of 100 raw and cic_a_dibujar 10, the point 5 ms
                 ' in gets -1·25 + 100 = 75.
@@ -711,18 +711,18 @@ Public Class frmGenSegnal
                 If tipo = g_ondas Then cic_a_dibujar *= 2
                 For i = punto_ant_x To (punto_ant_x + cic_a_dibujar)
                     yy = factor * ((i - z) ^ 2) + (k * (-1))
-                    lisa.Add(i, yy + punto_ant_y / limite_Escala_Min)
+                    cicloOnda.Add(i, yy + punto_ant_y / limite_Escala_Min)
                 Next i
                 If tipo = g_semi_onda Then
-                    lisa.Add(punto_ant_x + cic_a_dibujar + 2, punto_ant_y * limite_Escala_Min)
+                    cicloOnda.Add(punto_ant_x + cic_a_dibujar + 2, punto_ant_y * limite_Escala_Min)
                 End If
-                ' The shape in lisa is repeated every cic_a_dibujar ms (doubled for the arch) and
+                ' The shape in cicloOnda is repeated every cic_a_dibujar ms (doubled for the arch) and
                 ' shifted up by the bottom of the rectangle.
                 For i = punto_ant_x To punto_org_x Step cic_a_dibujar
-                    For j = 0 To lisa.Count - 1
+                    For j = 0 To cicloOnda.Count - 1
                         If punto_org_x <= (j + i) Then Exit Select
-                        list1(Int((j + i) / cnf.period)).Y = (lisa(j).Y * limite_Escala_Min)
-                        cnf.points(Int((j + i) / cnf.period)) = Int(lisa(j).Y)
+                        list1(Int((j + i) / cnf.period)).Y = (cicloOnda(j).Y * limite_Escala_Min)
+                        cnf.points(Int((j + i) / cnf.period)) = Int(cicloOnda(j).Y)
                     Next j
                 Next i
         End Select
