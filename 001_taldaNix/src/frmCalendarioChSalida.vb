@@ -125,7 +125,6 @@ Public Class frmCalendarioChSalida
             Msg("canalselect", True, , MsgBoxStyle.Critical)
             Return False
         End If
-        Dim cantE As Integer = taldavo.GetCantEventsCH("EVT_DATE")
         If taldavo.SetNameCH(Controls("lblNombre" & id).Tag, Controls("txtNombre" & id).Text) = False Then
             Msg("nombre", True, , MsgBoxStyle.Information)
         End If

@@ -91,7 +91,6 @@ Public Class frmCanales
         ReDim vecEst(cntcanales)
         For i As Integer = 0 To cntcanales - 1
             taldavo.GetInfoCH(i, infcanal)
-            Dim t As Type = taldavo.GetTypeCH(infcanal.id)
             ' Unnamed channels are left out, so list positions can differ from channel indexes.
             If "" <> infcanal.name Then
                 lstCanal.Items.Add(New Cls_lista(infcanal.id & " - " & infcanal.name, infcanal.id))
@@ -163,7 +162,6 @@ Public Class frmCanales
     End Sub
 
     Private Sub txtbuscar_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtbuscar.TextChanged
-        Dim buscar As String = txtbuscar.Text
         Dim cntcanales As Integer
         cntcanales = taldavo.cant_ch
         Dim infcanal As New valbezaBConfig.ChannelInfo

@@ -465,7 +465,6 @@ Partial Public Class frmConfigAlarmas
 
     Private Sub AlarmCH_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAlarmCH_Interp.Leave
 
-        Dim p As String = lblId.Text
 
     End Sub
 

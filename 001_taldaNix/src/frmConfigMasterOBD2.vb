@@ -234,9 +234,7 @@ Public Class frmConfigMasterOBD2
     End Function
 
     Private Sub dgvOBD2_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvOBD2.CellClick
-        Dim c As Integer
 
-        c = e.ColumnIndex
 
     End Sub
 

@@ -165,12 +165,11 @@ Public Class frmControl
     End Sub
 
     Private Sub btnCanal1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCanal0.Click
-        Dim nombre As String
 
         If habili = False Then Exit Sub
 
 
-        nombre = ConfigInternas.canalEstado(btnCanal0, False, 14, canalNom(0))
+        ConfigInternas.canalEstado(btnCanal0, False, 14, canalNom(0))
 
         ConfigInternas.frms_btnGuardar(Me, True)
         habilitar(0)

@@ -248,7 +248,6 @@ Public Class frmDashboard
                     number_digit += 1
                 End If
                 number_digit += 3
-                Dim end_numbers As Integer = MyScale.StartValue
                 '----CONDICIONAR LOS DIGITOS
                 For i As Integer = 0 To number_digit Step 1
                     Dim myPanel As New DigitalPanel7Segment(myNumericalFrame1)
@@ -969,7 +968,6 @@ Public Class frmDashboard
                     number_digit += 1
                 End If
                 number_digit += 3
-                Dim end_numbers As Integer = MyScale.StartValue
                 '----CONDICIONAR LOS DIGITOS
                 For i As Integer = 0 To number_digit Step 1
 
@@ -1100,7 +1098,6 @@ Public Class frmDashboard
                     number_digit += 1
                 End If
                 number_digit += 3
-                Dim end_numbers As Integer = MyScale.StartValue
                 '----CONDICIONAR LOS DIGITOS
                 For i As Integer = 0 To number_digit Step 1
                     Dim myPanel As New DigitalPanel7Segment(myNumericalFrame1)
@@ -1222,7 +1219,6 @@ Public Class frmDashboard
                     number_digit += 1
                 End If
                 number_digit += 3
-                Dim end_numbers As Integer = MyScale.StartValue
                 '----CONDICIONAR LOS DIGITOS
                 For i As Integer = 0 To number_digit Step 1
                     Dim myPanel As New DigitalPanel7Segment(myNumericalFrame1)
@@ -1339,7 +1335,6 @@ Public Class frmDashboard
                     number_digit += 1
                 End If
                 number_digit += 3
-                Dim end_numbers As Integer = MyScale.StartValue
                 '----CONDICIONAR LOS DIGITOS
                 For i As Integer = 0 To number_digit Step 1
                     Dim myPanel As New DigitalPanel7Segment(myNumericalFrame1)
@@ -1456,7 +1451,6 @@ Public Class frmDashboard
                     number_digit += 1
                 End If
                 number_digit += 3
-                Dim end_numbers As Integer = MyScale.StartValue
                 '----CONDICIONAR LOS DIGITOS
                 For i As Integer = 0 To number_digit Step 1
                     Dim myPanel As New DigitalPanel7Segment(myNumericalFrame1)

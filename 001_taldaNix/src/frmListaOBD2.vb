@@ -94,7 +94,6 @@ Public Class frmListaOBD2
     End Sub
 
     Private Sub dgvAlarmas_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvOBD2.CellContentClick
-        Dim colClick As Int32 = e.RowIndex
     End Sub
 
     Public Sub tsbActualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbActualizar.Click

@@ -375,8 +375,7 @@ Partial Public Class frmMDIGeneral
         If Not (frmLogin.Visible) Then
 
 
-            Dim a As DialogResult
-            a = frmLogin.ShowDialog(Me)
+            frmLogin.ShowDialog(Me)
 
 
             If frmScoring.Visible Then

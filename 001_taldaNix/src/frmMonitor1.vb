@@ -147,7 +147,6 @@ Public Class frmMonitor1
         canal = "E24"
         frms_load(Me)
 
-        Dim td As New Threading.Thread(AddressOf act_monitor)
 
 
         cboBuscar.Items.Clear()
@@ -513,7 +512,6 @@ Public Class frmMonitor1
         nom = 0
         picAnt = Nothing
         With taldavo
-            Dim ch = .cant_ch
 
             Dim mom As valbezaBConfig.ChannelInfo = New valbezaBConfig.ChannelInfo,
                 typ As String = "", icp As PictureBox = Nothing, conti As Boolean = False,
@@ -631,7 +629,6 @@ Public Class frmMonitor1
             btnActualizar_Click(Nothing, Nothing)
         End If
         Dim valor As valbezaBConfig.ChannelInfo = New valbezaBConfig.ChannelInfo
-        Dim letr As New Font("Arial", 10)
 
 
         Dim jj As Integer = 1, altden As Integer = 0, fin As Boolean = False

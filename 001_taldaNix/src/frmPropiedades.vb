@@ -21,7 +21,6 @@ Public Class frmPropiedades
     Private Sub llenarGrilla()
 
 
-        Dim arrDatos(13) As String
 
     End Sub
 
