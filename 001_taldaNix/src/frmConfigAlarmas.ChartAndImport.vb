@@ -44,7 +44,7 @@ Partial Public Class frmConfigAlarmas
             ' The range spans 1.5 times the activation value on both sides of zero; a value of 20
             ' gives -30 to 30.
             temp_max = CDec(ta(0).valor * 1.5)
-            temp_min = CDec(temp_max * -1)
+            temp_min = temp_max * -1
         End If
 
         ' A negative value inverts the pair, so -20 first gives 30 to -30 and the swap restores

@@ -292,16 +292,16 @@ Public Class frmDashboard_Funcion
 
         If valor = 100 Then
             Numero(picCen, 1)
-            Numero(picDec, CInt(0))
-            Numero(picUni, CInt(0))
+            Numero(picDec, 0)
+            Numero(picUni, 0)
         Else
-            Numero(picCen, CInt(0))
+            Numero(picCen, 0)
             If valor > 9 Then
                 Numero(picDec, CInt(valor.ToString.Substring(0, 1)))
                 Numero(picUni, CInt(valor.ToString.Substring(1, 1)))
             Else
-                Numero(picDec, CInt(0))
-                Numero(picUni, CInt(valor))
+                Numero(picDec, 0)
+                Numero(picUni, valor)
             End If
         End If
 

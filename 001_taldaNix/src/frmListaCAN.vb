@@ -78,7 +78,7 @@ Public Class frmListaCAN
     Private Sub cargaGrilla1()
         ' CByte throws OverflowException above 255. A count of 0 gives -1 here, so the loop adds
         ' no rows.
-        Dim count As Integer = CByte(ConfigInternas.taldavo.GetCantCANCH(("CAN_DEVICE_TXRX"))) - 1
+        Dim count As Integer = ConfigInternas.taldavo.GetCantCANCH(("CAN_DEVICE_TXRX")) - 1
         Dim cin As valbezaBConfig.ChannelInfo = Nothing
 
         ' The grid is hidden while it is filled and shown again at the end.
@@ -94,7 +94,7 @@ Public Class frmListaCAN
                 dgvCan.Rows.Add(cin.id, cin.pin, My.Resources.config, cin.name, "TX/RX", My.Resources.botones_deshabilitado, uniBuscarId(cin.unidad))
             End If
         Next
-        count = CByte(ConfigInternas.taldavo.GetCantCANCH(("CAN_DEVICE_RX"))) - 1
+        count = ConfigInternas.taldavo.GetCantCANCH(("CAN_DEVICE_RX")) - 1
         For i = 0 To count
             taldavo.GetInfoCANCH(i, "CAN_DEVICE_RX", cin)
             If cin.status = 1 Then

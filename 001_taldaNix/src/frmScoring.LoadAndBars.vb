@@ -176,7 +176,7 @@ Partial Public Class frmScoring
 
     End Sub
     Private Sub txtNombre_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNombre.KeyPress
-        e.KeyChar = CChar(ConfigInternas.soloLetrasNum(Asc(e.KeyChar)))
+        e.KeyChar = ConfigInternas.soloLetrasNum(Asc(e.KeyChar))
     End Sub
     Private Sub txtNombre_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtNombre.TextChanged
         ConfigInternas.frms_btnGuardar(Me, True)
