@@ -112,7 +112,7 @@ namespace Taldavo
         {
             try
             {
-                Encoding Eng = Encoding.GetEncoding(CODE_PAGE);
+                Encoding encoding = Encoding.GetEncoding(CODE_PAGE);
 
                 if (tam < 1) return false;
                 if (dst == null) dst = new byte[tam];
@@ -127,7 +127,7 @@ namespace Taldavo
                 // encoded byte count.
                 if (data_len > tam - 1) data_len = tam - 1;
 
-                if (data_len > 0) Buffer.BlockCopy(Eng.GetBytes(src), 0, dst, of_dst, data_len);
+                if (data_len > 0) Buffer.BlockCopy(encoding.GetBytes(src), 0, dst, of_dst, data_len);
                 dst[data_len + of_dst] = 0;
 
                 return true;
@@ -520,7 +520,7 @@ namespace Taldavo
         /// </summary>
         static public String Byte_to_String(byte[] src, int of_src, int tam_src)
         {
-            Encoding Eng = Encoding.GetEncoding(CODE_PAGE);
+            Encoding encoding = Encoding.GetEncoding(CODE_PAGE);
 
             int c = 0;
             int max_size = 0;
@@ -535,7 +535,7 @@ namespace Taldavo
                 }
                 
                 if (c > tam_src) c = tam_src;
-                return Eng.GetString(src, of_src, c);
+                return encoding.GetString(src, of_src, c);
                 
             } catch
             {
@@ -643,11 +643,11 @@ namespace Taldavo
 
             Ellipsoid reference = Ellipsoid.WGS84;
 
-            GlobalCoordinates geoMeta = new GlobalCoordinates(new Angle(lat1), new Angle(long1));
+            GlobalCoordinates geoFrom = new GlobalCoordinates(new Angle(lat1), new Angle(long1));
 
-            GlobalCoordinates geoConv = new GlobalCoordinates(new Angle(lat2), new Angle(long2));
+            GlobalCoordinates geoTo = new GlobalCoordinates(new Angle(lat2), new Angle(long2));
 
-            double meter = geoCalc.CalculateGeodeticCurve(reference, geoMeta, geoConv).EllipsoidalDistance;
+            double meter = geoCalc.CalculateGeodeticCurve(reference, geoFrom, geoTo).EllipsoidalDistance;
 
             return meter;
         }
@@ -662,11 +662,11 @@ namespace Taldavo
 
             Ellipsoid reference = Ellipsoid.WGS84;
 
-            GlobalCoordinates geoMeta = new GlobalCoordinates(new Angle(lat1), new Angle(long1));
+            GlobalCoordinates geoFrom = new GlobalCoordinates(new Angle(lat1), new Angle(long1));
 
-            GlobalCoordinates geoConv = new GlobalCoordinates(new Angle(lat2), new Angle(long2));
+            GlobalCoordinates geoTo = new GlobalCoordinates(new Angle(lat2), new Angle(long2));
 
-            double bearing = Math.Abs(geoCalc.CalculateGeodeticCurve(reference, geoMeta, geoConv).Azimuth.Degrees);
+            double bearing = Math.Abs(geoCalc.CalculateGeodeticCurve(reference, geoFrom, geoTo).Azimuth.Degrees);
 
             return bearing;
         }
@@ -700,13 +700,13 @@ namespace Taldavo
             
             Ellipsoid reference = Ellipsoid.WGS84;
 
-            GlobalCoordinates ZeroPoint = new GlobalCoordinates(new Angle(), new Angle(0.0));
+            GlobalCoordinates origin = new GlobalCoordinates(new Angle(), new Angle(0.0));
 
-            GlobalCoordinates MeterPoint =  new GlobalCoordinates(new Angle(degree), new Angle());
+            GlobalCoordinates endPoint =  new GlobalCoordinates(new Angle(degree), new Angle());
 
-            GeodeticCurve Actio = geoCalc.CalculateGeodeticCurve(reference, ZeroPoint, MeterPoint);
+            GeodeticCurve curve = geoCalc.CalculateGeodeticCurve(reference, origin, endPoint);
 
-            return Actio.EllipsoidalDistance;
+            return curve.EllipsoidalDistance;
 
         }
 
@@ -741,13 +741,13 @@ namespace Taldavo
 
             degree_2 = Math.Sqrt(degree_2 / 2);
 
-            GlobalCoordinates ZeroPoint = new GlobalCoordinates(new Angle(-34), new Angle(-64));
+            GlobalCoordinates origin = new GlobalCoordinates(new Angle(-34), new Angle(-64));
 
-            GlobalCoordinates MeterPoint = new GlobalCoordinates(new Angle(-34+ degree_2), new Angle(-64+degree_2));
+            GlobalCoordinates endPoint = new GlobalCoordinates(new Angle(-34+ degree_2), new Angle(-64+degree_2));
 
-            GeodeticCurve Actio = geoCalc.CalculateGeodeticCurve(reference, ZeroPoint, MeterPoint);
+            GeodeticCurve curve = geoCalc.CalculateGeodeticCurve(reference, origin, endPoint);
 
-            return Actio.EllipsoidalDistance;
+            return curve.EllipsoidalDistance;
         }
     }
 }
