@@ -665,14 +665,14 @@ public partial class valbezaBConfig : System.ICloneable
 			return false;
 		}
 		try {
-	    	float _old = Convert.ToSingle(enc.firmware, System.Globalization.CultureInfo.InvariantCulture.NumberFormat);
-			if(_old < valbezaDef.SUPPORT_MODELS_FIRMWARE[_n_model][0])
+	    	float firm_file = Convert.ToSingle(enc.firmware, System.Globalization.CultureInfo.InvariantCulture.NumberFormat);
+			if(firm_file < valbezaDef.SUPPORT_MODELS_FIRMWARE[_n_model][0])
 				return false;
-			if(_old > valbezaDef.SUPPORT_MODELS_FIRMWARE[_n_model][2])
+			if(firm_file > valbezaDef.SUPPORT_MODELS_FIRMWARE[_n_model][2])
 				return false;
 			if (LoadConfig(buf_src, off_src, tam_src, align, align) != ReturnCodes.OK) return false;
-	    	float _new = Convert.ToSingle(_header.firmware, System.Globalization.CultureInfo.InvariantCulture.NumberFormat);
-			if(_new < _old)
+	    	float firm_current = Convert.ToSingle(_header.firmware, System.Globalization.CultureInfo.InvariantCulture.NumberFormat);
+			if(firm_current < firm_file)
 				_header.firmware = enc.firmware;
 		} catch { return false; }
 		_header.crc		= enc.crc;
