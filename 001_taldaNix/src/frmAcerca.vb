@@ -22,9 +22,8 @@ Public Class frmAcerca
             Me.Icon = My.Resources.Taldavo_Shift_VALBEZA_icon
         End If
 
-        ' A relative path resolves against the current directory; GetAssemblyName throws if the
-        ' file is missing.
-        lblDll.Text = AssemblyName.GetAssemblyName("Taldavo.dll").Version.ToString
+        ' The version is read from the Taldavo.dll that is loaded, whatever the current directory.
+        lblDll.Text = AssemblyName.GetAssemblyName(GetType(Global.Taldavo.talraRia).Assembly.Location).Version.ToString
         ' All four labels are hidden first, so slots without a function stay hidden.
         lblFunc1.Visible = False
         lblFunc2.Visible = False
