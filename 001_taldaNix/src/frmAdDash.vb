@@ -202,6 +202,10 @@ Public Class frmAdDash
     Private Sub nupRPMLimit_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nupRPMLimit.ValueChanged
         rpm_limit = System.Convert.ToInt32(nupRPMLimit.Value)
         lblRPMLimit.Text = nupRPMLimit.Value
+        nupBand1_ValueChanged(nupBand1, EventArgs.Empty)
+        nupBand2_ValueChanged(nupBand2, EventArgs.Empty)
+        nupBand3_ValueChanged(nupBand3, EventArgs.Empty)
+        nupBand4_ValueChanged(nupBand4, EventArgs.Empty)
     End Sub
 
     Private Sub btnConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfig.Click
