@@ -253,6 +253,7 @@ Public Class frmAdminUsers
         If EquipoConectado = False Then Exit Sub
         Dim UserSet As New talraRia.setUserTaldavo
         Dim permisos_ As UInt32 = 0
+        If lstUsuarios.SelectedIndex = -1 Then Exit Sub
         ' The confirmation is checked only while it is editable, as set by usuario.
         If txtconf.ReadOnly = False Then
             If txtconf.Text <> txtPass.Text Then
