@@ -143,7 +143,7 @@ Public Class frmAlarmasPrincipales
                 Msg("unidad")
             End If
             If Controls("btnEstado" & iCh).Enabled = True Then
-                If taldavo.SetStatusCH(Controls("lblId" & iCh).Text, estado(iCh - 1)) = True Then
+                If taldavo.SetStatusCH(Controls("lblId" & iCh).Text, estado(iCh - 1)) = False Then
                     Msg("estado", False)
                 End If
             End If
