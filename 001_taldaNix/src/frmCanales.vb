@@ -173,9 +173,9 @@ Public Class frmCanales
         For i As Integer = 0 To cntcanales - 1
             taldavo.GetInfoCH(i, infcanal)
 
-            ' Case-insensitive contains match. Like also treats ?, #, * and [ typed by the user as
-            ' pattern characters.
-            If "" <> infcanal.name And UCase(infcanal.id & " - " & infcanal.name) Like "*" & UCase(txtbuscar.Text) & "*" Then
+            ' Case-insensitive contains match. Like also treats ?, # and * typed by the user as
+            ' pattern characters; [ is matched literally.
+            If "" <> infcanal.name And UCase(infcanal.id & " - " & infcanal.name) Like "*" & UCase(txtbuscar.Text).Replace("[", "[[]") & "*" Then
                 lstCanal.Items.Add(New Cls_lista(infcanal.id & " - " & infcanal.name.ToString, infcanal.id))
                 vecEst(lstCanal.Items.Count - 1) = Not (infcanal.status = 0)
             End If
