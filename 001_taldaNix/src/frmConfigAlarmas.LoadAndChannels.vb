@@ -219,7 +219,7 @@ Partial Public Class frmConfigAlarmas
         btnColorDes.ForeColor = ColorDes
         picDes.BackColor = ColorDes
 
-        chkGraficar.Checked = CBool(XMLvar("Alarmas", "Graficar", ""))
+        chkGraficar.Checked = (XMLvar("Alarmas", "Graficar", "") <> "" AndAlso CBool(XMLvar("Alarmas", "Graficar", "")))
         ' Entry 0 describes the activation rule and entry 1 the deactivation rule; estado and
         ' operador are set to 1 only for an enabled rule and for ">".
         ReDim ta(1)
