@@ -537,7 +537,11 @@ Partial Public Class frmConfigAlarmas
                             tmp = tmp + (Int(e.FormattedValue.ToString) * 1000)
 
                             If tmp > 65535 Then
-                                sender.item(e.ColumnIndex, e.RowIndex).value = 65.535
+                                If gridAlarmItems.IsCurrentCellInEditMode Then
+                                    gridAlarmItems.EditingControl.Text = CStr(65.535)
+                                Else
+                                    sender.item(e.ColumnIndex, e.RowIndex).value = 65.535
+                                End If
                             End If
 
                         End If
@@ -553,7 +557,7 @@ Partial Public Class frmConfigAlarmas
                                     gridAlarmItems.Item(1, e.RowIndex).Value = 0
                                 End If
 
-                                If gridAlarmItems.Item(1, e.RowIndex).Value > 0 Then
+                                If CDec(e.FormattedValue) > 0 Then
                                     gridAlarmItems.Item("colAlarmItemAct", e.RowIndex).Value = "Activar"
                                 End If
                             End If
@@ -594,6 +598,7 @@ Partial Public Class frmConfigAlarmas
         Dim tb As TextBox = e.Control
         If (tb IsNot Nothing) Then
             ' añadir un handle al textbox. 
+            RemoveHandler tb.KeyPress, AddressOf textBoxCell_KeyPressFloat
             AddHandler tb.KeyPress, AddressOf textBoxCell_KeyPressFloat
         End If
 
