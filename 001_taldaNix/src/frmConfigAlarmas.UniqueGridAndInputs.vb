@@ -23,7 +23,7 @@ Partial Public Class frmConfigAlarmas
             ' fraction 0.6, then 60, then 600, plus 65000 = 65600; above 65535 the cell is clamped
             ' to 65.535 and the edit is not cancelled.
             If e.ColumnIndex = 3 Then
-                valor = CDec(e.FormattedValue)
+                If Not Decimal.TryParse(e.FormattedValue.ToString, valor) Then Exit Sub
                 valor = valor - Int(valor)
                 If valor < 10 Then
                     valor = valor * 100
@@ -37,7 +37,11 @@ Partial Public Class frmConfigAlarmas
                     If e.Cancel Then
                         e.Cancel = False
                     End If
-                    sender.item(e.ColumnIndex, e.RowIndex).value = 65.535
+                    If gridAlarmItemsUnique.IsCurrentCellInEditMode Then
+                        gridAlarmItemsUnique.EditingControl.Text = CStr(65.535)
+                    Else
+                        sender.item(e.ColumnIndex, e.RowIndex).value = 65.535
+                    End If
                 End If
             ElseIf e.ColumnIndex = gridAlarmItemsUnique.Columns.Item("colAlmUniqueValue").Index Or e.ColumnIndex = gridAlarmItemsUnique.Columns.Item("colAlmUniqueTime").Index Then
                 ' An empty value skips the number check and leaves the save state unchanged.
@@ -76,6 +80,7 @@ Partial Public Class frmConfigAlarmas
         Dim tb As TextBox
         tb = CType(e.Control, TextBox)
         If tb IsNot Nothing Then
+            RemoveHandler tb.KeyPress, AddressOf textBoxCell_KeyPressFloat
             AddHandler tb.KeyPress, AddressOf textBoxCell_KeyPressFloat
         End If
     End Sub
