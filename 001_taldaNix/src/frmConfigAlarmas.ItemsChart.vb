@@ -140,7 +140,7 @@ Partial Public Class frmConfigAlarmas
                         point_list_1.Add(y1, x) 'agrega el tercer punto
                         point_list_1.Add(.Rows(cmd_read).Cells(1).Value, x) 'agrega el cuarto punto
                     Else
-                        point_list_1.Add(.Rows(cmd_read).Cells(1).Value * 1.25, y) 'agrega el tercer punto
+                        point_list_1.Add(y1, y) 'agrega el tercer punto
                         point_list_1.Add(.Rows(cmd_read).Cells(1).Value, y) 'agrega el cuarto punto
                     End If
                 Else
@@ -179,7 +179,7 @@ Partial Public Class frmConfigAlarmas
                         point_list_2.Add(y1, x) 'agrega el tercer punto
                         point_list_2.Add(.Rows(cmd_read - 1).Cells(1).Value, x) 'agrega el cuarto punto
                     Else
-                        point_list_2.Add(.Rows(cmd_read - 1).Cells(1).Value * 1.25, y) 'agrega el tercer punto
+                        point_list_2.Add(y1, y) 'agrega el tercer punto
                         point_list_2.Add(.Rows(cmd_read - 1).Cells(1).Value, y) 'agrega el cuarto punto
                     End If
                 Else
