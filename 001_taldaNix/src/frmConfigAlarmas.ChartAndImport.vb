@@ -388,7 +388,7 @@ Partial Public Class frmConfigAlarmas
                         If (config.items(p).mode And 1) Then
                             gridAlarmItems.Item(2, i).Value = "Activar"
                         Else
-                            gridAlarmItems.Item(2, i).Value = "Desactivar"
+                            gridAlarmItems.Item(2, i).Value = "No Activar"
                         End If
 
                         If (config.items(p).mode And 16) Then
