@@ -30,7 +30,7 @@ Public Class frmConfigDiagnostico
         Dim chErrores As Taldavo.valbezaBConfig.CHErrores
 
         If chkLimitHigh.Checked And chkLimitLow.Checked Then
-            If CSng(txtLimitHigh.Text) < 0 And CSng(txtLimitHigh.Text) < CSng(txtLimitLow.Text) Then
+            If CSng(txtLimitHigh.Text) < CSng(txtLimitLow.Text) Then
                 MsgBox(ConfigInternas.texto(7, 1, False), MsgBoxStyle.Information, "Administrador")
                 Me.txtLimitLow.Focus()
                 Return False
@@ -39,7 +39,7 @@ Public Class frmConfigDiagnostico
             ' For an alarm input, this asks which diagnostic channel is bound to it in role 2 or
             ' 1. If that is this channel, saving stops and returns False.
             Dim chk As String = ""
-            If chkLimitHigh.Checked = True Then
+            If optActivo.Checked = True Then
                 chk = ConfigInternas.taldavo.GetChDiagToAlarm(btnCanales.Tag, 2, True)
             Else
                 chk = ConfigInternas.taldavo.GetChDiagToAlarm(btnCanales.Tag, 1, True)
@@ -127,7 +127,7 @@ Public Class frmConfigDiagnostico
         ' When the alarm form shows the monitored alarm channel, this fills its activation or
         ' deactivation slot.
         If chkLimitHigh.Visible = False And frmConfigAlarmas.Visible AndAlso frmConfigAlarmas.lblId.Text = btnCanales.Tag Then
-            If chErrores.limit = 2 Then
+            If (chErrores.limit And &HF) = 2 Then
                 frmConfigAlarmas.lblIdAct.Text = btnCanales.Tag
                 frmConfigAlarmas.txtNomActivacion.Text = txtNombre.Text
             Else
@@ -337,9 +337,9 @@ Public Class frmConfigDiagnostico
 
         For i As Integer = 0 To cboAlarmType.Items.Count - 1
             ' Only the high nibble of the stored limit is matched here. The "Ninguna" item has
-            ' data 0 and never matches, so it is reached only through the fallback below. Example:
-            ' &H23 And &H20 is nonzero, which selects the &H20 item.
-            If (Convert.ToByte(cboAlarmType.Items(i).Itemdata) And chErrores.limit And &HF0) <> 0 Then
+            ' data 0 and matches a stored type of 0; any other value uses the fallback below.
+            ' Example: &H23 And &HF0 equals &H20, which selects the &H20 item.
+            If (chErrores.limit And &HF0) = Convert.ToByte(cboAlarmType.Items(i).Itemdata) Then
                 cboAlarmType.SelectedIndex = i
                 Exit For
             End If

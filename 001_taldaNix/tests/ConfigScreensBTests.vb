@@ -99,6 +99,7 @@ Public Class ConfigScreensBTests
                    F.frmConfigDiagnostico.btnCanales.PerformClick()
                    F.frmConfigDiagnostico.chkLimitHigh.Checked = True
                    F.frmConfigDiagnostico.txtLimitHigh.Text = "5"
+                   F.frmConfigDiagnostico.cboAlarmType.SelectedIndex = 3
                    F.frmConfigDiagnostico.btnAceptar.PerformClick()
                    Dim estado = g(4, 0).Value, unidad = g(5, 0).Value
                    g.ClearSelection()
@@ -107,6 +108,9 @@ Public Class ConfigScreensBTests
                    Assert.Equal(1, CInt(Canal(g(0, 0).Value).status))
                    Assert.NotSame(estado, g(4, 0).Value)
                    Assert.Equal(unidad, g(5, 0).Value)
+                   ' The third alarm type (&H30) comes back as itself when the channel is opened again.
+                   Clic(g, 2, 0)
+                   Assert.Equal(3, F.frmConfigDiagnostico.cboAlarmType.SelectedIndex)
                End Sub)
     End Sub
 
