@@ -321,6 +321,7 @@ Public Class frmConfigGear
     End Sub
 
     Private Sub grilla_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles grilla.EditingControlShowing
+        RemoveHandler CType(e.Control, TextBox).KeyPress, AddressOf Me.textBoxCell_KeyPress
         AddHandler CType(e.Control, TextBox).KeyPress, AddressOf Me.textBoxCell_KeyPress
     End Sub
 
@@ -386,6 +387,7 @@ Public Class frmConfigGear
         taldavo.GetConfigCH(lblId.Text, CHInit_)
 
         CHgear.ch_in = btnCanales1.Tag
+        If txtCalib.Text = "" Then txtCalib.Text = 0
         CHgear.v_tolerance = CType(txtCalib.Text, [Single])
         ' The inverse of the load offset: the stored count is the gear count plus 2.
         CHgear.cant_gear = (CInt(cboMarchas.Text) + 2)
