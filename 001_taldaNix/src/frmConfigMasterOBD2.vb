@@ -132,7 +132,7 @@ Public Class frmConfigMasterOBD2
         Dim c1 As CHOBD2_KW1281
         Dim sumaBits As Byte
 
-        cm2.protocol = CByte(cboProt.Items.Item(cboProt.SelectedIndex).ItemData)
+        If cboProt.SelectedIndex >= 0 Then cm2.protocol = CByte(cboProt.Items.Item(cboProt.SelectedIndex).ItemData)
 
 
         c1 = New CHOBD2_KW1281
@@ -141,7 +141,7 @@ Public Class frmConfigMasterOBD2
 
         c1 = CType(cm2.config, CHOBD2_KW1281)
 
-        cm2.protocol = CByte(cboProt.Items.Item(cboProt.SelectedIndex).ItemData)
+        If cboProt.SelectedIndex >= 0 Then cm2.protocol = CByte(cboProt.Items.Item(cboProt.SelectedIndex).ItemData)
 
         ' Bit weights are summed per row: ticking columns 1 and 3 gives 5, and ticking all eight
         ' gives 255, which still fits a Byte.
