@@ -82,7 +82,7 @@ Public Class frmConfigMasterPadleShif
         If txtCom.Text = "" Then txtCom.Text = 0
         ch.value_fault = txtCom.Text
         ' The stored mode is the Cls_lista item's itemdata, not the text shown in the list.
-        ch.modo = cbomodo.Items(cbomodo.SelectedIndex).itemdata
+        If cbomodo.SelectedIndex <> -1 Then ch.modo = cbomodo.Items(cbomodo.SelectedIndex).itemdata
         config.config = ch
 
         If taldavo.SetConfigCH(lblid.Text, config) = False Then
