@@ -236,7 +236,7 @@ Public Class frmControl
             Case 3
                 txtNombre1.Text = ""
                 btnUnidad1.Text = ""
-                btnUnidad2.Tag = ""
+                btnUnidad1.Tag = ""
                 txtCom0.Text = "0"
                 txtCom1.Text = "0"
                 txtCom2.Text = "0"
@@ -703,9 +703,10 @@ Public Class frmControl
     End Function
 
     Private Sub tsbActualizar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbActualizar.Click
-        ' Refresh only works in edit mode. frm_Load resets habili to False, so edit mode is set
-        ' back afterwards.
+        ' Refresh only works in edit mode. Edit mode is turned off while frm_Load reloads, so
+        ' it is set back afterwards.
         If habi() = False Then Exit Sub
+        habili = False
         frm_Load(Nothing, Nothing)
 
         habili = True
@@ -744,12 +745,12 @@ Public Class frmControl
     ''' dialog. When the change is not allowed, the control is put back to the loaded rpm_limit.
     ''' </summary>
     Private Sub nupRpmLimit_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nupRpmLimit.ValueChanged
+        ' Assigning Value raises ValueChanged again. This equality check ends that second
+        ' call before the permission check, so the revert does not loop.
+        If Convert.ToSingle(nupRpmLimit.Value) = rpm_limit Then Exit Sub
         If rpmlimit_enable() = True Then
             ConfigInternas.frms_btnGuardar(Me, True)
         Else
-            ' Assigning Value raises ValueChanged again. This equality check ends that second
-            ' call, so the revert does not loop.
-            If Convert.ToSingle(nupRpmLimit.Value) = rpm_limit Then Exit Sub
             nupRpmLimit.Value = rpm_limit
         End If
     End Sub
