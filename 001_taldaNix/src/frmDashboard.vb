@@ -117,6 +117,8 @@ Public Class frmDashboard
 
         ' The list is refilled from the device on each run. With no equipment connected it stays
         ' empty and CHpredef is not called.
+        Me.BaseUI2.Frame.Clear()
+        Me.sele = Nothing
         Me.lstDisp.Items.Clear()
 
         If (General.EquipoConectado) Then
@@ -309,6 +311,8 @@ Public Class frmDashboard
     ''' </summary>
     Private Function CHpredef()
         Dim posi_Y As Integer = 0
+        Me.BaseUI1.Frame.Clear()
+        Me.list_graph_items = Nothing
         ' Index 0 is the dial's channel, and the alarm ids are appended after it.
         seleDef = New String() {"N00"}
         ' GRH_NAME_O00 is 10, so the 220-pixel dial sits at (10, 10).
@@ -487,8 +491,16 @@ Public Class frmDashboard
             ConfigInternas.taldavo.GetValueCH(Me.sele(i), val)
             ' The range arc runs from the scale start (0) to the reading on a 0 to 1 scale, so
             ' 0.25 fills the first quarter of the half circle.
-            DirectCast(Me.BaseUI2.Frame(i), CircularFrame).ScaleCollection(0).Range(0).EndValue = val
-            DirectCast(Me.BaseUI2.Frame(i).FrameCollection(0), NumericalFrame).Indicator.DisplayValue = String.Format("{0:F2}", val).Replace(",", ".")
+            If TypeOf Me.BaseUI2.Frame(i) Is HorizontalFrame Then
+                If val = 0 Then
+                    DirectCast(Me.BaseUI2.Frame(i), HorizontalFrame).BackImage = My.Resources.botblack
+                Else
+                    DirectCast(Me.BaseUI2.Frame(i), HorizontalFrame).BackImage = My.Resources.botred
+                End If
+            Else
+                DirectCast(Me.BaseUI2.Frame(i), CircularFrame).ScaleCollection(0).Range(0).EndValue = val
+                DirectCast(Me.BaseUI2.Frame(i).FrameCollection(0), NumericalFrame).Indicator.DisplayValue = String.Format("{0:F2}", val).Replace(",", ".")
+            End If
         Next
         Return True
     End Function
@@ -497,8 +509,14 @@ Public Class frmDashboard
     ''' Unchecked is False, while Checked and Indeterminate are True.
     ''' </summary>
     Private Sub lstDisp_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstDisp.SelectedIndexChanged
+        If Me.lstDisp.SelectedIndex < 0 Then
+            Exit Sub
+        End If
         If Me.lstDisp.GetItemCheckState(Me.lstDisp.SelectedIndex) Then
             'AGREGAR SELECCION
+            If Me.sele IsNot Nothing AndAlso Array.IndexOf(Me.sele, CStr(Me.lstDisp.Items(Me.lstDisp.SelectedIndex).ItemData)) >= 0 Then
+                Exit Sub
+            End If
             If Me.sele Is Nothing Then
                 ReDim Me.sele(0)
             Else
@@ -516,6 +534,9 @@ Public Class frmDashboard
             ' Removal rebuilds BaseUI2 from scratch. The cursor returns to (5, 0), all frames are
             ' cleared, and Cargar re-adds each remaining id in order, so sele and the frame list
             ' stay paired.
+            If Me.sele IsNot Nothing AndAlso Array.IndexOf(Me.sele, CStr(Me.lstDisp.Items(Me.lstDisp.SelectedIndex).ItemData)) < 0 Then
+                Exit Sub
+            End If
             posiY = 0
             posiX = 5
             If Me.sele Is Nothing Then
