@@ -77,7 +77,7 @@ Public Class frmListaAlarmas
     ''' </summary>
     Private Sub change_grid_column()
 
-        If Me.dgvAlarmas.CurrentCell.ColumnIndex = Me.dgvAlarmas.ColumnCount - 1 Then
+        If Me.dgvAlarmas.CurrentCell IsNot Nothing AndAlso Me.dgvAlarmas.CurrentCell.ColumnIndex = Me.dgvAlarmas.ColumnCount - 1 Then
             Me.dgvAlarmas.CurrentCell = Me.dgvAlarmas.Item(Me.dgvAlarmas.CurrentCell.ColumnIndex - 1, Me.dgvAlarmas.CurrentCell.RowIndex)
         End If
     End Sub
