@@ -213,7 +213,7 @@ Public Class frmListaCAN
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.RestoreDirectory = True
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If dgvCan.SelectedRows.Count > 0 Then
+            If dgvCan.Rows.Count > 0 Then
                 ReDim archConf(0)
             End If
             For i = 0 To dgvCan.Rows.Count - 1
@@ -240,7 +240,7 @@ Public Class frmListaCAN
                 Else
                     For j = 0 To chBus.Length - 1
                         ch = chBus(j).lst_ch
-                        For z = 0 To ch.Length - 1
+                        For z = 0 To chBus(j).n_ch - 1
                             ReDim Preserve archConf(archConf.Length)
                             g = archConf.Length - 1
                             cinfo = Nothing
@@ -284,6 +284,7 @@ Public Class frmListaCAN
             OpenFileDialog1.FileName = ""
             OpenFileDialog1.RestoreDirectory = True
             If OpenFileDialog1.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+            If Not taldavo.LoadListConfigCHFile(OpenFileDialog1.FileName, archConf) Then Throw New IO.InvalidDataException()
             'borro todos los ch y sus subch canbus
             For i = 0 To dgvCan.Rows.Count - 1
                 id = dgvCan.Item(0, dgvCan.Rows(i).Index).Value.ToString
@@ -306,7 +307,6 @@ Public Class frmListaCAN
 
             Next
             'cargo la configuracion en la taldavo
-            taldavo.LoadListConfigCHFile(OpenFileDialog1.FileName, archConf)
             For i = 0 To archConf.Length - 1
 
                 ' The name is checked and set before the config, so a clashing name gets a numeric

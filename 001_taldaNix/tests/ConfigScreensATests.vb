@@ -158,6 +158,11 @@ Public Class ConfigScreensATests
                    Dim c As New CHCANBus
                    ConfigInternas.taldavo.GetConfigCH("C01", c)
                    Assert.Equal(291UI, c.config.device)
+                   ' A file that cannot be read leaves the channels as they were.
+                   Ui.Archivo = Temporal(".ctl")
+                   File.WriteAllText(Ui.Archivo, "x")
+                   l.btnImportar.PerformClick()
+                   Assert.Equal("Motor", Nombre("C01"))
                End Sub)
     End Sub
 
