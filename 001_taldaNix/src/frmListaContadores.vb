@@ -115,7 +115,7 @@ Public Class frmListaContadores
     Private Sub change_grid_column()
         ' Moving the current cell off the last column, the Reset checkbox, ends its edit, so a
         ' pending tick is committed before the values are read or overwritten.
-        If dgvContadores.CurrentCell.ColumnIndex = dgvContadores.ColumnCount - 1 Then
+        If dgvContadores.CurrentCell IsNot Nothing AndAlso dgvContadores.CurrentCell.ColumnIndex = dgvContadores.ColumnCount - 1 Then
             dgvContadores.CurrentCell = dgvContadores(dgvContadores.CurrentCell.ColumnIndex - 1, dgvContadores.CurrentCell.RowIndex)
         End If
     End Sub
