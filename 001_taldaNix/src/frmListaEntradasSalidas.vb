@@ -65,6 +65,7 @@ Public Class frmListaEntradasSalidas
 
         For i As Integer = 0 To Cant - 1
             taldavo.GetInfoCH(i, "MIXER_IN", gch)
+            taldavo.GetConfigCH(gch.id, ent)
 
             If gch.status Then 'SiHabilitado
                 ' Values follow the dgvEntradas column order: ID, Pin, Config, Nombre, Tipo,
