@@ -145,7 +145,7 @@ Public Class frmListaEventosAva
     Private Sub change_grid_column()
         ' The last column is Reset. Moving the current cell one column left ends any edit in
         ' progress there before the checkboxes are set or read.
-        If (dgvEventosAva.CurrentCell.ColumnIndex = dgvEventosAva.ColumnCount - 1) Then
+        If dgvEventosAva.CurrentCell IsNot Nothing AndAlso (dgvEventosAva.CurrentCell.ColumnIndex = dgvEventosAva.ColumnCount - 1) Then
             dgvEventosAva.CurrentCell = dgvEventosAva(dgvEventosAva.CurrentCell.ColumnIndex - 1, dgvEventosAva.CurrentCell.RowIndex)
         End If
     End Sub
@@ -190,7 +190,7 @@ Public Class frmListaEventosAva
         ConfigStatus.Log("dgvEventosAva", "CellContentClick")
 
         ' A click on an unchecked Reset box sets it to True. A checked box is left as it is here.
-        If e.ColumnIndex = dgvEventosAva.ColumnCount - 1 Then
+        If e.RowIndex <> -1 AndAlso e.ColumnIndex = dgvEventosAva.ColumnCount - 1 Then
             If Not Convert.ToBoolean(dgvEventosAva.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                 ConfigStatus.Log("dgvEventosAva", "Estado: FALSE")
 
