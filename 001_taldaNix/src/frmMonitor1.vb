@@ -319,7 +319,7 @@ Public Class frmMonitor1
     Private Function Buscar(ByVal text As String, ByVal type As String)
         lstBuscar.Visible = False
         lstBuscar.Items.Clear()
-        lstBuscar.Columns.Add("Id", 150)
+        If lstBuscar.Columns.Count = 0 Then lstBuscar.Columns.Add("Id", 150)
         Dim noEstaEnGrupo As Boolean = True
         If type = "TODOS" Then
 
@@ -333,8 +333,8 @@ Public Class frmMonitor1
             For i = 0 To Arr.Length - 1
                 taldavo.GetInfoCHMonitor(Arr(i).ToString, mom)
                 ' Both sides are upper-cased so the match ignores case. Characters such as ?, #
-                ' and [ typed in the search box are Like pattern characters, not literals.
-                If text <> "" And Not UCase(mom.id & " - " & mom.name) Like "*" & UCase(txtBuscar.Text) & "*" Then
+                ' and * typed in the search box are Like pattern characters; [ is matched literally.
+                If text <> "" And Not UCase(mom.id & " - " & mom.name) Like "*" & UCase(txtBuscar.Text).Replace("[", "[[]") & "*" Then
                     Continue For
                 End If
                 ' Channels already in the group being edited are left out of the results, so the
@@ -361,7 +361,7 @@ Public Class frmMonitor1
                 Return False
             End If
             For i = 0 To mom.Length - 1
-                If text <> "" And Not UCase(mom(i).id & " - " & mom(i).name) Like "*" & UCase(txtBuscar.Text) & "*" Then
+                If text <> "" And Not UCase(mom(i).id & " - " & mom(i).name) Like "*" & UCase(txtBuscar.Text).Replace("[", "[[]") & "*" Then
                     Continue For
                 End If
                 For w = 0 To lstGrupo.Items.Count - 1
@@ -398,10 +398,15 @@ Public Class frmMonitor1
             If txtNomgru.Tag Is Nothing Then
                 btnNuevo_Click(Nothing, Nothing)
             End If
-            ' Tag is tested for Nothing above because this line calls Tag.ToString. A blank name
-            ' with a blank Tag means the last group was saved or cleared, so a new one is started.
-            If txtNomgru.Text = "" And txtNomgru.Tag.ToString() = "" Then
-                btnNuevo_Click(Nothing, Nothing)
+            ' Tag is tested for Nothing above because this line calls Tag.ToString. A blank Tag
+            ' means the last group was saved or cleared, so a new one is started, keeping a name
+            ' already typed.
+            If txtNomgru.Tag.ToString() = "" Then
+                If txtNomgru.Text = "" Then
+                    btnNuevo_Click(Nothing, Nothing)
+                Else
+                    txtNomgru.Tag = gruposNum
+                End If
             End If
 
             For i = 0 To lstBuscar.SelectedItems.Count - 1
@@ -424,8 +429,8 @@ Public Class frmMonitor1
     Private Sub btnQuitar_Click(sender As System.Object, e As System.EventArgs) Handles btnQuitar.Click, lstGrupo.DoubleClick
 
         If lstGrupo.SelectedItems.Count > 0 Then
-            For i = 0 To lstGrupo.SelectedItems.Count - 1
-                lstGrupo.Items.Remove(lstGrupo.FocusedItem)
+            For i = lstGrupo.SelectedItems.Count - 1 To 0 Step -1
+                lstGrupo.Items.Remove(lstGrupo.SelectedItems(i))
             Next
             Buscar(txtBuscar.Text, cboBuscar.Text)
         End If
@@ -458,11 +463,11 @@ Public Class frmMonitor1
                 End If
                 ' A newly appended group has left and top of 0, so it is placed at (270, 30),
                 ' right of the 232-pixel-wide editing panel.
-                If gruposNom(gruposNom.Length - 1).left = 0 Then
-                    gruposNom(gruposNom.Length - 1).left = 270
+                If gruposNom(j).left = 0 Then
+                    gruposNom(j).left = 270
                 End If
-                If gruposNom(gruposNom.Length - 1).top = 0 Then
-                    gruposNom(gruposNom.Length - 1).top = 30
+                If gruposNom(j).top = 0 Then
+                    gruposNom(j).top = 30
                 End If
                 ' The channel list is rebuilt from lstGrupo in its current order, which is the
                 ' order act_monitor draws the rows in.
@@ -537,8 +542,8 @@ Public Class frmMonitor1
                         If typ <> iii.ToString Then
 
                             If typ <> "" Then
-                                icp.Left = gruposNom(iii - 1).left
-                                icp.Top = gruposNom(iii - 1).top
+                                icp.Left = gruposNom(CInt(typ)).left
+                                icp.Top = gruposNom(CInt(typ)).top
 
                                 mLeft += tot + 10
                                 icp.Height = tot + 20
@@ -601,8 +606,8 @@ Public Class frmMonitor1
             Next
 
             If icp Is Nothing = False Then
-                icp.Left = gruposNom(gruposNom.Length - 1).left
-                icp.Top = gruposNom(gruposNom.Length - 1).top
+                icp.Left = gruposNom(CInt(typ)).left
+                icp.Top = gruposNom(CInt(typ)).top
 
                 mLeft += tot + 10
                 icp.Width = 300
@@ -639,20 +644,28 @@ Public Class frmMonitor1
                     ' The box being dragged gets only a red outline; its values are not redrawn
                     ' until the drag ends.
                     If mover = True And .Name = picAct Then
-                        .CreateGraphics.DrawRectangle(Pens.Red, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                        Using g As Graphics = .CreateGraphics()
+                            g.DrawRectangle(Pens.Red, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                        End Using
 
                     Else
 
                         If picAnt IsNot Nothing Then
                             If .Name = picAnt.Name Then
-                                .CreateGraphics.DrawRectangle(Pens.Blue, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                                Using g As Graphics = .CreateGraphics()
+                                    g.DrawRectangle(Pens.Blue, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                                End Using
 
                             Else
-                                .CreateGraphics.DrawRectangle(Pens.Black, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                                Using g As Graphics = .CreateGraphics()
+                                    g.DrawRectangle(Pens.Black, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                                End Using
 
                             End If
                         Else
-                            .CreateGraphics.DrawRectangle(Pens.Black, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                            Using g As Graphics = .CreateGraphics()
+                                g.DrawRectangle(Pens.Black, New Rectangle(2, 2, .Width - 4, .Height - 4))
+                            End Using
                         End If
 
 
@@ -687,16 +700,17 @@ Public Class frmMonitor1
                             ' Titles, ids and names are drawn only while nom is under 300. Paint,
                             ' MouseUpH and act reset it, so the labels return after a repaint.
                             ' Values and units below are drawn on every call.
+                            Using g As Graphics = .CreateGraphics(), f As New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point, 2)
                             If nom < 300 Then
-                                .CreateGraphics.DrawString(.Text, New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point, 2), Brushes.Black, 10, 5)
-                                .CreateGraphics.FillRectangle(Brushes.LightGray, New Rectangle(10, 20 * jj + altden, .Width - 150, 19))
+                                g.DrawString(.Text, f, Brushes.Black, 10, 5)
+                                g.FillRectangle(Brushes.LightGray, New Rectangle(10, 20 * jj + altden, .Width - 150, 19))
 
-                                .CreateGraphics.DrawString(valor.id, New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point, 2), Brushes.Black, 10, 20 * jj + altden)
-                                .CreateGraphics.DrawString(valor.name, New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point, 2), Brushes.Black, 50, 20 * jj + altden)
+                                g.DrawString(valor.id, f, Brushes.Black, 10, 20 * jj + altden)
+                                g.DrawString(valor.name, f, Brushes.Black, 50, 20 * jj + altden)
                                 nom += 1
                             End If
 
-                            .CreateGraphics.FillRectangle(Brushes.LightGray, New Rectangle(165, 20 * jj, .Width - 170, 19))
+                            g.FillRectangle(Brushes.LightGray, New Rectangle(165, 20 * jj, .Width - 170, 19))
                             Dim des As String
                             If valor.sts_mon Then
                                 ' The value is formatted with "f4" and a zero fraction is dropped,
@@ -740,11 +754,12 @@ Public Class frmMonitor1
                             End If
 
                             If fin = True Then
-                                .CreateGraphics.DrawString(des, New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point, 2), Brushes.Red, 170, 20 * jj + altden)
+                                g.DrawString(des, f, Brushes.Red, 170, 20 * jj + altden)
                             Else
-                                .CreateGraphics.DrawString(des, New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point, 2), Brushes.Green, 170, 20 * jj + altden)
+                                g.DrawString(des, f, Brushes.Green, 170, 20 * jj + altden)
                             End If
-                            .CreateGraphics.DrawString(valor.unidad, New Font("Arial", 10, FontStyle.Regular, GraphicsUnit.Point, 2), Brushes.Black, 260, 20 * jj + altden)
+                            g.DrawString(valor.unidad, f, Brushes.Black, 260, 20 * jj + altden)
+                            End Using
 
                             jj += 1
                         Next
