@@ -9,7 +9,7 @@ Public Class frmPdf
     Public Shadows Function ShowDialog(Modo As Integer) As DialogResult
 
         If Modo = 1 Then
-            rbRecAviTodos.Enabled = True
+            rbRecAviManual.Enabled = True
             rbRecAviManual.Checked = True
         Else
             ' Modes other than 1 disable manual range.
