@@ -34,8 +34,8 @@ Public Class frmPropiedades
 
     Private Sub frmPropiedades_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not EquipoConectado Then
-            txtPlaca.ReadOnly = txtSerie.ReadOnly = txtVinCalib.ReadOnly
-            btnguardar0.Enabled = btnguardar1.Enabled <> btnCalib.Enabled
+            txtPlaca.ReadOnly = True : txtSerie.ReadOnly = True : txtVinCalib.ReadOnly = True
+            btnguardar0.Enabled = False : btnguardar1.Enabled = False : btnCalib.Enabled = False
             Exit Sub
         End If
         Dim infoItem As New Taldavo.valbezaBInfo.InfoItem
@@ -61,8 +61,8 @@ Public Class frmPropiedades
                 btnguardar1.Enabled = Not btnCalib.Enabled
             End If
         Else
-            txtPlaca.ReadOnly = txtSerie.ReadOnly = txtVinCalib.ReadOnly
-            btnguardar0.Enabled = btnguardar1.Enabled <> btnCalib.Enabled
+            txtPlaca.ReadOnly = True : txtSerie.ReadOnly = True : txtVinCalib.ReadOnly = True
+            btnguardar0.Enabled = False : btnguardar1.Enabled = False : btnCalib.Enabled = False
         End If
     End Sub
 
@@ -138,6 +138,7 @@ Public Class frmPropiedades
     Private Function leer_errores() As String
         ' The path is relative to the current directory, the same folder reported as "Errores
         ' path". The encoding comes from a byte order mark, or falls back to Default.
+        If Not File.Exists(My.Computer.FileSystem.CurrentDirectory & "\errores.log") Then Return ""
         Dim archivo As New StreamReader(My.Computer.FileSystem.CurrentDirectory & "\errores.log", System.Text.Encoding.Default, True)
         Dim s As String
         s = archivo.ReadToEnd
