@@ -129,8 +129,8 @@ Partial Public Class frmScoring
                         DirectCast(TableLayoutPanel4.Controls("lblScBand" & i + 1 & "ID"), Object).Text = (i + 1) & " " & chsb.name
                         If chsb.name.Length > 0 Then
                             ' The band name prefix is the text before the first space in the
-                            ' channel name.
-                            txtScoringBandName.Text = chsb.name.Substring(0, InStr(chsb.name, " ") - 1)
+                            ' channel name, or the whole name when it has no space.
+                            txtScoringBandName.Text = If(InStr(chsb.name, " ") > 0, chsb.name.Substring(0, InStr(chsb.name, " ") - 1), chsb.name)
                         Else
                             txtScoringBandName.Text = "ScorNam"
                         End If
@@ -245,7 +245,7 @@ Partial Public Class frmScoring
                 If txtLimitScor2.Text = "" Then txtLimitScor2.Text = 0
                 If lblRlimitScor2.Text = "" Then lblRlimitScor2.Text = 0
                 If lblRlimitScor2.Text > 0 Then
-                    lblScBand2Name.Text = lblRlimitScor2.Text & " " & txtScoringBandName.Text
+                    lblScBand2Name.Text = txtScoringBandName.Text & " " & lblRlimitScor2.Text
                 Else
                     lblScBand2Name.Text = "2 " & txtScoringBandName.Text
                 End If
@@ -253,7 +253,7 @@ Partial Public Class frmScoring
                 If txtLimitScor3.Text = "" Then txtLimitScor3.Text = 0
                 If lblRlimitScor3.Text = "" Then lblRlimitScor3.Text = 0
                 If lblRlimitScor3.Text > 0 Then
-                    lblScBand3Name.Text = lblRlimitScor3.Text & " " & txtScoringBandName.Text
+                    lblScBand3Name.Text = txtScoringBandName.Text & " " & lblRlimitScor3.Text
                 Else
                     lblScBand3Name.Text = "3 " & txtScoringBandName.Text
                 End If
@@ -261,7 +261,7 @@ Partial Public Class frmScoring
                 If txtLimitScor4.Text = "" Then txtLimitScor4.Text = 0
                 If lblRlimitScor4.Text = "" Then lblRlimitScor4.Text = 0
                 If lblRlimitScor4.Text > 0 Then
-                    lblScBand4Name.Text = lblRlimitScor4.Text & " " & txtScoringBandName.Text
+                    lblScBand4Name.Text = txtScoringBandName.Text & " " & lblRlimitScor4.Text
                 Else
                     lblScBand4Name.Text = "4 " & txtScoringBandName.Text
                 End If
@@ -269,7 +269,7 @@ Partial Public Class frmScoring
                 If txtLimitScor5.Text = "" Then txtLimitScor5.Text = 0
                 If lblRlimitScor5.Text = "" Then lblRlimitScor5.Text = 0
                 If lblRlimitScor5.Text > 0 Then
-                    lblScBand5Name.Text = lblRlimitScor5.Text & " " & txtScoringBandName.Text
+                    lblScBand5Name.Text = txtScoringBandName.Text & " " & lblRlimitScor5.Text
                 Else
                     lblScBand5Name.Text = "5 " & txtScoringBandName.Text
                 End If
@@ -277,7 +277,7 @@ Partial Public Class frmScoring
                 If txtLimitScor6.Text = "" Then txtLimitScor6.Text = 0
                 If lblRlimitScor6.Text = "" Then lblRlimitScor6.Text = 0
                 If lblRlimitScor6.Text > 0 Then
-                    lblScBand6Name.Text = lblRlimitScor6.Text & " " & txtScoringBandName.Text
+                    lblScBand6Name.Text = txtScoringBandName.Text & " " & lblRlimitScor6.Text
                 Else
                     lblScBand6Name.Text = "6 " & txtScoringBandName.Text
                 End If
@@ -285,7 +285,7 @@ Partial Public Class frmScoring
                 If txtLimitScor7.Text = "" Then txtLimitScor7.Text = 0
                 If lblRlimitScor7.Text = "" Then lblRlimitScor7.Text = 0
                 If lblRlimitScor7.Text > 0 Then
-                    lblScBand7Name.Text = lblRlimitScor7.Text & " " & txtScoringBandName.Text
+                    lblScBand7Name.Text = txtScoringBandName.Text & " " & lblRlimitScor7.Text
                 Else
                     lblScBand7Name.Text = "7 " & txtScoringBandName.Text
                 End If
@@ -293,7 +293,7 @@ Partial Public Class frmScoring
                 If txtLimitScor8.Text = "" Then txtLimitScor8.Text = 0
                 If lblRlimitScor8.Text = "" Then lblRlimitScor8.Text = 0
                 If lblRlimitScor8.Text > 0 Then
-                    lblScBand8Name.Text = lblRlimitScor8.Text & " " & txtScoringBandName.Text
+                    lblScBand8Name.Text = txtScoringBandName.Text & " " & lblRlimitScor8.Text
                 Else
                     lblScBand8Name.Text = "8 " & txtScoringBandName.Text
                 End If
@@ -364,18 +364,21 @@ Partial Public Class frmScoring
                     ' The panel is painted white first so a shorter bar leaves no trace of the
                     ' previous one. Drawing done through CreateGraphics is not kept when Windows
                     ' repaints the panel.
-                    pnl.CreateGraphics.FillRectangle(System.Drawing.Brushes.White, 0, 0, pnl.Width, pnl.Height)
+                    Using g As Graphics = pnl.CreateGraphics
+                    g.FillRectangle(System.Drawing.Brushes.White, 0, 0, pnl.Width, pnl.Height)
                     ' The bar grows upward from the bottom edge, so its top is the panel height
                     ' minus the bar height.
                     Dim larg As Integer = (pnl.Height - cant_porc)
-                    pnl.CreateGraphics.FillRectangle(p_brush, 0, larg, pnl.Width, cant_porc)
+                    g.FillRectangle(p_brush, 0, larg, pnl.Width, cant_porc)
                     pstr = porc.ToString & " %"
 
-                    Dim drawFont As New Font("Microsoft Sans Serif", 9, FontStyle.Regular)
+                    Using drawFont As New Font("Microsoft Sans Serif", 9, FontStyle.Regular)
                     ' Text centring assumes about 4 px per character, for example "60 %" on a 40
                     ' px panel starts at x = 20 - 16 = 4.
                     pos_x = pnl.Width / 2 - ((pstr.Length * 4))
-                    pnl.CreateGraphics.DrawString(pstr, drawFont, font_brush, pos_x, (pnl.Height / 2) - 8)
+                    g.DrawString(pstr, drawFont, font_brush, pos_x, (pnl.Height / 2) - 8)
+                    End Using
+                    End Using
                 End If
             End If
         Next
@@ -385,7 +388,8 @@ Partial Public Class frmScoring
         ' A total of -1 is drawn as 0 %.
         If pval = -1 Then pval = 0
         pnl = pnlScoring
-        pnl.CreateGraphics.FillRectangle(System.Drawing.Brushes.White, 0, 0, pnl.Width, pnl.Height)
+        Using g2 As Graphics = pnl.CreateGraphics
+        g2.FillRectangle(System.Drawing.Brushes.White, 0, 0, pnl.Width, pnl.Height)
 
         porc = Convert.ToInt32(pval)
         ' The total bar is horizontal: 75 % of a 200 px wide panel fills 150 px.
@@ -410,22 +414,24 @@ Partial Public Class frmScoring
 
         pstr = porc.ToString & " %"
 
-        pnl.CreateGraphics.FillRectangle(p_brush, 0, 0, cant_porc, pnl.Height)
+        g2.FillRectangle(p_brush, 0, 0, cant_porc, pnl.Height)
 
         ' This uses about 5 px per character for the larger 12 pt bold font.
         pos_x = pnl.Width / 2 - (pstr.Length * 5)
-        Dim drawFont2 As New Font("Microsoft Sans Serif", 12, FontStyle.Bold)
-        pnl.CreateGraphics.DrawString(pstr, drawFont2, font_brush, pos_x, (pnl.Height / 2) - 12)
+        Using drawFont2 As New Font("Microsoft Sans Serif", 12, FontStyle.Bold)
+            g2.DrawString(pstr, drawFont2, font_brush, pos_x, (pnl.Height / 2) - 12)
+        End Using
+        End Using
 
 
     End Function
     Public Function print_porc_clear()
         Dim pnl As Control = Nothing
-        ' All nine cache slots are reset, but only panels for i greater than canales are blanked.
+        ' All nine cache slots are reset, but only panels for i greater than or equal to canales are blanked.
         ' The Nothing check covers names with no panel, such as i = 8, which gives "pnl10200".
         For i As Integer = 0 To 8
             print_scoring(i) = -1
-            If i > canales Then
+            If i >= canales Then
                 pnl = gb1.Controls("pnl" & 7500 + (i + 1) * 300)
                 If Not pnl Is Nothing Then
                     pnl.CreateGraphics.FillRectangle(System.Drawing.Brushes.White, 0, 0, pnl.Width, pnl.Height)
