@@ -265,7 +265,7 @@ Partial Public Class frmScoring
             ' An empty limit becomes 0, which then fails the check. Writing the text raises
             ' TextChanged again, so this check runs once more.
             If TableLayoutPanel1.Controls("txtLimitScor" & bandas + 1).Text.ToString = "" Then TableLayoutPanel1.Controls("txtLimitScor" & bandas + 1).Text = 0
-            If lim_act >= Int(TableLayoutPanel1.Controls("txtLimitScor" & bandas + 1).Text) Then
+            If Not IsNumeric(TableLayoutPanel1.Controls("txtLimitScor" & bandas + 1).Text) OrElse lim_act >= Int(TableLayoutPanel1.Controls("txtLimitScor" & bandas + 1).Text) Then
                 TableLayoutPanel1.Controls("txtLimitScor" & bandas + 1).ForeColor = Color.Red
                 malo = True
             Else
