@@ -49,7 +49,7 @@ Public Class frmUnidad
         If Me.lstunidad.SelectedIndex = -1 Then
             selecunidad = 0
         ElseIf lstunidad.Items(lstunidad.SelectedIndex).ItemData = "-" Then
-            selecunidad = 2
+            selecunidad = 0
         End If
         Me.Close()
     End Sub
