@@ -60,6 +60,7 @@ Module modUnidad
         End If
 
         If dato <> "" Then
+            dato = dato.Replace("[", "[[]").Replace("?", "[?]").Replace("#", "[#]")
             For n As Integer = 0 To uniNom.Length - 1
                 '************   CUANDO EL CAMPO DE BUSQUEDA ESTE LLENO   ***********
                 If UCase(uniNom(n)(1)) Like dato Or UCase(uniNom(n)(2)) Like dato Then
@@ -195,7 +196,7 @@ Module modUnidad
 
         For Each mDocNode As XmlNode In docNodes
             'Se busca todas las unidades
-            For a As Integer = 0 To mDocNode.ChildNodes.Count - 1
+            For a As Integer = 0 To mDocNode.ChildNodes.Count - 1 Step 2
                 'Si encuentra la unidad que se envio en parametro lo compara
                 If mDocNode.ChildNodes(a).InnerText = unidad Then
                     Return unidad & " (" & mDocNode.ChildNodes(a + 1).InnerText & ")"
