@@ -1131,6 +1131,7 @@ Public Class frmConfigCAN
         Dim tb As TextBox = CType(e.Control, TextBox)
         If Not tb Is Nothing Then
 
+            RemoveHandler tb.KeyPress, AddressOf textBoxCell_KeyPress
             AddHandler tb.KeyPress, AddressOf textBoxCell_KeyPress
         End If
         Return

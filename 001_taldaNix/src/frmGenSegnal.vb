@@ -1440,6 +1440,7 @@ Public Class frmGenSegnal
     Private Sub grillaMarks_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles grillaMarks.EditingControlShowing
         Dim textBoxTemp As TextBox
         textBoxTemp = CType(e.Control, TextBox)
+        RemoveHandler textBoxTemp.KeyPress, AddressOf textBoxCell_KeyPress
         AddHandler textBoxTemp.KeyPress, AddressOf textBoxCell_KeyPress
 
     End Sub
