@@ -342,7 +342,7 @@ Partial Public Class frmConfigAlarmas
         If Not (taldavo.SetConfigCH(id, chalarm)) Then Msg("config", False, "", MsgBoxStyle.Information)
 
         '3. Poner canal en estado "activado"
-        If Not (taldavo.SetStatusCH(id, True)) Then Msg("estado", False, "", MsgBoxStyle.Information)
+        If Not taldavo.SetStatusCH(id, True) Then Msg("estado", False, "", MsgBoxStyle.Information)
 
     End Function
 
