@@ -186,49 +186,49 @@ Partial Public Class frmConfigAlarmas
         point_list_9.Clear()
         point_list_10.Clear()
 
-        Dim dos1 As LineItem = myPane.AddCurve("Activado", point_list_1, ColorAct, SymbolType.Default)
+        Dim curva1 As LineItem = myPane.AddCurve("Activado", point_list_1, ColorAct, SymbolType.Default)
         ' Equal start and end colours give a solid fill.
-        dos1.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
-        dos1.Line.Width = 2.0F
+        curva1.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
+        curva1.Line.Width = 2.0F
 
-        Dim dos2 As LineItem = myPane.AddCurve("Desactivado", point_list_2, ColorDes, SymbolType.Default)
-        dos2.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
-        dos2.Line.Width = 2.0F
+        Dim curva2 As LineItem = myPane.AddCurve("Desactivado", point_list_2, ColorDes, SymbolType.Default)
+        curva2.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
+        curva2.Line.Width = 2.0F
 
 
         If tipo Then
 
-            Dim dos3 As LineItem = myPane.AddCurve("Activado", point_list_3, ColorAct, SymbolType.Default)
-            dos3.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
-            dos3.Line.Width = 2.0F
+            Dim curva3 As LineItem = myPane.AddCurve("Activado", point_list_3, ColorAct, SymbolType.Default)
+            curva3.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
+            curva3.Line.Width = 2.0F
 
-            Dim dos4 As LineItem = myPane.AddCurve("Desactivado", point_list_4, ColorDes, SymbolType.Default)
-            dos4.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
-            dos4.Line.Width = 2.0F
+            Dim curva4 As LineItem = myPane.AddCurve("Desactivado", point_list_4, ColorDes, SymbolType.Default)
+            curva4.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
+            curva4.Line.Width = 2.0F
 
-            Dim dos5 As LineItem = myPane.AddCurve("Activado", point_list_5, ColorAct, SymbolType.Default)
-            dos5.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
-            dos5.Line.Width = 2.0F
+            Dim curva5 As LineItem = myPane.AddCurve("Activado", point_list_5, ColorAct, SymbolType.Default)
+            curva5.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
+            curva5.Line.Width = 2.0F
 
-            Dim dos6 As LineItem = myPane.AddCurve("Desactivado", point_list_6, ColorDes, SymbolType.Default)
-            dos6.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
-            dos6.Line.Width = 2.0F
+            Dim curva6 As LineItem = myPane.AddCurve("Desactivado", point_list_6, ColorDes, SymbolType.Default)
+            curva6.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
+            curva6.Line.Width = 2.0F
 
-            Dim dos7 As LineItem = myPane.AddCurve("Activado", point_list_7, ColorAct, SymbolType.Default)
-            dos7.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
-            dos7.Line.Width = 2.0F
+            Dim curva7 As LineItem = myPane.AddCurve("Activado", point_list_7, ColorAct, SymbolType.Default)
+            curva7.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
+            curva7.Line.Width = 2.0F
 
-            Dim dos8 As LineItem = myPane.AddCurve("Desactivado", point_list_8, ColorDes, SymbolType.Default)
-            dos8.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
-            dos8.Line.Width = 2.0F
+            Dim curva8 As LineItem = myPane.AddCurve("Desactivado", point_list_8, ColorDes, SymbolType.Default)
+            curva8.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
+            curva8.Line.Width = 2.0F
 
-            Dim dos9 As LineItem = myPane.AddCurve("Activado", point_list_9, ColorAct, SymbolType.Default)
-            dos9.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
-            dos9.Line.Width = 2.0F
+            Dim curva9 As LineItem = myPane.AddCurve("Activado", point_list_9, ColorAct, SymbolType.Default)
+            curva9.Line.Fill = New Fill(ColorAct, ColorAct, 90.0F)
+            curva9.Line.Width = 2.0F
 
-            Dim dos10 As LineItem = myPane.AddCurve("Desactivado", point_list_10, ColorDes, SymbolType.Default)
-            dos10.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
-            dos10.Line.Width = 2.0F
+            Dim curva10 As LineItem = myPane.AddCurve("Desactivado", point_list_10, ColorDes, SymbolType.Default)
+            curva10.Line.Fill = New Fill(ColorDes, ColorDes, 90.0F)
+            curva10.Line.Width = 2.0F
 
         End If
 
