@@ -504,11 +504,11 @@ Public Class frmAdquisicion
     Public Sub btnDownload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDownload.Click
         If Not acceso() Then Exit Sub
 
-        Dim archivi As fileDownload = New fileDownload
-        archivi.name = gridListFile.SelectedRows(nro).Cells("colName").Value
-        archivi.path = path_save
+        Dim descarga As fileDownload = New fileDownload
+        descarga.name = gridListFile.SelectedRows(nro).Cells("colName").Value
+        descarga.path = path_save
 
-        If CheckPath(archivi.path) = False Then
+        If CheckPath(descarga.path) = False Then
             MessageBox.Show("No es posible realizar la descarga en la carpeta seleccionada. Verifique los permisos y que sea válida")
             Exit Sub
         End If
