@@ -219,7 +219,8 @@ Partial Public Class frmConfigAlarmas
         btnColorDes.ForeColor = ColorDes
         picDes.BackColor = ColorDes
 
-        chkGraficar.Checked = (XMLvar("Alarmas", "Graficar", "") <> "" AndAlso CBool(XMLvar("Alarmas", "Graficar", "")))
+        Dim graficar As String = XMLvar("Alarmas", "Graficar", "")
+        chkGraficar.Checked = (graficar <> "" AndAlso CBool(graficar))
         ' Entry 0 describes the activation rule and entry 1 the deactivation rule; estado and
         ' operador are set to 1 only for an enabled rule and for ">".
         ReDim ta(1)
