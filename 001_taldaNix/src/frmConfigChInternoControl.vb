@@ -247,7 +247,7 @@ Public Class frmConfigChInternoControl
         ' autoHab choice is applied again.
         If nombreRechazado(id) Then
 
-            estado(id) = nombreRechazado(id)
+            estado(id) = False
 
             Dim obj As Object = Me.Controls("gbx" & id).Controls("btnEstado" & id)
 
@@ -355,20 +355,23 @@ Public Class frmConfigChInternoControl
             ' Trim removes the display prefix. CChar then keeps only the first character of the
             ' comparison text.
             cnf_con.type_cmp1 = CChar(Trim(cboCom3.Text))
-            ' CSng throws on empty or non-numeric text, which stops the save before anything is
-            ' written to the device.
+            ' CSng throws on an empty string or a lone minus sign. Both are allowed while typing, so
+            ' they are stored as 0.
+            If txtCom3.Text = "" Or txtCom3.Text = "-" Then txtCom3.Text = 0
             cnf_con.value_ref1 = CSng(txtCom3.Text)
 
         ElseIf c = 4 Then
 
             cnf_con.ch_ref2 = btnCanal4.Tag
             cnf_con.type_cmp2 = CChar(Trim(cboCom4.Text))
+            If txtCom4.Text = "" Or txtCom4.Text = "-" Then txtCom4.Text = 0
             cnf_con.value_ref2 = CSng(txtCom4.Text)
 
         ElseIf c = 5 Then
 
             cnf_con.ch_ref3 = btnCanal5.Tag
             cnf_con.type_cmp3 = CChar(Trim(cboCom5.Text))
+            If txtCom5.Text = "" Or txtCom5.Text = "-" Then txtCom5.Text = 0
             cnf_con.value_ref3 = CSng(txtCom5.Text)
 
         End If

@@ -180,11 +180,30 @@ Public Class ConfigScreensBTests
                    Dim p = F.frmConfigChInternoControl
                    p.btnHabilitar.PerformClick()
                    p.txtNombre1.Text = "Ctrl"
+                   p.txtCom3.Text = ""
                    Ui.Respuesta = DialogResult.Yes
                    p.Close()
                    Assert.False(p.Visible)
                    Assert.Equal("Ctrl", Canal("S12").name)
+                   Dim cnf As New CHSpecial
+                   ConfigInternas.taldavo.GetConfigCH("S12", cnf)
+                   Assert.Equal(0.0F, cnf.value_ref1)
                    NuevoPregunta(m)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PanelControl_NombreRepetidoGuardaCanalApagado()
+        Ui.Run(Sub()
+                   m.menuPanelControl.PerformClick()
+                   Dim p = F.frmConfigChInternoControl
+                   p.btnHabilitar.PerformClick()
+                   p.txtNombre0.Text = "Uno"
+                   p.txtNombre1.Text = "Dos"
+                   p.btnAceptar.PerformClick()
+                   p.txtNombre1.Text = "Uno"
+                   p.btnAceptar.PerformClick()
+                   Assert.Equal(0, CInt(Canal("S12").status))
                End Sub)
     End Sub
 
