@@ -148,8 +148,8 @@ Public Class frmConfigSalidasPWM
         config.polarity = cboPolaridad.Items(cboPolaridad.SelectedIndex).ItemData
         ' Items were added with three leading spaces, so they are trimmed before storing.
         config.type_comp = Trim(cboCom.Text)
-        ' A lone comma holds no digits, so it is stored as 0, the same as an empty box.
-        If txtCom.Text = "" Or txtCom.Text = "," Then
+        ' A lone comma or minus sign holds no digits, so it is stored as 0, the same as an empty box.
+        If txtCom.Text = "" Or txtCom.Text = "," Or txtCom.Text = "-" Then
             config.value_in = 0
         Else
             config.value_in = txtCom.Text
@@ -185,7 +185,7 @@ Public Class frmConfigSalidasPWM
         If nombreRechazado Or btnAct.Tag = "" Or txtNombre.Text = "" Or txtDiv.Text = "" Or txtFre.Text = "" Then
             var = True
         End If
-        If txtDiv.Text <> "" Then
+        If txtDiv.Text <> "" And txtDiv.Text <> "-" Then
             If CInt(txtDiv.Text) = 0 Then
                 txtDiv.ForeColor = Color.Red
                 var = True
@@ -253,12 +253,12 @@ Public Class frmConfigSalidasPWM
     End Sub
 
     Private Sub txtSum_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSum.LostFocus
-        If txtSum.Text = "" Then txtSum.Text = 0 : Exit Sub
+        If txtSum.Text = "" Or txtSum.Text = "-" Then txtSum.Text = 0 : Exit Sub
         If CInt(txtSum.Text) > 32767 Then txtSum.Text = 32767 : Exit Sub
     End Sub
 
     Private Sub txtDiv_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDiv.LostFocus
-        If txtDiv.Text = "" Then txtDiv.Text = 0 : Exit Sub
+        If txtDiv.Text = "" Or txtDiv.Text = "-" Then txtDiv.Text = 0 : Exit Sub
         If CInt(txtDiv.Text) > 32767 Then txtDiv.Text = 32767 : Exit Sub
     End Sub
 

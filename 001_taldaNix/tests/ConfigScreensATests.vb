@@ -59,6 +59,27 @@ Public Class ConfigScreensATests
     End Sub
 
     <Fact>
+    Public Sub Entradas_SalidaPwmSignoMenosSoloVale0()
+        Ui.Run(Sub()
+                   m.menuEntradas.PerformClick()
+                   F.frmListaEntradasSalidas.tsbSalidasPWM.PerformClick()
+                   Clic(F.frmListaEntradasSalidas.dgvSalidasPWM, 0)
+                   Dim p = F.frmConfigSalidasPWM
+                   Dim salir = GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                   p.txtDiv.Text = "-"
+                   salir.Invoke(p.txtDiv, {EventArgs.Empty})
+                   p.txtSum.Text = "-"
+                   salir.Invoke(p.txtSum, {EventArgs.Empty})
+                   Assert.Equal({"0", "0"}, {p.txtDiv.Text, p.txtSum.Text})
+                   p.txtCom.Text = "-"
+                   p.btnAceptar.PerformClick()
+                   Dim cnf As New CHOutPWM
+                   ConfigInternas.taldavo.GetConfigCH(p.lblId.Text, cnf)
+                   Assert.Equal(0.0F, cnf.value_in)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Entradas_NombreRepetidoSeRechaza()
         Ui.Run(Sub()
                    m.menuEntradas.PerformClick()
