@@ -344,7 +344,8 @@ Public Class frmCalendario
             gridListDate.Rows.Item(gridListDate.CurrentCell.RowIndex).Cells("colDateAction").Value = btnSelec.Text
             gridListDate.Rows.Item(gridListDate.CurrentCell.RowIndex).Cells(4).Value = btnSelec.Tag
 
-            If Not chkTiempo.Checked Then gridListDate.Rows.Item(gridListDate.CurrentCell.RowIndex).Cells("colDateTime").Value = mtxtTimeCalendar.Text
+            If Not chkTiempo.Checked Then gridListDate.Rows.Item(gridListDate.CurrentCell.RowIndex).Cells("colDateTime").Value = mtxtTimeCalendar.Text Else gridListDate.Rows.Item(gridListDate.CurrentCell.RowIndex).Cells("colDateTime").Value = " "
+            SortListDate()
 
         End If
         btnAgregar.Tag = 0

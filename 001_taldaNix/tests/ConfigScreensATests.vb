@@ -255,6 +255,18 @@ Public Class ConfigScreensATests
                    Assert.Equal("Feriados", Nombre(c.lblId.Text))
                    Assert.Equal(1, cal.n_date)
                    Assert.Equal(c.mCalendarDate.SelectionStart.Date, cal.dias(0).fecha.Date)
+                   ' the row modified to the next day, with no time
+                   Clic(c.gridListDate, 0)
+                   c.btnModificar.PerformClick()
+                   Dim nueva = c.mCalendarDate.SelectionStart.Date.AddDays(1)
+                   c.mCalendarDate.SetDate(nueva)
+                   c.chkTiempo.Checked = True
+                   c.btnAgregar.PerformClick()
+                   c.btnAceptar.PerformClick()
+                   cal = New CHCalendar
+                   ConfigInternas.taldavo.GetConfigCH(c.lblId.Text, cal)
+                   Assert.Equal(nueva, cal.dias(0).fecha.Date)
+                   Assert.Equal(65535US, cal.dias(0).time)
                End Sub)
     End Sub
 
