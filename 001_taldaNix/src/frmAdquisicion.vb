@@ -505,6 +505,10 @@ Public Class frmAdquisicion
         If Not acceso() Then Exit Sub
 
         Dim descarga As fileDownload = New fileDownload
+        ' A run starts at the first selected row, as a download.
+        nro = 0
+        ultimo = False
+        eliminar = False
         descarga.name = gridListFile.SelectedRows(nro).Cells("colName").Value
         descarga.path = path_save
 
@@ -603,6 +607,10 @@ Public Class frmAdquisicion
                 End If
             Next
 
+            ' A run starts at the first selected row, as a delete.
+            nro = 0
+            ultimo = False
+            eliminar = True
             taldavo.ProcessCmd(CmdRxCodes.DELETE_MULTIPLE_FILES, archivos)
 
             Me.lblEstado.Text = frmMDIGeneral.tsslgral.Text
