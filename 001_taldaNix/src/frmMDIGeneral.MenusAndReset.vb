@@ -377,6 +377,16 @@ Partial Public Class frmMDIGeneral
 
             frmLogin.ShowDialog(Me)
 
+            ' A channel reset stopped by a denied access goes on from the refused channel once the
+            ' user logs in. A cancelled login drops it, so the next reset starts with a new list.
+            If reset_canal IsNot Nothing And Not Timer2.Enabled Then
+                If frmLogin.DialogResult = Windows.Forms.DialogResult.OK Then
+                    Timer2.Enabled = True
+                Else
+                    reset_canal = Nothing
+                    reset_i = 0
+                End If
+            End If
 
             If frmScoring.Visible Then
                 frmScoring.resett()
