@@ -428,7 +428,7 @@ Public Class frmGenSegnal
                     Try
                         For i = punto_ant_x To xx1
                             list1(Int(i / cnf.period)).Y = b
-                            cnf.points(i / cnf.period) = Int(b / limite_Escala_Min)
+                            cnf.points(Int(i / cnf.period)) = Int(b / limite_Escala_Min)
                             If u Then
                                 b = b + s
                             Else

@@ -125,6 +125,21 @@ Public Class UnitJobsCTests
                    g.txtcic.Text = "9"
                    g.btnImportar.PerformClick()
                    Assert.Equal("7", g.txtcic.Text)
+                   ' Free hand at a 2 ms period: what is saved is what the chart shows.
+                   Dim pane = g.zgc.GraphPane
+                   Dim raton = Sub(ev As String, x As Double, y As Double)
+                                   Dim pt = pane.GeneralTransform(x, y, ZedGraph.CoordType.AxisXYScale)
+                                   GetType(Control).GetMethod(ev, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.zgc, {New MouseEventArgs(MouseButtons.Left, 1, CInt(pt.X), CInt(pt.Y), 0)})
+                               End Sub
+                   g.txtPeriodo.Text = "2"
+                   GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.txtPeriodo, {New KeyPressEventArgs(ChrW(13))})
+                   raton("OnMouseDown", 100, 1000)
+                   raton("OnMouseMove", 140, 9000)
+                   raton("OnMouseUp", 140, 9000)
+                   Dim cnf As New valbezaGenSignal.GenSignalCnf
+                   ConfigInternas.taldavo.GetConfigGSignal(cnf)
+                   Dim curva = pane.CurveList(1).Points
+                   Assert.Equal(Enumerable.Range(0, 200).Select(Function(k) CInt(Int(curva(k).Y))), Enumerable.Range(0, 200).Select(Function(k) CInt(cnf.points(k))))
                End Sub)
     End Sub
 
