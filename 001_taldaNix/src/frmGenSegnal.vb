@@ -714,7 +714,7 @@ Public Class frmGenSegnal
                     cicloOnda.Add(i, yy + punto_ant_y / limite_Escala_Min)
                 Next i
                 If tipo = g_semi_onda Then
-                    cicloOnda.Add(punto_ant_x + cic_a_dibujar + 2, punto_ant_y * limite_Escala_Min)
+                    cicloOnda.Add(punto_ant_x + cic_a_dibujar + 2, punto_ant_y / limite_Escala_Min)
                 End If
                 ' The shape in cicloOnda is repeated every cic_a_dibujar ms (doubled for the arch) and
                 ' shifted up by the bottom of the rectangle.
