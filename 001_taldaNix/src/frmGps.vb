@@ -131,6 +131,8 @@ Public Class frmGps
             Dim config As valbezaBConfig.CHRS232_Master = .config
 
             txtNombre0.Text = chInfo.name
+            ' A stored name is not checked while the form is read-only, so an earlier rejection is cleared.
+            nombreRechazado(0) = False
 
             Dim i As Integer
 
@@ -151,6 +153,7 @@ Public Class frmGps
         taldavo.GetConfigCH(canalNom(1), CH)
         With CH
             txtNombre1.Text = chInfo.name
+            nombreRechazado(1) = False
             modUnidad.uniLst(chInfo.unidad, btnUnidad1)
             txtCom0.Text = CH.value_ref1
             txtCom1.Text = CH.value_ref2
@@ -421,7 +424,7 @@ Public Class frmGps
         Select Case tipo
             Case 0
                 If nombreRechazado(tipo) Then
-                    nombreRechazado(tipo) = ConfigInternas.btnEstado(btnEstado0, False, False)
+                    estado(tipo) = ConfigInternas.btnEstado(btnEstado0, False, False)
                     Return False
                 Else
                     If autoHab(0) Then
@@ -434,7 +437,7 @@ Public Class frmGps
 
             Case 1
                 If nombreRechazado(tipo) Then
-                    nombreRechazado(tipo) = ConfigInternas.btnEstado(btnEstado1, False, False)
+                    estado(tipo) = ConfigInternas.btnEstado(btnEstado1, False, False)
                     Return False
                 Else
                     If autoHab(1) Then

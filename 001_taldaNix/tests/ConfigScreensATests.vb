@@ -156,6 +156,10 @@ Public Class ConfigScreensATests
                    m.menuAbrir.PerformClick()
                    ConfigInternas.taldavo.GetConfigCH("S01", sp)
                    Assert.Equal({-34.6F, -58.4F}, {sp.value_ref1, sp.value_ref2})
+                   ' a cleared name is refused, and the saved one stays
+                   g.txtNombre0.Text = ""
+                   g.btnAceptar.PerformClick()
+                   Assert.Equal("Receptor", Nombre("R00"))
                End Sub)
     End Sub
 
