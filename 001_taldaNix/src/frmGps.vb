@@ -325,8 +325,9 @@ Public Class frmGps
                         .value_ref1 = txtCom0.Text
                         .value_ref2 = txtCom1.Text
                         ' This is the save side of the radius and heading packing. "12" and "90"
-                        ' give 12 * 1000 + 90 = 12090. LoadCh splits the value again the same way.
-                        .value_ref3 = Convert.ToSingle(txtCom2.Text)
+                        ' give 12 * 1000 + 90 = 12090. LoadCh splits the value again the same way,
+                        ' so the radius is packed in whole metres: "12,57" is kept as 12.
+                        .value_ref3 = Int(Convert.ToSingle(txtCom2.Text))
 
                         .value_ref3 = .value_ref3 * 1000
 

@@ -156,6 +156,12 @@ Public Class ConfigScreensATests
                    m.menuAbrir.PerformClick()
                    ConfigInternas.taldavo.GetConfigCH("S01", sp)
                    Assert.Equal({-34.6F, -58.4F}, {sp.value_ref1, sp.value_ref2})
+                   ' a radius with decimals is kept in whole metres, and the heading comes back
+                   g.txtCom2.Text = "12,57"
+                   g.btnAceptar.PerformClick()
+                   g.btnHabilitar.PerformClick()
+                   g.btnHabilitar.PerformClick()
+                   Assert.Equal({"12,00", "90,0"}, {g.txtCom2.Text, g.txtOrient.Text})
                    ' a cleared name is refused, and the saved one stays
                    g.txtNombre0.Text = ""
                    g.btnAceptar.PerformClick()
