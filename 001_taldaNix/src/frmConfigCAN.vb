@@ -180,6 +180,7 @@ Public Class frmConfigCAN
         CHCANBus_SubCH_CC.align = GcnfCAN.align
         CHCANBus_SubCH_CC.cant_list = GcnfCAN.cant_list
         CHCANBus_SubCH_CC.device = GcnfCAN.device
+        CHCANBus_SubCH_CC.mask = GcnfCAN.mask
         CHCANBus_SubCH_CC.modo = GcnfCAN.modo
         CHCANBus_SubCH_CC.timeout = GcnfCAN.timeout
         CHCANBus_SubCH_CC.tx_rate = GcnfCAN.tx_rate
@@ -266,7 +267,7 @@ Public Class frmConfigCAN
         If Not GSC Is Nothing Then
 
             ' Copies every group and sub-channel into the Cancel snapshot, reading each
-            ' sub-channel's name and status from the device.
+            ' sub-channel's name, unit and status from the device.
             ReDim CHCANBus_SubCHList_CC(GSC.Length - 1)
             For i As Integer = 0 To GSC.Length - 1
                 dgvCompuestos.Rows.Add("Grupo " & i, GSC(i).offset, GSC(i).sub_id, UCase(Convert.ToString(GSC(i).mask, 16)))
@@ -280,7 +281,7 @@ Public Class frmConfigCAN
                     taldavo.GetInfoCH(GSC(i).lst_ch(j).ch_in, infoSubCH)
                     ch_list(j).nom = infoSubCH.name
                     ch_list(j).est = infoSubCH.status
-                    ch_list(j).uni = info.unidad
+                    ch_list(j).uni = infoSubCH.unidad
                     ch_list(j).adder = GSC(i).lst_ch(j).adder
                     ch_list(j).ch_in = GSC(i).lst_ch(j).ch_in
                     ch_list(j).divisor = GSC(i).lst_ch(j).divisor
@@ -361,6 +362,7 @@ Public Class frmConfigCAN
         CHCANBus_SubCH_CC.align = GcnfCAN.align
         CHCANBus_SubCH_CC.cant_list = GcnfCAN.cant_list
         CHCANBus_SubCH_CC.device = GcnfCAN.device
+        CHCANBus_SubCH_CC.mask = GcnfCAN.mask
         CHCANBus_SubCH_CC.modo = GcnfCAN.modo
         CHCANBus_SubCH_CC.timeout = GcnfCAN.timeout
         CHCANBus_SubCH_CC.tx_rate = GcnfCAN.tx_rate
@@ -382,7 +384,7 @@ Public Class frmConfigCAN
                     taldavo.GetInfoCH(GSC(i).lst_ch(j).ch_in, infoSubCHSub)
                     ch_list(j).nom = infoSubCHSub.name
                     ch_list(j).est = infoSubCHSub.status
-                    ch_list(j).uni = infoSubCH.unidad
+                    ch_list(j).uni = infoSubCHSub.unidad
                     ch_list(j).adder = GSC(i).lst_ch(j).adder
                     ch_list(j).ch_in = GSC(i).lst_ch(j).ch_in
                     ch_list(j).divisor = GSC(i).lst_ch(j).divisor
@@ -865,7 +867,7 @@ Public Class frmConfigCAN
             txtMas.Text = 0
         End If
         ' The mask is read as hex, so "FF" is 255; anything above 65535 is stored as 65535.
-        Dim masc As Integer = Convert.ToUInt32(txtMas.Text, 16)
+        Dim masc As Int64 = Convert.ToUInt32(txtMas.Text, 16)
         If masc > 65535 Then masc = 65535
         GSC(nCanal).lst_ch(fila).mask = masc
         If txtMul.Text = "" Or txtMul.Text = "-" Then
@@ -1353,10 +1355,10 @@ Public Class frmConfigCAN
         End If
     End Sub
     ''' <summary>
-    ''' The divisor stays within ±32767 and never becomes zero; empty or 0 becomes 1.
+    ''' The divisor stays within ±32767 and never becomes zero; empty, 0 or a lone "-" becomes 1.
     ''' </summary>
     Private Sub txtDiv_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDiv.Validating
-        If sender.Text = "" Or sender.Text = "0" Then
+        If sender.Text = "" Or sender.Text = "0" Or sender.Text = "-" Then
             sender.Text = 1
         ElseIf CInt(sender.Text) > 32767 Then
             sender.Text = 32767
@@ -1366,7 +1368,7 @@ Public Class frmConfigCAN
     End Sub
 
     Private Sub txtSum_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSum.Validating
-        If sender.Text = "" Then
+        If sender.Text = "" Or sender.Text = "-" Then
             sender.Text = 0
         ElseIf CInt(sender.Text) > 32767 Then
             sender.Text = 32767

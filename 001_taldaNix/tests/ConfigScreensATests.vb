@@ -218,6 +218,50 @@ Public Class ConfigScreensATests
     End Sub
 
     <Fact>
+    Public Sub Can_CancelarVuelveALoGuardado()
+        Ui.Run(Sub()
+                   m.menuCANBus.PerformClick()
+                   Dim l = F.frmListaCAN
+                   Dim e = F.frmConfigCAN
+                   Dim id = CStr(l.dgvCan(0, 0).Value)
+                   ' the main mask, which the editor does not show, is kept by Cancel
+                   Dim c As New CHCANBus
+                   ConfigInternas.taldavo.GetConfigCH(id, c)
+                   Dim mascara = CType(c.config, CHCANBus_SubCH).mask
+                   Clic(l.dgvCan, 0)
+                   e.btnCancel.PerformClick()
+                   ConfigInternas.taldavo.GetConfigCH(id, c)
+                   Assert.Equal(mascara, CType(c.config, CHCANBus_SubCH).mask)
+                   ' a new sub-channel whose emptied mask box is filled with ones, and whose
+                   ' divisor and adder are left holding only a minus sign
+                   e.btnAgregar.PerformClick()
+                   For Each t In {e.txtMas, e.txtDiv, e.txtSum}
+                       t.Text = If(t Is e.txtMas, "", "-")
+                       GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t, {New ComponentModel.CancelEventArgs})
+                   Next
+                   Ui.AntesDeCerrar = Sub(d As Form)
+                                          If d Is F.frmUnidad Then
+                                              F.frmUnidad.lstunidad.SelectedIndex = F.frmUnidad.lstunidad.Items.Count - 1
+                                              F.frmUnidad.btnAceptar.PerformClick()
+                                          End If
+                                      End Sub
+                   e.btnUnidad1.PerformClick()
+                   e.btnMod.PerformClick()
+                   e.btnAceptar.PerformClick()
+                   Dim subId = e.lblid1.Text
+                   Dim unidad = ConfigScreensBTests.Canal(subId).unidad
+                   Assert.NotEqual(ConfigScreensBTests.Canal(id).unidad, unidad)
+                   ' Cancel after the save, and again after the reload it makes
+                   e.btnCancel.PerformClick()
+                   e.btnCancel.PerformClick()
+                   ConfigInternas.taldavo.GetConfigCH(id, c)
+                   Dim sc = CType(c.config, CHCANBus_SubCH).ch_list(0).lst_ch(0)
+                   Assert.Equal({&HFFFF, 1, 0}, {CInt(sc.mask), CInt(sc.divisor), CInt(sc.adder)})
+                   Assert.Equal(unidad, ConfigScreensBTests.Canal(subId).unidad)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Alarmas_GuardadaSeVeEnListaYVuelveDelCca()
         Ui.Run(Sub()
                    m.menuAlarmas.PerformClick()
