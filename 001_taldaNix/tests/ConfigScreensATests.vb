@@ -262,6 +262,33 @@ Public Class ConfigScreensATests
     End Sub
 
     <Fact>
+    Public Sub Can_MaestroConNombreRepetidoSigueAbierto()
+        Ui.Run(Sub()
+                   m.menuCANBus.PerformClick()
+                   ConfigInternas.taldavo.SetNameCH("C01", "Motor")
+                   Dim d = F.frmConfigMasterCAN
+                   Dim pulsado As Boolean = False
+                   Dim enAviso As DialogResult = DialogResult.Abort
+                   ' the dialog is kept open until Guardar is clicked from the message loop, as a user does
+                   Ui.AntesDeCerrar = Sub(f As Form)
+                                          Ui.Respuesta = If(f Is d AndAlso Not pulsado, DialogResult.None, DialogResult.OK)
+                                          If f IsNot d Then Exit Sub
+                                          If Not pulsado Then
+                                              pulsado = True
+                                              d.txtNombre.Text = "Motor"
+                                              d.BeginInvoke(New Action(AddressOf d.btnAceptar.PerformClick))
+                                          ElseIf enAviso = DialogResult.Abort Then
+                                              ' the dialog as it stands while the warning is shown
+                                              enAviso = d.DialogResult
+                                          End If
+                                      End Sub
+                   F.frmListaCAN.btnConfigMaster.PerformClick()
+                   Assert.Contains(Ui.Vistos, Function(v) v.Contains("El nombre del canal ya existe."))
+                   Assert.Equal(DialogResult.None, enAviso)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Alarmas_GuardadaSeVeEnListaYVuelveDelCca()
         Ui.Run(Sub()
                    m.menuAlarmas.PerformClick()
