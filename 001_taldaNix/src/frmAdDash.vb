@@ -252,20 +252,25 @@ Public Class frmAdDash
         'Lambda
         '--------------------
         send(24) = &H4S
+        ' A box left empty, or holding only a minus sign, is sent as 0.
         'Low
+        If Me.txtLow.Text = "" Or Me.txtLow.Text = "-" Then Me.txtLow.Text = 0
         cnv = BitConverter.GetBytes(System.Convert.ToInt16(System.Convert.ToDouble(Me.txtLow.Text) * 1000))
         send(26) = cnv(0)
         send(27) = cnv(1)
         'Central
+        If Me.txtCentral.Text = "" Or Me.txtCentral.Text = "-" Then Me.txtCentral.Text = 0
         cnv = BitConverter.GetBytes(System.Convert.ToInt16(System.Convert.ToDouble(Me.txtCentral.Text) * 1000))
         send(28) = cnv(0)
         send(29) = cnv(1)
         'High
+        If Me.txtHigh.Text = "" Or Me.txtHigh.Text = "-" Then Me.txtHigh.Text = 0
         cnv = BitConverter.GetBytes(System.Convert.ToInt16(System.Convert.ToDouble(Me.txtHigh.Text) * 1000))
         send(30) = cnv(0)
         send(31) = cnv(1)
         '-------------------- Tolerance
         send(32) = &H5S
+        If Me.txtTolerance.Text = "" Or Me.txtTolerance.Text = "-" Then Me.txtTolerance.Text = 0
         cnv = BitConverter.GetBytes(System.Convert.ToInt16(System.Convert.ToDouble(Me.txtTolerance.Text) * 1000))
         send(34) = cnv(0)
         send(35) = cnv(1)

@@ -143,4 +143,18 @@ Public Class UnitJobsBTests
                End Sub)
         Assert.True(Esperar(Function() Valor(id) = 0))
     End Sub
+
+    ''' <summary>AdDash: its settings are sent with a lambda box left empty and the tolerance holding only a minus sign.</summary>
+    <Fact>
+    Public Sub AdDash_envia_con_una_casilla_vacia()
+        Ui.Run(Sub()
+                   Dim d = taldaNix.My.MyProject.Forms.frmAdDash
+                   d.Show()
+                   d.txtLow.Text = ""
+                   d.txtTolerance.Text = "-"
+                   d.btnConfig.PerformClick()
+                   Assert.Equal({"0", "0"}, {d.txtLow.Text, d.txtTolerance.Text})
+                   d.Close()
+               End Sub)
+    End Sub
 End Class
