@@ -322,7 +322,9 @@ Module ConfigStatus
 
             Select Case TAR_File_Save
                 Case File_Save '1
-                    .tsslgral.Text = texto(15, 38)
+                    If param.status = talraRia.ProcCodes.OK Then
+                        .tsslgral.Text = texto(15, 38)
+                    End If
                     flag = False
                 Case File_Save_Abrir_41, File_Save_Abrir_42     '2,3
                     If TAR_File_Save = File_Save_Abrir_41 Then
@@ -363,10 +365,13 @@ Module ConfigStatus
                 .actConfig()
             End If
 
-            ' These four steps run for every task and every status. faltaGuardar is cleared and
-            ' the title is rebuilt even when param.status is not valbezaOK.
-            .Text = frmMDIGeneral.Titulo & taldavo.name_config_full
-            faltaGuardar = False
+            ' The title is rebuilt and faltaGuardar cleared only when the task ended OK, so a
+            ' failed save keeps its title and its unsaved changes. The other two steps run for
+            ' every task and every status.
+            If param.status = talraRia.ProcCodes.OK Then
+                .Text = frmMDIGeneral.Titulo & taldavo.name_config_full
+                faltaGuardar = False
+            End If
             frms_cant_open = 0
             paramStatus(param)
 

@@ -86,6 +86,28 @@ Public Class MenuTests
                End Sub)
     End Sub
 
+    ''' <summary>A save that fails is not shown as done and keeps the changes marked as unsaved, so New still asks about them.</summary>
+    <Fact>
+    Public Sub Guardar_fallido_deja_los_cambios_sin_guardar()
+        Dim carpeta = Path.Combine(Ui.Carpeta, "quitada")
+        Directory.CreateDirectory(carpeta)
+        Ui.Run(Sub()
+                   Ui.Archivo = Path.Combine(carpeta, "quitada.c5n")
+                   m.GuardarComoToolStripMenuItem.PerformClick()
+                   ' the file's folder is removed, then a screen's changes are saved to it
+                   Directory.Delete(carpeta, True)
+                   faltaGuardar = True
+                   m.menuGuardar.PerformClick()
+                   Assert.NotEqual(texto(15, 38), m.tsslgral.Text)
+                   ' and saved as a file in that missing folder
+                   m.GuardarComoToolStripMenuItem.PerformClick()
+                   Assert.False(File.Exists(Ui.Archivo))
+                   Assert.Equal(m.Titulo, m.Text)
+                   Ui.Archivo = Nothing
+                   ConfigScreensBTests.NuevoPregunta(m)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub Cada_pantalla_se_abre_desde_su_menu()
         Ui.Run(Sub()
