@@ -372,6 +372,8 @@ Public Class frmConfigContadores
             Me.maskMilseg.Focus()
             Exit Sub
         End If
+        ' Only a condition written into an empty cell adds to the count; editing one does not.
+        Dim nueva As Boolean = Me.dgvContadores(cc, rr).Value = ""
         ope(rr)(cc / 2).ch_oper_1 = btnCanal1.Tag
         ope(rr)(cc / 2).time = textoTOnro(Me.maskMilseg.Text, True)
         ' Combo items are padded with spaces, and type_comp holds the single operator character.
@@ -390,7 +392,7 @@ Public Class frmConfigContadores
             ope(rr)(cc / 2).value_2 = CSng(Me.txtValor.Text)
             Me.dgvContadores(cc, rr).Value = Me.btnCanal1.Text.Substring(0, InStr(Me.btnCanal1.Text, "(") - 1) & Me.cboRelacion.Text & "  " & Me.txtValor.Text & "  " & frmConfigEventos.tie_completo(Me.maskMilseg.Text) & "00 ms"
         End If
-        cantCondiciones += 1
+        If nueva Then cantCondiciones += 1
         Habilitar()
         btnCanal1.Text = "" : btnCanal2.Text = ""
         btnCanal1.Tag = "" : btnCanal2.Tag = ""
@@ -445,6 +447,7 @@ Public Class frmConfigContadores
             canalLoad(btnCanal1, ope(rr)(cc / 2).ch_oper_1)
             If ope(rr)(cc / 2).ch_oper_2 = "" Then
                 ope(rr)(cc / 2).ch_oper_2 = ""
+                btnCanal2.Text = "" : btnCanal2.Tag = ""
                 txtValor.Text = CStr(ope(rr)(cc / 2).value_2)
             Else
                 canalLoad(btnCanal2, ope(rr)(cc / 2).ch_oper_2)

@@ -61,6 +61,25 @@ Public Class ConfigScreensBTests
                    F.frmConfigContadores.btnAgregar.PerformClick()
                    Assert.Contains(Ui.Vistos, Function(v) v.EndsWith(ConfigInternas.texto(6, 3, False)))
                    Assert.Equal("", F.frmConfigContadores.dgvContadores(0, 0).Value)
+                   ' A channel-to-channel condition in cell 0 and a fixed-value one in cell 2.
+                   Dim c = F.frmConfigContadores, g = c.dgvContadores, elegir = 0
+                   Ui.AntesDeCerrar = Sub(d)
+                                          If d Is F.frmCanales Then F.frmCanales.lstCanal.SelectedIndex = elegir : F.frmCanales.btnAceptar.PerformClick()
+                                      End Sub
+                   c.txtNombre.Text = "Cuenta1"
+                   c.cboRelacion.SelectedIndex = 0
+                   Clic(g, 0, 0) : c.btnCanal1.PerformClick() : elegir = 1 : c.btnCanal2.PerformClick() : c.btnAgregar.PerformClick()
+                   Clic(g, 2, 0) : c.btnCanal1.PerformClick() : c.txtValor.Text = "5" : c.btnAgregar.PerformClick()
+                   ' Clicking the fixed-value cell after the two-channel one leaves no second channel.
+                   Clic(g, 0, 0) : Clic(g, 2, 0)
+                   Assert.Equal("", c.btnCanal2.Tag)
+                   ' Saving it again does not count it twice: with both deleted the channel can't be enabled.
+                   c.btnAgregar.PerformClick()
+                   Ui.Respuesta = DialogResult.Yes
+                   c.btnDel.PerformClick() : Clic(g, 0, 0) : c.btnDel.PerformClick()
+                   Assert.False(c.chkHabilitado.Enabled)
+                   ' Cancel drops the edits, so closing the window asks nothing more.
+                   c.btnCancel.PerformClick()
                End Sub)
     End Sub
 
