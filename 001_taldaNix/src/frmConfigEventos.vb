@@ -405,7 +405,9 @@ Public Class frmConfigEventos
 
                     ope(rr)(CInt(cc / 2)).value_2 = 0
                     Dim col As Integer = Int(cc + 1)
-                    dgvEventos.Item(col, rr).Value = ""
+                    ' Only math mode has an operator cell right of each condition; plain mode shows
+                    ' a fixed AND there, and no column after the last condition.
+                    If type_m Then dgvEventos.Item(col, rr).Value = ""
                     If dgvEventos.CurrentCell.Value <> "" Then
                         cantCondiciones -= 1
                     End If
@@ -475,6 +477,8 @@ Public Class frmConfigEventos
 
         End If
 
+        ' Only a condition written into an empty cell adds to the count; editing one does not.
+        Dim nueva As Boolean = dgvEventos.Item(cc, rr).Value = ""
         ' cc / 2 gives the condition index: columns 0, 2, 4 give 0, 1, 2.
         ope(rr)(CInt(cc / 2)).ch_oper_1 = btnCanal1.Tag
         ope(rr)(CInt(cc / 2)).time = frmConfigContadores.textoTOnro(maskMilseg.Text, True)
@@ -545,7 +549,7 @@ Public Class frmConfigEventos
 
         ' This counts toward cantCondiciones, which Habilitar needs above zero before the channel can be
         ' enabled.
-        cantCondiciones += 1
+        If nueva Then cantCondiciones += 1
 
         Habilitar()
         btnCanal1.Text = ""

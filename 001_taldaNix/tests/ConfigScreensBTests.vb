@@ -91,6 +91,10 @@ Public Class ConfigScreensBTests
                    Clic(g, 2, 0)
                    F.frmConfigEventos.txtNombre.Text = "Evento1"
                    Ui.Respuesta = DialogResult.Yes
+                   ' Deleting a condition keeps the AND beside it, also in the last column.
+                   Clic(F.frmConfigEventos.dgvEventos, 0, 0) : F.frmConfigEventos.btnDel.PerformClick()
+                   Clic(F.frmConfigEventos.dgvEventos, 4, 0) : F.frmConfigEventos.btnDel.PerformClick()
+                   Assert.Equal("AND", F.frmConfigEventos.dgvEventos(1, 0).Value)
                    F.frmConfigEventos.btnCerrar.PerformClick()
                    Assert.Contains(Ui.Vistos, Function(v) v.Contains(ConfigInternas.frms_name("frmConfigEventos")))
                    Assert.False(F.frmConfigEventos.Visible)
