@@ -407,7 +407,9 @@ Public Class frmConfigEventosAva
         ope(rr)(cc / 2).value_2 = 0
         Dim ee As Int32 = Int(cc + 1)
 
-        dgvEventos.Item(ee, rr).Value = ""
+        ' Only math mode has an operator cell right of each condition; logic mode shows a fixed
+        ' AND there, and no column after the last condition.
+        If type_m Then dgvEventos.Item(ee, rr).Value = ""
         ' Decrement only when the cell had content, and before it is cleared below.
         If dgvEventos.CurrentCell.Value <> "" Then cantCondiciones -= 1
 
@@ -482,6 +484,8 @@ Public Class frmConfigEventosAva
 
         End If
 
+        ' Only a condition written into an empty cell adds to the count; editing one does not.
+        Dim nueva As Boolean = dgvEventos.Item(cc, rr).Value = ""
         ope(rr)(cc / 2).ch_oper_1 = btnCanal1.Tag
         ope(rr)(cc / 2).time = frmConfigContadores.textoTOnro(maskMilseg.Text, True)
         ope(rr)(cc / 2).type_comp = cboRelacion.Items(cboRelacion.SelectedIndex).ItemData
@@ -538,7 +542,7 @@ Public Class frmConfigEventosAva
         End If
 
         dgvEventos.Item(cc, rr).Value = resp
-        cantCondiciones += 1
+        If nueva Then cantCondiciones += 1
 
         ' Habilitar reads cantCondiciones, so it runs after the increment above.
         Habilitar()

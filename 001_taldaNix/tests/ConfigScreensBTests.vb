@@ -104,7 +104,15 @@ Public Class ConfigScreensBTests
 
     <Fact>
     Public Sub EventosAvanzados_NombreGuardadoSeVeEnLista()
-        Ui.Run(Sub() Renombrar(m.manuEventos, F.frmListaEventosAva.dgvEventosAva, F.frmConfigEventosAva, F.frmConfigEventosAva.txtNombre, F.frmConfigEventosAva.btnAceptar, "Avanzado1"))
+        Ui.Run(Sub()
+                   Renombrar(m.manuEventos, F.frmListaEventosAva.dgvEventosAva, F.frmConfigEventosAva, F.frmConfigEventosAva.txtNombre, F.frmConfigEventosAva.btnAceptar, "Avanzado1")
+                   ' In logic mode deleting a condition keeps the AND beside it, also in the last column.
+                   Ui.Respuesta = DialogResult.Yes
+                   Clic(F.frmConfigEventosAva.dgvEventos, 0, 0) : F.frmConfigEventosAva.btnDel.PerformClick()
+                   Clic(F.frmConfigEventosAva.dgvEventos, 4, 0) : F.frmConfigEventosAva.btnDel.PerformClick()
+                   Assert.Equal("AND", F.frmConfigEventosAva.dgvEventos(1, 0).Value)
+                   F.frmConfigEventosAva.btnCancel.PerformClick()
+               End Sub)
     End Sub
 
     <Fact>
