@@ -1933,8 +1933,8 @@ Module ConfigInternas
     ''' <summary>
     ''' Returns True when the form may close. With changes and frms_resut 1 or less, the user
     ''' chooses: Yes returns the result of Guardar, Cancel returns False, No discards the changes.
-    ''' With frms_resut 2 the form is saved without asking. In that branch, and for higher values,
-    ''' the function ends without Return and yields False.
+    ''' With frms_resut 2 the form is saved without asking and the result of Guardar is returned. For
+    ''' higher values the function ends without Return and yields False.
     ''' </summary>
     Public Function frm_cerrar(ByVal cambio As Boolean, ByVal frm As Object) As Boolean
         If cambio = True Then
@@ -1955,7 +1955,7 @@ Module ConfigInternas
                         Return True
                 End Select
             ElseIf frms_resut = 2 Then 'si solo una pantalla aunque abierta sin guardar, guardo
-                frm.Guardar(False)
+                Return frm.Guardar(False)
             End If
         Else
             Return True
