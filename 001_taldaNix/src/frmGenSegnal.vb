@@ -1028,11 +1028,12 @@ Public Class frmGenSegnal
     End Sub
     'Num de ciclos
     Private Sub txtcic_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtcic.KeyPress, txtPeriodo.KeyPress
-        ' Shared by txtcic and txtPeriodo. On Enter, the cycle length becomes 2048 times the
-        ' value, the change already flagged by TextChanged is saved, and the form reloads.
+        ' Shared by txtcic and txtPeriodo. On Enter in txtPeriodo, the cycle length becomes 2048
+        ' times the period; then the change already flagged by TextChanged is saved, and the form
+        ' reloads.
         If Asc(e.KeyChar) = 13 Then
             If sender.Text.ToString = "" Then sender.Text = 0
-            txtPunAct.Text = 2048 * CSng(sender.text)
+            If sender Is txtPeriodo Then txtPunAct.Text = 2048 * CSng(sender.text)
             guardar()
             Form1_Load(Nothing, Nothing)
         Else
@@ -1115,9 +1116,9 @@ Public Class frmGenSegnal
     Private Sub btnMarcas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMarcas.Click
 
         ' Total rows never exceed limite_X_max. With 2000 rows and 2047 as the limit, only 47 are
-        ' added.
+        ' added, and none once the grid holds that many.
         If grillaMarks.Rows.Count + 50 > limite_X_max Then
-            grillaMarks.Rows.Add(limite_X_max - grillaMarks.Rows.Count)
+            If grillaMarks.Rows.Count < limite_X_max Then grillaMarks.Rows.Add(CInt(limite_X_max - grillaMarks.Rows.Count))
         Else
             grillaMarks.Rows.Add(50)
         End If

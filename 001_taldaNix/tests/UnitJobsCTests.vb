@@ -143,6 +143,32 @@ Public Class UnitJobsCTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Signal generator, offline, with a 60-point cycle: the add-rows button adds blank rows up to 60 and
+    ''' then none, and Enter in the cycles box keeps the cycle's points.
+    ''' </summary>
+    <Fact>
+    Public Sub GenSenal_ciclo_corto_filas_y_ciclos()
+        m = Ui.Run(Function() Ui.Principal(True))
+        Ui.Run(Sub()
+                   m.btnGenSignal.PerformClick()
+                   Dim g = taldaNix.My.MyProject.Forms.frmGenSegnal
+                   Dim enter = Sub(t As TextBox) GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(t, {New KeyPressEventArgs(ChrW(13))})
+                   g.btnLimpiar.PerformClick()
+                   g.txtPunAct.Text = "60"
+                   enter(g.txtPunAct)
+                   g.btnMarcas.PerformClick()
+                   g.btnMarcas.PerformClick()
+                   Assert.Equal(60, g.grillaMarks.Rows.Count)
+                   Assert.All(g.grillaMarks.Rows.Cast(Of DataGridViewRow)(), Sub(f) Assert.Null(f.Cells(0).Value))
+                   g.txtcic.Text = "3"
+                   enter(g.txtcic)
+                   Dim cnf As New valbezaGenSignal.GenSignalCnf
+                   ConfigInternas.taldavo.GetConfigGSignal(cnf)
+                   Assert.Equal({3, 60}, {CInt(cnf.ciclos), CInt(cnf.n_points)})
+               End Sub)
+    End Sub
+
     ''' <summary>Inputs/outputs' Calib, shown only to "super", starts the NG unit's calibration.</summary>
     <Fact>
     Public Sub Calib_de_entradas_para_super()
