@@ -112,7 +112,7 @@ Public Class frmDashboard_Funcion
     End Sub
 
     ''' <summary>
-    ''' Source codes are 0 for none, 5 for the virtual knob, and 1 to 3 for the internal channels.
+    ''' Source codes are 0 (or 4) for none, 5 for the virtual knob, and 1 to 3 for the internal channels.
     ''' Any other code leaves every button unhighlighted and returns before SetConfigCH.
     ''' </summary>
     Private Sub click_origen(ByVal id As Integer)
@@ -144,7 +144,7 @@ Public Class frmDashboard_Funcion
             item_cmb.ForeColor = Color.Black
         Next
 
-        Select Case est_origen
+        Select Case id
             Case 0 : item_cmb = btnNinguno
             Case 5 : item_cmb = btnPotenVirtual
             Case 1 : item_cmb = btnCanalInterno1
@@ -275,7 +275,7 @@ Public Class frmDashboard_Funcion
         lblTRealizado.Text = int_TO_time(CUInt(value * 1000), 1)
 
         'RESTANTE
-        lblTRestante.Text = int_TO_time(CUInt((param_m.duration) - (value * 1000)), 1)
+        lblTRestante.Text = int_TO_time(CUInt(Math.Max(0, (param_m.duration) - (value * 1000))), 1)
 
         taldavo.GetValueCH("H18", value)
 
