@@ -630,7 +630,7 @@ Public Class frmAdquisicion
     ''' <summary>
     ''' Handles one selected row per tick, indexed by nro. Unless seg is True, a tick only clears
     ''' the counters. seg is cleared again before each command, so the next file is sent only once
-    ''' something sets seg back.
+    ''' something sets seg back. A file the unit does not take sets seg back itself and is sent again.
     ''' </summary>
     Private Sub timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timer.Tick
         Dim comando As CmdRxCodes
@@ -668,10 +668,13 @@ Public Class frmAdquisicion
 				Case ProcCodes.WAIT
 				Case ProcCodes.BUSY
                     Arc_Cnt_1.arc_cnt_Ocupado += 1
+                    seg = True
 				Case ProcCodes.ERR
                     Arc_Cnt_1.arc_cnt_Errores += 1
+                    seg = True
 				Case ProcCodes.PROCESSING
                     Arc_Cnt_1.arc_cnt_Reinten += 1
+                    seg = True
 			End Select
 		End If
 
@@ -684,6 +687,8 @@ Public Class frmAdquisicion
             nro += 1
             Exit Sub
         End If
+        ' Below ten, the same file is sent again on the next tick.
+        If seg Then Exit Sub
 
         ' After the last selected row the timer stops and ultimo is set. nro is not advanced past
         ' it.
@@ -699,6 +704,9 @@ Public Class frmAdquisicion
             Arc_Cnt_1.arc_cnt_Reinten = 0
             Exit Sub
         End If
+        Arc_Cnt_1.arc_cnt_Errores = 0
+        Arc_Cnt_1.arc_cnt_Ocupado = 0
+        Arc_Cnt_1.arc_cnt_Reinten = 0
         nro += 1
 
     End Sub
