@@ -188,7 +188,9 @@ Public Class frmCalendario
             int_hora = " "
         ElseIf nro >= 3600 Then
             Dim h As Decimal
-            h = nro / 3600
+            ' Half a second is added so that Int does not drop a second to the rounding of the
+            ' division.
+            h = (nro + 0.5) / 3600
             int_hora = CStr(Int(h))
             h = h - Int(h)
             If int_hora.Length = 1 Then int_hora = "0" & int_hora
@@ -207,7 +209,7 @@ Public Class frmCalendario
             End If
         Else
             Dim h2 As Decimal
-            h2 = nro / 60
+            h2 = (nro + 0.5) / 60
             int_hora = "00"
             If Int(h2) < 10 Then
                 int_hora = int_hora & ":0" & CStr(Int(h2))
@@ -423,8 +425,9 @@ Public Class frmCalendario
         cfgcanal.ch_input = btnCanales.Tag
         cfgcanal.n_date = gridListDate.Rows.Count
         cfgcanal.type_comp = Trim(cboCom.Text)
-        ' An empty field or a lone "," is stored as 0, the same rule txtCom_LostFocus applies.
-        If txtCom.Text = "" Or txtCom.Text = "," Then
+        ' An empty field or a lone "," is stored as 0, the same rule txtCom_LostFocus applies. A lone
+        ' "-" is stored as 0 too.
+        If txtCom.Text = "" Or txtCom.Text = "," Or txtCom.Text = "-" Then
             cfgcanal.value_in = 0
         Else
             cfgcanal.value_in = CSng(txtCom.Text)

@@ -348,6 +348,26 @@ Public Class ConfigScreensATests
                    ConfigInternas.taldavo.GetConfigCH(c.lblId.Text, cal)
                    Assert.Equal(nueva, cal.dias(0).fecha.Date)
                    Assert.Equal(65535US, cal.dias(0).time)
+                   ' a time comes back to the screen as it was saved, to the second
+                   For Each hora As String In {"01:01:01", "00:01:59"}
+                       c = F.frmCalendario
+                       Clic(c.gridListDate, 0)
+                       c.btnModificar.PerformClick()
+                       c.chkTiempo.Checked = False
+                       c.mtxtTimeCalendar.Text = hora
+                       c.btnAgregar.PerformClick()
+                       c.btnAceptar.PerformClick()
+                       c.Close()
+                       m.manuCalendario.PerformClick()
+                       Assert.Equal(hora, F.frmCalendario.gridListDate(3, 0).Value)
+                       F.frmCalendario.btnHabilitar.PerformClick()
+                   Next
+                   ' a comparison value holding only a minus sign is saved as 0
+                   c = F.frmCalendario
+                   c.txtCom.Text = "-"
+                   c.btnAceptar.PerformClick()
+                   ConfigInternas.taldavo.GetConfigCH(c.lblId.Text, cal)
+                   Assert.Equal(0.0F, cal.value_in)
                End Sub)
     End Sub
 
