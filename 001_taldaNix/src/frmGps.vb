@@ -315,12 +315,12 @@ Public Class frmGps
 
                         .ch_id = canalNom(1)
 
-                        ' Empty fields are written back as 0 first. Convert.ToSingle throws on an
-                        ' empty string.
-                        If txtCom0.Text = "" Then txtCom0.Text = 0
-                        If txtCom1.Text = "" Then txtCom1.Text = 0
-                        If txtCom2.Text = "" Then txtCom2.Text = 0
-                        If txtOrient.Text = "" Then txtOrient.Text = 0
+                        ' Empty fields, and fields holding only a minus sign, are written back as 0
+                        ' first. Convert.ToSingle throws on either.
+                        If txtCom0.Text = "" Or txtCom0.Text = "-" Then txtCom0.Text = 0
+                        If txtCom1.Text = "" Or txtCom1.Text = "-" Then txtCom1.Text = 0
+                        If txtCom2.Text = "" Or txtCom2.Text = "-" Then txtCom2.Text = 0
+                        If txtOrient.Text = "" Or txtOrient.Text = "-" Then txtOrient.Text = 0
 
                         .value_ref1 = txtCom0.Text
                         .value_ref2 = txtCom1.Text
@@ -370,7 +370,7 @@ Public Class frmGps
     ''' In read-only mode each key is replaced by ChrW(0) so nothing is typed. Otherwise only
     ''' numeric characters are let through.
     ''' </summary>
-    Private Sub txtCom1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCom0.KeyPress, txtCom1.KeyPress, txtCom2.KeyPress
+    Private Sub txtCom1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtCom0.KeyPress, txtCom1.KeyPress, txtCom2.KeyPress, txtOrient.KeyPress
 
         If Not habili Then e.KeyChar = ChrW(0) : Exit Sub
         e.KeyChar = ConfigInternas.soloNumDecNeg(Asc(e.KeyChar), sender)

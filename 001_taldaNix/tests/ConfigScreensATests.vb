@@ -162,6 +162,16 @@ Public Class ConfigScreensATests
                    g.btnHabilitar.PerformClick()
                    g.btnHabilitar.PerformClick()
                    Assert.Equal({"12,00", "90,0"}, {g.txtCom2.Text, g.txtOrient.Text})
+                   ' a letter typed into the heading is refused, as in the other number boxes
+                   Dim tecla As New KeyPressEventArgs("a"c)
+                   GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g.txtOrient, {tecla})
+                   Assert.Equal(ChrW(0), tecla.KeyChar)
+                   ' a box holding only a minus sign is saved as 0
+                   g.txtCom0.Text = "-"
+                   g.txtOrient.Text = "-"
+                   g.btnAceptar.PerformClick()
+                   ConfigInternas.taldavo.GetConfigCH("S01", sp)
+                   Assert.Equal({0.0F, 12000.0F}, {sp.value_ref1, sp.value_ref3})
                    ' a cleared name is refused, and the saved one stays
                    g.txtNombre0.Text = ""
                    g.btnAceptar.PerformClick()
