@@ -1018,6 +1018,7 @@ Public Class frmConfigCAN
         Else
             If GSC(GSC.Length - 1).lst_ch Is Nothing Then Exit Sub
             ReDim Preserve GSC(GSC.Length)
+            Guardar2()
             dgvCompuestos.Rows.Add("Grupo " & dgvCompuestos.Rows.Count, "0", "0", "0")
             btnAgregar.Enabled = True
             btnQuitar.Enabled = False

@@ -299,6 +299,25 @@ Public Class ConfigScreensATests
     End Sub
 
     <Fact>
+    Public Sub Can_GrupoNuevoSinSubCanalesNoSeGuarda()
+        Ui.Run(Sub()
+                   m.menuCANBus.PerformClick()
+                   Dim e = F.frmConfigCAN
+                   Clic(F.frmListaCAN.dgvCan, 0)
+                   For i As Integer = 0 To e.cboTipo.Items.Count - 1
+                       If e.cboTipo.Items(i).ItemData = 3 Then e.cboTipo.SelectedIndex = i
+                   Next
+                   e.btnAgregar.PerformClick()
+                   ' a second group added with the plus button and left empty
+                   e.btnMas.PerformClick()
+                   e.btnAceptar.PerformClick()
+                   Assert.Contains(Ui.Vistos, Function(v) v.Contains(ConfigInternas.texto(5, 12)))
+                   Assert.True(e.frm_Cambio)
+                   e.btnCancel.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Alarmas_GuardadaSeVeEnListaYVuelveDelCca()
         Ui.Run(Sub()
                    m.menuAlarmas.PerformClick()
