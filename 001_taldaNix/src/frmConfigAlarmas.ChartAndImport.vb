@@ -248,7 +248,7 @@ Partial Public Class frmConfigAlarmas
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            Dim tiempop As UShort
+            Dim tiempop As Decimal
             Dim config As New valbezaBConfig.CHAlarm
 
             ret = taldavo.LoadConfigCHFile(OpenFileDialog1.FileName, String.Empty, tmp_cad, config)
@@ -334,10 +334,8 @@ Partial Public Class frmConfigAlarmas
                     gridAlarmItemsUnique.Item(2, 0).Value = config.items(0).vcomp_act
 
                     ta(0).valor = config.items(0).vcomp_act
-                    ' Times are stored in milliseconds and shown in seconds. Converting to UShort
-                    ' rounds to the nearest whole second with halves going to even, so 2500 ms
-                    ' shows 2 and 3500 ms shows 4.
-                    tiempop = CType(config.items(0).tcomp_act / 1000, UShort)
+                    ' Times are stored in milliseconds and shown in seconds, so 2500 ms shows 2.5.
+                    tiempop = CType(config.items(0).tcomp_act / 1000, Decimal)
                     gridAlarmItemsUnique.Item(3, 0).Value = tiempop
 
 
@@ -360,7 +358,7 @@ Partial Public Class frmConfigAlarmas
                     gridAlarmItemsUnique.Item(2, 1).Value = config.items(0).vcomp_deact
                     ta(1).valor = config.items(0).vcomp_deact
                     'Tiempo
-                    tiempop = CType(config.items(0).tcomp_deact / 1000, UShort)
+                    tiempop = CType(config.items(0).tcomp_deact / 1000, Decimal)
                     gridAlarmItemsUnique.Item(3, 1).Value = tiempop
 
                     gridAlarmItemsUnique.Visible = True
@@ -398,7 +396,7 @@ Partial Public Class frmConfigAlarmas
                         End If
 
                         gridAlarmItems.Item(4, i).Value = config.items(p).vcomp_act
-                        tiempop = CType(config.items(p).tcomp_act / 1000, UShort)
+                        tiempop = CType(config.items(p).tcomp_act / 1000, Decimal)
                         gridAlarmItems.Item(5, i).Value = tiempop
 
                         If (config.items(p).mode And 2) Then
@@ -414,7 +412,7 @@ Partial Public Class frmConfigAlarmas
                         End If
 
                         gridAlarmItems.Item(4, i + 1).Value = config.items(p).vcomp_deact
-                        tiempop = CType(config.items(p).tcomp_deact / 1000, UShort)
+                        tiempop = CType(config.items(p).tcomp_deact / 1000, Decimal)
                         gridAlarmItems.Item(5, i + 1).Value = tiempop
 
                         i += 1

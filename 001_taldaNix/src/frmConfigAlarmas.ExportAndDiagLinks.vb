@@ -23,7 +23,7 @@ Partial Public Class frmConfigAlarmas
         SaveFileDialog1.RestoreDirectory = True
         If (SaveFileDialog1.ShowDialog() = DialogResult.OK) Then
 
-            Dim hora As UShort
+            Dim hora As Decimal
             Dim ch As New CHAlarm
 
             ' The stored configuration is read first, so any field not set below keeps its saved
@@ -59,8 +59,8 @@ Partial Public Class frmConfigAlarmas
                         If gridAlarmItemsUnique.Item(0, i).Value = "Desactivar" Then mod1 += 2
                         If gridAlarmItemsUnique.Item(1, i).Value = ">" Then mod1 += 32
 
-                        ' The grid value is converted to UShort and then scaled by 1000, so 5 is
-                        ' stored as 5000. The product is an Integer, so even 65535 fits.
+                        ' The grid value is read as seconds and then scaled by 1000, so 2.5 is
+                        ' stored as 2500 and the largest delay, 65.535, as 65535.
                         hora = gridAlarmItemsUnique.Item(3, i).Value
                         ch.items(0).tcomp_deact = hora * 1000
                         ch.items(0).vcomp_deact = gridAlarmItemsUnique.Item(2, i).Value

@@ -539,6 +539,9 @@ Partial Public Class frmConfigAlarmas
                             If tmp > 65535 Then
                                 If gridAlarmItems.IsCurrentCellInEditMode Then
                                     gridAlarmItems.EditingControl.Text = CStr(65.535)
+                                    ' The edit may still commit the text read before this
+                                    ' event, so the cell is set again once the edit has ended.
+                                    gridAlarmItems.BeginInvoke(New MethodInvoker(Sub() sender.item(e.ColumnIndex, e.RowIndex).value = 65.535))
                                 Else
                                     sender.item(e.ColumnIndex, e.RowIndex).value = 65.535
                                 End If

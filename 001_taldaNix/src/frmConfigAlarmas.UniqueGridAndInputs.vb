@@ -39,6 +39,9 @@ Partial Public Class frmConfigAlarmas
                     End If
                     If gridAlarmItemsUnique.IsCurrentCellInEditMode Then
                         gridAlarmItemsUnique.EditingControl.Text = CStr(65.535)
+                        ' The edit may still commit the text read before this event, so the cell
+                        ' is set again once the edit has ended.
+                        gridAlarmItemsUnique.BeginInvoke(New MethodInvoker(Sub() sender.item(e.ColumnIndex, e.RowIndex).value = 65.535))
                     Else
                         sender.item(e.ColumnIndex, e.RowIndex).value = 65.535
                     End If

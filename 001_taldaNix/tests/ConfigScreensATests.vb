@@ -328,6 +328,7 @@ Public Class ConfigScreensATests
                    c.btnCanales1.PerformClick()
                    c.txtNombre.Text = "Sobretemp"
                    c.gridAlarmItemsUnique(2, 0).Value = "90"
+                   c.gridAlarmItemsUnique(3, 0).Value = CStr(2.5)
                    c.btnAceptar.PerformClick()
                    Assert.Equal("Sobretemp", l.dgvAlarmas(3, 0).Value)
                    Ui.Archivo = Temporal(".cca")
@@ -340,6 +341,45 @@ Public Class ConfigScreensATests
                    ConfigInternas.taldavo.GetConfigCH(CStr(l.dgvAlarmas(0, 1).Value), a)
                    Assert.Equal("L00", a.ch_input)
                    Assert.Equal(90.0F, a.items(0).vcomp_act)
+                   Assert.Equal(2500US, a.items(0).tcomp_act)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Alarmas_TiempoSobreElMaximoQuedaEnElMaximo()
+        ' 70 s typed as the activation delay, then the next row entered: first with the input
+        ' channel alone, then with a reference channel too
+        Dim g As DataGridView = Nothing
+        Ui.Run(Sub()
+                   m.menuAlarmas.PerformClick()
+                   Dim c = F.frmConfigAlarmas
+                   Clic(F.frmListaAlarmas.dgvAlarmas, 0)
+                   Ui.AntesDeCerrar = AddressOf PrimerCanal
+                   c.btnCanales1.PerformClick()
+                   g = c.gridAlarmItemsUnique
+                   g.CurrentCell = g(3, 0)
+                   g.BeginEdit(True)
+                   g.EditingControl.Text = "70"
+                   g.CurrentCell = g(3, 1)
+               End Sub)
+        Ui.Run(Sub()
+                   Assert.Equal(CStr(65.535), CStr(g(3, 0).Value))
+                   Ui.AntesDeCerrar = Sub(d As Form)
+                                          If d Is F.frmCanales Then
+                                              F.frmCanales.lstCanal.SelectedIndex = 1
+                                              F.frmCanales.btnAceptar.PerformClick()
+                                          End If
+                                      End Sub
+                   F.frmConfigAlarmas.btnCanal2.PerformClick()
+                   g = F.frmConfigAlarmas.gridAlarmItems
+                   g.CurrentCell = g(5, 0)
+                   g.BeginEdit(True)
+                   g.EditingControl.Text = "70"
+                   g.CurrentCell = g(5, 1)
+               End Sub)
+        Ui.Run(Sub()
+                   Assert.Equal(CStr(65.535), CStr(g(5, 0).Value))
+                   F.frmConfigAlarmas.btnCancel.PerformClick()
                End Sub)
     End Sub
 
