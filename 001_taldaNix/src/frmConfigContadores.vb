@@ -242,6 +242,8 @@ Public Class frmConfigContadores
         If Me.dgvContadores.CurrentCell.Value = "AND" Then
             Exit Sub
         End If
+        ' The arrow keys move the current cell without a click, so it names the condition to delete.
+        rr = Me.dgvContadores.CurrentCell.RowIndex : cc = Me.dgvContadores.CurrentCell.ColumnIndex
         frms_btnGuardar(Me, True)
         If cc = -1 Or rr = -1 Then
             Exit Sub
@@ -307,14 +309,15 @@ Public Class frmConfigContadores
             Dim resto As Decimal
             resto = 0
             textoTOnro = ""
-            ' Each remainder is scaled by 60 to get the next unit. For 37234: 1.03427… gives hours
-            ' 1, 2.0566… gives minutes 02, 3.4 gives seconds 03 and tenths 4, so the result is
-            ' "1:02:03.4".
-            num = num / 36000
+            ' Each remainder is scaled by 60 to get the next unit. Half a tenth is added first, so a
+            ' quotient a hair under a whole minute, second or tenth is not cut one unit short. For
+            ' 37234: 1.03429… gives hours 1, 2.0575 gives minutes 02, 3.45 gives seconds 03 and
+            ' tenths 4, so the result is "1:02:03.4".
+            num = (num + 0.5D) / 36000
             textoTOnro = Int(num) & ":"
             resto = (num - Int(num)) * 60
             ' Pads minutes and seconds to two digits.
-            If resto > 9 Then
+            If resto >= 10 Then
                 textoTOnro = textoTOnro & Int(resto)
             Else
                 textoTOnro = textoTOnro & "0" & Int(resto)
@@ -322,7 +325,7 @@ Public Class frmConfigContadores
             textoTOnro = textoTOnro & ":"
             num = resto - Int(resto)
             resto = (num - Int(num)) * 60
-            If resto > 9 Then
+            If resto >= 10 Then
                 textoTOnro = textoTOnro & Int(resto)
             Else
                 textoTOnro = textoTOnro & "0" & Int(resto)

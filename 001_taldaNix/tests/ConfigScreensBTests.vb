@@ -69,13 +69,20 @@ Public Class ConfigScreensBTests
                    c.txtNombre.Text = "Cuenta1"
                    c.cboRelacion.SelectedIndex = 0
                    Clic(g, 0, 0) : c.btnCanal1.PerformClick() : elegir = 1 : c.btnCanal2.PerformClick() : c.btnAgregar.PerformClick()
-                   Clic(g, 2, 0) : c.btnCanal1.PerformClick() : c.txtValor.Text = "5" : c.btnAgregar.PerformClick()
+                   Clic(g, 2, 0) : c.btnCanal1.PerformClick() : c.txtValor.Text = "5" : c.maskMilseg.Text = "0:09:30,0" : c.btnAgregar.PerformClick()
                    ' Clicking the fixed-value cell after the two-channel one leaves no second channel.
                    Clic(g, 0, 0) : Clic(g, 2, 0)
                    Assert.Equal("", c.btnCanal2.Tag)
                    ' Saving it again does not count it twice: with both deleted the channel can't be enabled.
                    c.btnAgregar.PerformClick()
+                   ' and keeps its delay as it was typed.
+                   Assert.Contains("0:09:30", g(2, 0).Value)
                    Ui.Respuesta = DialogResult.Yes
+                   ' Backspace after the arrow keys moved off the clicked cell deletes the cell moved to.
+                   Clic(g, 0, 0) : g.CurrentCell = g(2, 0)
+                   GetType(DataGridView).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New KeyPressEventArgs(ChrW(8))})
+                   Assert.Equal("", g(2, 0).Value)
+                   Clic(g, 0, 0) : Assert.NotEqual("", c.btnCanal1.Tag)
                    c.btnDel.PerformClick() : Clic(g, 0, 0) : c.btnDel.PerformClick()
                    Assert.False(c.chkHabilitado.Enabled)
                    ' Cancel drops the edits, so closing the window asks nothing more.
