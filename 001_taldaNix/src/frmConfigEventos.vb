@@ -124,9 +124,10 @@ Public Class frmConfigEventos
             Msg("unidad", True, "", MsgBoxStyle.Information)
         End If
         cmd.ch_id = lblId.Text
-        ' result takes the first character of the mode code. n_oper is the grid's row count, which
+        ' result takes the first character of the mode code, or keeps the stored code while no mode
+        ' is selected (it is none of the listed ones). n_oper is the grid's row count, which
         ' grillaCargar always sets to 4.
-        cmd.str = New Taldavo.valbezaBConfig.CHEventLogic() With {.result = CChar(cboModo.Items.Item(cboModo.SelectedIndex).ItemData), .n_oper = CByte(dgvEventos.Rows.Count), .oper = ope}
+        cmd.str = New Taldavo.valbezaBConfig.CHEventLogic() With {.result = If(cboModo.SelectedIndex = -1, cmd.str.result, CChar(cboModo.Items.Item(cboModo.SelectedIndex).ItemData)), .n_oper = CByte(dgvEventos.Rows.Count), .oper = ope}
         If Not taldavo.SetConfigCH(lblId.Text, cmd) Then
             Msg("config", True, "", MsgBoxStyle.Information)
         End If
@@ -216,7 +217,7 @@ Public Class frmConfigEventos
                     Next
                     temp.Name = "name" & i
                     temp.Width = 60
-                    temp.ReadOnly = True
+                    temp.ReadOnly = False
                     dgvEventos.Columns.Add(temp)
                 Else
                     Dim temp As New DataGridViewTextBoxColumn
@@ -256,7 +257,7 @@ Public Class frmConfigEventos
                     Next
                 End If
 
-                dgvEventos.Columns(i).ReadOnly = True
+                dgvEventos.Columns(i).ReadOnly = Not type_m
 
             Else
 
@@ -383,9 +384,10 @@ Public Class frmConfigEventos
     End Sub
 
     Private Sub btnDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDel.Click
-        ' Deleting acts only on condition cells, which are the even columns, and only when a
-        ' condition position is set.
+        ' Deleting acts only on condition cells, which are the even columns. The arrow keys move the
+        ' current cell without a click, so it names the condition to delete.
         If dgvEventos.CurrentCell.ColumnIndex Mod 2 = 0 Then
+            rr = dgvEventos.CurrentCell.RowIndex : cc = dgvEventos.CurrentCell.ColumnIndex
             frms_btnGuardar(Me, True)
 
 

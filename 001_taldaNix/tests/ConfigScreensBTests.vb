@@ -102,10 +102,25 @@ Public Class ConfigScreensBTests
                    Clic(F.frmConfigEventos.dgvEventos, 0, 0) : F.frmConfigEventos.btnDel.PerformClick()
                    Clic(F.frmConfigEventos.dgvEventos, 4, 0) : F.frmConfigEventos.btnDel.PerformClick()
                    Assert.Equal("AND", F.frmConfigEventos.dgvEventos(1, 0).Value)
+                   ' Del after the arrow keys moved off the clicked condition deletes the cell moved to.
+                   Dim c = F.frmConfigEventos, e = c.dgvEventos
+                   Ui.AntesDeCerrar = Sub(d)
+                                          If d Is F.frmCanales Then F.frmCanales.lstCanal.SelectedIndex = 0 : F.frmCanales.btnAceptar.PerformClick()
+                                      End Sub
+                   Clic(e, 0, 0) : c.btnCanal1.PerformClick() : c.txtValor.Text = "5" : c.btnAgregar.PerformClick()
+                   Clic(e, 0, 0) : e.CurrentCell = e(2, 0) : c.btnDel.PerformClick()
+                   Clic(e, 0, 0) : Assert.NotEqual("", c.btnCanal1.Tag)
+                   ' In math mode an operator can be picked in the cell right of a condition, and is saved.
+                   c.cboModo.SelectedIndex = 3
+                   Clic(e, 1, 0) : Assert.True(e.BeginEdit(False))
+                   CType(e.EditingControl, ComboBox).SelectedIndex = 1 : e.EndEdit() : Clic(e, 0, 0)
                    F.frmConfigEventos.btnCerrar.PerformClick()
                    Assert.Contains(Ui.Vistos, Function(v) v.Contains(ConfigInternas.frms_name("frmConfigEventos")))
                    Assert.False(F.frmConfigEventos.Visible)
                    Assert.Equal("Evento1", g(3, 0).Value)
+                   Dim guardado As New CHEvent
+                   ConfigInternas.taldavo.GetConfigCH(g(0, 0).Value, guardado)
+                   Assert.Equal(EVENT_L_MATH_OP_ITEM(1), guardado.str.oper(0)(0).item_operl)
                End Sub)
     End Sub
 
