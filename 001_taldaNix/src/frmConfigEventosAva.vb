@@ -9,7 +9,7 @@ Public Class frmConfigEventosAva
     Private CanalAsignado(2, 5) As String
     ''' <summary>
     ''' Grid row and column that the editor writes to. -1 means no condition cell is selected, and
-    ''' add and delete then refuse to act.
+    ''' add then refuses to act; delete takes them from the current cell.
     ''' </summary>
     Private rr As Integer = -1
     Private cc As Integer = -1
@@ -143,9 +143,10 @@ Public Class frmConfigEventosAva
 
 
         info.ch_id = lblId.Text
+        ' While no mode is selected (the stored code is none of the listed ones) that code is kept.
         ' n_oper is the grid row count, which is always 4. The whole ope array goes to the device,
         ' including empty conditions.
-        info.str = New Taldavo.valbezaBConfig.CHEventLogic() With {.result = cboModo.Items(cboModo.SelectedIndex).ItemData, .n_oper = dgvEventos.Rows.Count, .oper = ope}
+        info.str = New Taldavo.valbezaBConfig.CHEventLogic() With {.result = If(cboModo.SelectedIndex = -1, info.str.result, cboModo.Items(cboModo.SelectedIndex).ItemData), .n_oper = dgvEventos.Rows.Count, .oper = ope}
         If Not ConfigInternas.taldavo.SetConfigCH(lblId.Text, info) Then
             ConfigInternas.Msg("config", True, "", MsgBoxStyle.Information)
         End If
@@ -384,6 +385,8 @@ Public Class frmConfigEventosAva
             Exit Sub
 
         End If
+        ' The arrow keys move the current cell without a click, so it names the condition to delete.
+        rr = dgvEventos.CurrentCell.RowIndex : cc = dgvEventos.CurrentCell.ColumnIndex
 
 
         If cc = -1 Or rr = -1 Then Exit Sub

@@ -133,6 +133,14 @@ Public Class ConfigScreensBTests
                    Clic(F.frmConfigEventosAva.dgvEventos, 0, 0) : F.frmConfigEventosAva.btnDel.PerformClick()
                    Clic(F.frmConfigEventosAva.dgvEventos, 4, 0) : F.frmConfigEventosAva.btnDel.PerformClick()
                    Assert.Equal("AND", F.frmConfigEventosAva.dgvEventos(1, 0).Value)
+                   ' Del after the arrow keys moved off the clicked condition deletes the cell moved to.
+                   Dim c = F.frmConfigEventosAva, e = c.dgvEventos
+                   Ui.AntesDeCerrar = Sub(d)
+                                          If d Is F.frmCanales Then F.frmCanales.lstCanal.SelectedIndex = 0 : F.frmCanales.btnAceptar.PerformClick()
+                                      End Sub
+                   Clic(e, 0, 0) : c.btnCanal1.PerformClick() : c.txtValor.Text = "5" : c.btnAgregar.PerformClick()
+                   Clic(e, 0, 0) : e.CurrentCell = e(2, 0) : c.btnDel.PerformClick()
+                   Clic(e, 0, 0) : Assert.NotEqual("", c.btnCanal1.Tag)
                    F.frmConfigEventosAva.btnCancel.PerformClick()
                End Sub)
     End Sub
