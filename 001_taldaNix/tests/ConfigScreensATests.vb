@@ -31,7 +31,7 @@ Public Class ConfigScreensATests
     End Function
 
     ''' <summary>In the channel picker, chooses its first channel as a user does.</summary>
-    Private Shared Sub PrimerCanal(ByVal d As Form)
+    Friend Shared Sub PrimerCanal(ByVal d As Form)
         If d Is F.frmCanales Then
             F.frmCanales.lstCanal.SelectedIndex = 0
             F.frmCanales.btnAceptar.PerformClick()
@@ -350,6 +350,12 @@ Public Class ConfigScreensATests
         ' 70 s typed as the activation delay, then the next row entered: first with the input
         ' channel alone, then with a reference channel too
         Dim g As DataGridView = Nothing
+        Dim teclear = Sub(col As Integer)
+                          g.CurrentCell = g(col, 0)
+                          g.BeginEdit(True)
+                          g.EditingControl.Text = "70"
+                          g.CurrentCell = g(col, 1)
+                      End Sub
         Ui.Run(Sub()
                    m.menuAlarmas.PerformClick()
                    Dim c = F.frmConfigAlarmas
@@ -357,10 +363,7 @@ Public Class ConfigScreensATests
                    Ui.AntesDeCerrar = AddressOf PrimerCanal
                    c.btnCanales1.PerformClick()
                    g = c.gridAlarmItemsUnique
-                   g.CurrentCell = g(3, 0)
-                   g.BeginEdit(True)
-                   g.EditingControl.Text = "70"
-                   g.CurrentCell = g(3, 1)
+                   teclear(3)
                End Sub)
         Ui.Run(Sub()
                    Assert.Equal(CStr(65.535), CStr(g(3, 0).Value))
@@ -372,10 +375,7 @@ Public Class ConfigScreensATests
                                       End Sub
                    F.frmConfigAlarmas.btnCanal2.PerformClick()
                    g = F.frmConfigAlarmas.gridAlarmItems
-                   g.CurrentCell = g(5, 0)
-                   g.BeginEdit(True)
-                   g.EditingControl.Text = "70"
-                   g.CurrentCell = g(5, 1)
+                   teclear(5)
                End Sub)
         Ui.Run(Sub()
                    Assert.Equal(CStr(65.535), CStr(g(5, 0).Value))

@@ -90,6 +90,20 @@ Public Class ConfigScreensBTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' In an event screen: deleting a condition keeps the AND beside it, also in the last column, and
+    ''' Del after the arrow keys moved off the clicked condition deletes the cell moved to.
+    ''' </summary>
+    Private Shared Sub BorrarCondiciones(ByVal e As DataGridView, ByVal del As Object, ByVal canal1 As Object, ByVal valor As Object, ByVal agregar As Object)
+        Clic(e, 0, 0) : del.PerformClick()
+        Clic(e, 4, 0) : del.PerformClick()
+        Assert.Equal("AND", e(1, 0).Value)
+        Ui.AntesDeCerrar = AddressOf ConfigScreensATests.PrimerCanal
+        Clic(e, 0, 0) : canal1.PerformClick() : valor.Text = "5" : agregar.PerformClick()
+        Clic(e, 0, 0) : e.CurrentCell = e(2, 0) : del.PerformClick()
+        Clic(e, 0, 0) : Assert.NotEqual("", canal1.Tag)
+    End Sub
+
     <Fact>
     Public Sub Eventos_CerrarPreguntaYGuarda()
         Ui.Run(Sub()
@@ -98,18 +112,8 @@ Public Class ConfigScreensBTests
                    Clic(g, 2, 0)
                    F.frmConfigEventos.txtNombre.Text = "Evento1"
                    Ui.Respuesta = DialogResult.Yes
-                   ' Deleting a condition keeps the AND beside it, also in the last column.
-                   Clic(F.frmConfigEventos.dgvEventos, 0, 0) : F.frmConfigEventos.btnDel.PerformClick()
-                   Clic(F.frmConfigEventos.dgvEventos, 4, 0) : F.frmConfigEventos.btnDel.PerformClick()
-                   Assert.Equal("AND", F.frmConfigEventos.dgvEventos(1, 0).Value)
-                   ' Del after the arrow keys moved off the clicked condition deletes the cell moved to.
                    Dim c = F.frmConfigEventos, e = c.dgvEventos
-                   Ui.AntesDeCerrar = Sub(d)
-                                          If d Is F.frmCanales Then F.frmCanales.lstCanal.SelectedIndex = 0 : F.frmCanales.btnAceptar.PerformClick()
-                                      End Sub
-                   Clic(e, 0, 0) : c.btnCanal1.PerformClick() : c.txtValor.Text = "5" : c.btnAgregar.PerformClick()
-                   Clic(e, 0, 0) : e.CurrentCell = e(2, 0) : c.btnDel.PerformClick()
-                   Clic(e, 0, 0) : Assert.NotEqual("", c.btnCanal1.Tag)
+                   BorrarCondiciones(e, c.btnDel, c.btnCanal1, c.txtValor, c.btnAgregar)
                    ' In math mode an operator can be picked in the cell right of a condition, and is saved.
                    c.cboModo.SelectedIndex = 3
                    Clic(e, 1, 0) : Assert.True(e.BeginEdit(False))
@@ -128,31 +132,17 @@ Public Class ConfigScreensBTests
     Public Sub EventosAvanzados_NombreGuardadoSeVeEnLista()
         Ui.Run(Sub()
                    Renombrar(m.manuEventos, F.frmListaEventosAva.dgvEventosAva, F.frmConfigEventosAva, F.frmConfigEventosAva.txtNombre, F.frmConfigEventosAva.btnAceptar, "Avanzado1")
-                   ' In logic mode deleting a condition keeps the AND beside it, also in the last column.
+                   ' Deleting conditions in logic mode.
                    Ui.Respuesta = DialogResult.Yes
-                   Clic(F.frmConfigEventosAva.dgvEventos, 0, 0) : F.frmConfigEventosAva.btnDel.PerformClick()
-                   Clic(F.frmConfigEventosAva.dgvEventos, 4, 0) : F.frmConfigEventosAva.btnDel.PerformClick()
-                   Assert.Equal("AND", F.frmConfigEventosAva.dgvEventos(1, 0).Value)
-                   ' Del after the arrow keys moved off the clicked condition deletes the cell moved to.
-                   Dim c = F.frmConfigEventosAva, e = c.dgvEventos
-                   Ui.AntesDeCerrar = Sub(d)
-                                          If d Is F.frmCanales Then F.frmCanales.lstCanal.SelectedIndex = 0 : F.frmCanales.btnAceptar.PerformClick()
-                                      End Sub
-                   Clic(e, 0, 0) : c.btnCanal1.PerformClick() : c.txtValor.Text = "5" : c.btnAgregar.PerformClick()
-                   Clic(e, 0, 0) : e.CurrentCell = e(2, 0) : c.btnDel.PerformClick()
-                   Clic(e, 0, 0) : Assert.NotEqual("", c.btnCanal1.Tag)
+                   Dim c = F.frmConfigEventosAva
+                   BorrarCondiciones(c.dgvEventos, c.btnDel, c.btnCanal1, c.txtValor, c.btnAgregar)
                    F.frmConfigEventosAva.btnCancel.PerformClick()
                End Sub)
     End Sub
 
     <Fact>
     Public Sub Diagnostico_NombreGuardadoSeVeEnLista()
-        Ui.AntesDeCerrar = Sub(d)
-                               If d Is F.frmCanales Then
-                                   F.frmCanales.lstCanal.SelectedIndex = 0
-                                   F.frmCanales.btnAceptar.PerformClick()
-                               End If
-                           End Sub
+        Ui.AntesDeCerrar = AddressOf ConfigScreensATests.PrimerCanal
         Ui.Run(Sub()
                    Dim g = F.frmListaDiagnostico.dgvDiagnostico
                    Renombrar(m.menuDiagnóstico, g, F.frmConfigDiagnostico, F.frmConfigDiagnostico.txtNombre, F.frmConfigDiagnostico.btnAceptar, "Diag1")
